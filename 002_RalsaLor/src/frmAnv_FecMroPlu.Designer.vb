@@ -1,0 +1,701 @@
+Partial Class frmAnv_FecMroPlu
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtPlu As System.Windows.Forms.TextBox
+    Friend WithEvents lblDescripcion As System.Windows.Forms.Label
+    Friend WithEvents txtMro As System.Windows.Forms.TextBox
+    Friend WithEvents lblNombre As System.Windows.Forms.Label
+    Friend WithEvents ContextMenu2 As System.Windows.Forms.ContextMenu
+    Friend WithEvents cmnuPlu As System.Windows.Forms.MenuItem
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents cmnuMro As System.Windows.Forms.MenuItem
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grdVenta As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents Nombre As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents NombreC As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Venta As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Iva As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Total As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents Plus As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PromPlu As DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblPplu As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents lblVtaBruta As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents lblIva As System.Windows.Forms.Label
+    Friend WithEvents lblVtaNeta As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblDias As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblPlus As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents dtpFechaIni As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpFechaFin As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NuevoToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImprimirToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GraficaBarrasToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents lblGpo As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblCveGpo As System.Windows.Forms.Label
+    Friend WithEvents cmnGpo As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarGruposToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Plu As RalsaLor.DataGridTextBoxColumnNoActiveCell
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAnv_FecMroPlu))
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.txtPlu = New System.Windows.Forms.TextBox
+        Me.ContextMenu2 = New System.Windows.Forms.ContextMenu
+        Me.cmnuPlu = New System.Windows.Forms.MenuItem
+        Me.lblDescripcion = New System.Windows.Forms.Label
+        Me.txtMro = New System.Windows.Forms.TextBox
+        Me.ContextMenu1 = New System.Windows.Forms.ContextMenu
+        Me.cmnuMro = New System.Windows.Forms.MenuItem
+        Me.lblNombre = New System.Windows.Forms.Label
+        Me.lblCveGpo = New System.Windows.Forms.Label
+        Me.cmnGpo = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ConsultarGruposToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.lblGpo = New System.Windows.Forms.Label
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grdVenta = New System.Windows.Forms.DataGrid
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.lblPplu = New System.Windows.Forms.Label
+        Me.lblVtaBruta = New System.Windows.Forms.Label
+        Me.lblIva = New System.Windows.Forms.Label
+        Me.lblVtaNeta = New System.Windows.Forms.Label
+        Me.lblDias = New System.Windows.Forms.Label
+        Me.lblPlus = New System.Windows.Forms.Label
+        Me.dtpFechaIni = New System.Windows.Forms.DateTimePicker
+        Me.dtpFechaFin = New System.Windows.Forms.DateTimePicker
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label20 = New System.Windows.Forms.Label
+        Me.Label18 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
+        Me.NuevoToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.ImprimirToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.GraficaBarrasToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.Plu = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.Nombre = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.NombreC = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.Venta = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.Iva = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.Total = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.Plus = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.PromPlu = New RalsaLor.DataGridTextBoxColumnNoActiveCell
+        Me.GroupBox4.SuspendLayout()
+        Me.cmnGpo.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grdVenta, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'GroupBox4
+        '
+        Me.GroupBox4.Controls.Add(Me.Label1)
+        Me.GroupBox4.Controls.Add(Me.lblCveGpo)
+        Me.GroupBox4.Controls.Add(Me.Label5)
+        Me.GroupBox4.Controls.Add(Me.txtPlu)
+        Me.GroupBox4.Controls.Add(Me.Label8)
+        Me.GroupBox4.Controls.Add(Me.lblDescripcion)
+        Me.GroupBox4.Controls.Add(Me.txtMro)
+        Me.GroupBox4.Controls.Add(Me.lblNombre)
+        Me.GroupBox4.Controls.Add(Me.lblGpo)
+        Me.GroupBox4.Location = New System.Drawing.Point(97, 572)
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Size = New System.Drawing.Size(615, 84)
+        Me.GroupBox4.TabIndex = 0
+        Me.GroupBox4.TabStop = False
+        Me.GroupBox4.Text = "Filtros"
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(8, 19)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(44, 16)
+        Me.Label1.TabIndex = 100
+        Me.Label1.Text = "Número"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(8, 38)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(40, 16)
+        Me.Label5.TabIndex = 91
+        Me.Label5.Text = "Plu"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtPlu
+        '
+        Me.txtPlu.ContextMenu = Me.ContextMenu2
+        Me.txtPlu.Location = New System.Drawing.Point(58, 38)
+        Me.txtPlu.MaxLength = 5
+        Me.txtPlu.Name = "txtPlu"
+        Me.txtPlu.Size = New System.Drawing.Size(40, 20)
+        Me.txtPlu.TabIndex = 1
+        Me.ToolTip1.SetToolTip(Me.txtPlu, "Clic derecho para consultar plus")
+        '
+        'ContextMenu2
+        '
+        Me.ContextMenu2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.cmnuPlu})
+        '
+        'cmnuPlu
+        '
+        Me.cmnuPlu.Index = 0
+        Me.cmnuPlu.Text = "Consultar Plus"
+        '
+        'lblDescripcion
+        '
+        Me.lblDescripcion.AutoSize = True
+        Me.lblDescripcion.ForeColor = System.Drawing.Color.DimGray
+        Me.lblDescripcion.Location = New System.Drawing.Point(102, 41)
+        Me.lblDescripcion.Name = "lblDescripcion"
+        Me.lblDescripcion.Size = New System.Drawing.Size(28, 13)
+        Me.lblDescripcion.TabIndex = 96
+        Me.lblDescripcion.Text = "PLU"
+        Me.lblDescripcion.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ToolTip1.SetToolTip(Me.lblDescripcion, "Descripción del plu")
+        '
+        'txtMro
+        '
+        Me.txtMro.ContextMenu = Me.ContextMenu1
+        Me.txtMro.Location = New System.Drawing.Point(58, 16)
+        Me.txtMro.MaxLength = 4
+        Me.txtMro.Name = "txtMro"
+        Me.txtMro.Size = New System.Drawing.Size(32, 20)
+        Me.txtMro.TabIndex = 0
+        Me.ToolTip1.SetToolTip(Me.txtMro, "Clic derecho para consultar empleados")
+        '
+        'ContextMenu1
+        '
+        Me.ContextMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.cmnuMro})
+        '
+        'cmnuMro
+        '
+        Me.cmnuMro.Index = 0
+        Me.cmnuMro.Text = "Consultar Empleados"
+        '
+        'lblNombre
+        '
+        Me.lblNombre.AutoSize = True
+        Me.lblNombre.ForeColor = System.Drawing.Color.DimGray
+        Me.lblNombre.Location = New System.Drawing.Point(102, 20)
+        Me.lblNombre.Name = "lblNombre"
+        Me.lblNombre.Size = New System.Drawing.Size(54, 13)
+        Me.lblNombre.TabIndex = 94
+        Me.lblNombre.Text = "NOMBRE"
+        Me.lblNombre.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ToolTip1.SetToolTip(Me.lblNombre, "Nombre de empleado")
+        '
+        'lblCveGpo
+        '
+        Me.lblCveGpo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblCveGpo.ContextMenuStrip = Me.cmnGpo
+        Me.lblCveGpo.Location = New System.Drawing.Point(58, 60)
+        Me.lblCveGpo.Name = "lblCveGpo"
+        Me.lblCveGpo.Size = New System.Drawing.Size(30, 15)
+        Me.lblCveGpo.TabIndex = 250
+        Me.lblCveGpo.Text = "999"
+        Me.ToolTip1.SetToolTip(Me.lblCveGpo, "Grupo. Clic derecho para consultar grupos")
+        '
+        'cmnGpo
+        '
+        Me.cmnGpo.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConsultarGruposToolStripMenuItem})
+        Me.cmnGpo.Name = "cmnGpo"
+        Me.cmnGpo.Size = New System.Drawing.Size(166, 26)
+        '
+        'ConsultarGruposToolStripMenuItem
+        '
+        Me.ConsultarGruposToolStripMenuItem.Name = "ConsultarGruposToolStripMenuItem"
+        Me.ConsultarGruposToolStripMenuItem.Size = New System.Drawing.Size(165, 22)
+        Me.ConsultarGruposToolStripMenuItem.Text = "&Consultar grupos"
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(8, 59)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(40, 16)
+        Me.Label8.TabIndex = 101
+        Me.Label8.Text = "Grupo"
+        Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lblGpo
+        '
+        Me.lblGpo.AutoSize = True
+        Me.lblGpo.ForeColor = System.Drawing.Color.DimGray
+        Me.lblGpo.Location = New System.Drawing.Point(102, 61)
+        Me.lblGpo.Name = "lblGpo"
+        Me.lblGpo.Size = New System.Drawing.Size(46, 13)
+        Me.lblGpo.TabIndex = 98
+        Me.lblGpo.Text = "GRUPO"
+        Me.lblGpo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ToolTip1.SetToolTip(Me.lblGpo, "Descripción del grupo")
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.grdVenta)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 47)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(712, 465)
+        Me.GroupBox1.TabIndex = 107
+        Me.GroupBox1.TabStop = False
+        '
+        'grdVenta
+        '
+        Me.grdVenta.BackgroundColor = System.Drawing.SystemColors.Window
+        Me.grdVenta.CaptionForeColor = System.Drawing.Color.White
+        Me.grdVenta.CaptionVisible = False
+        Me.grdVenta.DataMember = ""
+        Me.grdVenta.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdVenta.Location = New System.Drawing.Point(8, 16)
+        Me.grdVenta.Name = "grdVenta"
+        Me.grdVenta.ReadOnly = True
+        Me.grdVenta.Size = New System.Drawing.Size(696, 443)
+        Me.grdVenta.TabIndex = 0
+        Me.grdVenta.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        Me.ToolTip1.SetToolTip(Me.grdVenta, "Clic en columna para ordenar")
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.AlternatingBackColor = System.Drawing.SystemColors.InactiveBorder
+        Me.DataGridTableStyle1.DataGrid = Me.grdVenta
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.Plu, Me.Nombre, Me.NombreC, Me.Venta, Me.Iva, Me.Total, Me.Plus, Me.PromPlu})
+        Me.DataGridTableStyle1.HeaderBackColor = System.Drawing.Color.DodgerBlue
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.Window
+        Me.DataGridTableStyle1.MappingName = "tblVenta"
+        Me.DataGridTableStyle1.ReadOnly = True
+        Me.DataGridTableStyle1.RowHeadersVisible = False
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        Me.imlToolBar.Images.SetKeyName(4, "")
+        Me.imlToolBar.Images.SetKeyName(5, "")
+        Me.imlToolBar.Images.SetKeyName(6, "")
+        Me.imlToolBar.Images.SetKeyName(7, "")
+        '
+        'lblPplu
+        '
+        Me.lblPplu.ForeColor = System.Drawing.Color.DimGray
+        Me.lblPplu.Location = New System.Drawing.Point(360, 24)
+        Me.lblPplu.Name = "lblPplu"
+        Me.lblPplu.Size = New System.Drawing.Size(72, 16)
+        Me.lblPplu.TabIndex = 34
+        Me.lblPplu.Text = "1.00"
+        Me.lblPplu.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.ToolTip1.SetToolTip(Me.lblPplu, "Promedio por plu")
+        '
+        'lblVtaBruta
+        '
+        Me.lblVtaBruta.ForeColor = System.Drawing.Color.DimGray
+        Me.lblVtaBruta.Location = New System.Drawing.Point(216, 24)
+        Me.lblVtaBruta.Name = "lblVtaBruta"
+        Me.lblVtaBruta.Size = New System.Drawing.Size(80, 16)
+        Me.lblVtaBruta.TabIndex = 32
+        Me.lblVtaBruta.Text = "1.00"
+        Me.lblVtaBruta.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.ToolTip1.SetToolTip(Me.lblVtaBruta, "Venta con iva")
+        '
+        'lblIva
+        '
+        Me.lblIva.ForeColor = System.Drawing.Color.DimGray
+        Me.lblIva.Location = New System.Drawing.Point(136, 24)
+        Me.lblIva.Name = "lblIva"
+        Me.lblIva.Size = New System.Drawing.Size(80, 16)
+        Me.lblIva.TabIndex = 22
+        Me.lblIva.Text = "1.00"
+        Me.lblIva.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.ToolTip1.SetToolTip(Me.lblIva, "Iva")
+        '
+        'lblVtaNeta
+        '
+        Me.lblVtaNeta.ForeColor = System.Drawing.Color.DimGray
+        Me.lblVtaNeta.Location = New System.Drawing.Point(56, 24)
+        Me.lblVtaNeta.Name = "lblVtaNeta"
+        Me.lblVtaNeta.Size = New System.Drawing.Size(80, 16)
+        Me.lblVtaNeta.TabIndex = 10
+        Me.lblVtaNeta.Text = "1.00"
+        Me.lblVtaNeta.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.ToolTip1.SetToolTip(Me.lblVtaNeta, "Venta neta")
+        '
+        'lblDias
+        '
+        Me.lblDias.ForeColor = System.Drawing.Color.DimGray
+        Me.lblDias.Location = New System.Drawing.Point(8, 24)
+        Me.lblDias.Name = "lblDias"
+        Me.lblDias.Size = New System.Drawing.Size(40, 16)
+        Me.lblDias.TabIndex = 0
+        Me.lblDias.Text = "1"
+        Me.lblDias.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.ToolTip1.SetToolTip(Me.lblDias, "Número de meseros")
+        '
+        'lblPlus
+        '
+        Me.lblPlus.ForeColor = System.Drawing.Color.DimGray
+        Me.lblPlus.Location = New System.Drawing.Point(304, 24)
+        Me.lblPlus.Name = "lblPlus"
+        Me.lblPlus.Size = New System.Drawing.Size(56, 16)
+        Me.lblPlus.TabIndex = 3
+        Me.lblPlus.Text = "1"
+        Me.lblPlus.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.ToolTip1.SetToolTip(Me.lblPlus, "Plus vendidos")
+        '
+        'dtpFechaIni
+        '
+        Me.dtpFechaIni.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtpFechaIni.Location = New System.Drawing.Point(8, 24)
+        Me.dtpFechaIni.Name = "dtpFechaIni"
+        Me.dtpFechaIni.Size = New System.Drawing.Size(88, 20)
+        Me.dtpFechaIni.TabIndex = 2
+        Me.ToolTip1.SetToolTip(Me.dtpFechaIni, "Fecha inicial")
+        Me.dtpFechaIni.Value = New Date(2000, 1, 1, 10, 39, 0, 0)
+        '
+        'dtpFechaFin
+        '
+        Me.dtpFechaFin.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtpFechaFin.Location = New System.Drawing.Point(97, 24)
+        Me.dtpFechaFin.Name = "dtpFechaFin"
+        Me.dtpFechaFin.Size = New System.Drawing.Size(88, 20)
+        Me.dtpFechaFin.TabIndex = 3
+        Me.ToolTip1.SetToolTip(Me.dtpFechaFin, "Fecha final")
+        Me.dtpFechaFin.Value = New Date(2099, 12, 31, 17, 8, 0, 0)
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Label3)
+        Me.GroupBox2.Controls.Add(Me.lblPplu)
+        Me.GroupBox2.Controls.Add(Me.Label20)
+        Me.GroupBox2.Controls.Add(Me.lblVtaBruta)
+        Me.GroupBox2.Controls.Add(Me.Label18)
+        Me.GroupBox2.Controls.Add(Me.lblIva)
+        Me.GroupBox2.Controls.Add(Me.lblVtaNeta)
+        Me.GroupBox2.Controls.Add(Me.Label6)
+        Me.GroupBox2.Controls.Add(Me.Label2)
+        Me.GroupBox2.Controls.Add(Me.lblDias)
+        Me.GroupBox2.Controls.Add(Me.Label7)
+        Me.GroupBox2.Controls.Add(Me.lblPlus)
+        Me.GroupBox2.Location = New System.Drawing.Point(16, 518)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(440, 48)
+        Me.GroupBox2.TabIndex = 108
+        Me.GroupBox2.TabStop = False
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(136, 8)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(80, 16)
+        Me.Label3.TabIndex = 47
+        Me.Label3.Text = "Iva"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'Label20
+        '
+        Me.Label20.Location = New System.Drawing.Point(360, 8)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Size = New System.Drawing.Size(72, 16)
+        Me.Label20.TabIndex = 33
+        Me.Label20.Text = "$/Plu"
+        Me.Label20.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'Label18
+        '
+        Me.Label18.Location = New System.Drawing.Point(216, 8)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(80, 16)
+        Me.Label18.TabIndex = 31
+        Me.Label18.Text = "Vta Net c/Iva"
+        Me.Label18.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(56, 8)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(80, 16)
+        Me.Label6.TabIndex = 5
+        Me.Label6.Text = "Venta Neta"
+        Me.Label6.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(8, 8)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(40, 16)
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "Plus"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(304, 8)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(56, 16)
+        Me.Label7.TabIndex = 6
+        Me.Label7.Text = "Plus"
+        Me.Label7.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.Label11)
+        Me.GroupBox3.Controls.Add(Me.dtpFechaIni)
+        Me.GroupBox3.Controls.Add(Me.dtpFechaFin)
+        Me.GroupBox3.Controls.Add(Me.Label12)
+        Me.GroupBox3.Location = New System.Drawing.Point(518, 518)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(192, 48)
+        Me.GroupBox3.TabIndex = 106
+        Me.GroupBox3.TabStop = False
+        '
+        'Label11
+        '
+        Me.Label11.Location = New System.Drawing.Point(8, 8)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(88, 16)
+        Me.Label11.TabIndex = 13
+        Me.Label11.Text = "De fecha"
+        '
+        'Label12
+        '
+        Me.Label12.Location = New System.Drawing.Point(97, 8)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(88, 16)
+        Me.Label12.TabIndex = 16
+        Me.Label12.Text = "A fecha"
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(22, 22)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator2, Me.NuevoToolStripButton, Me.ImprimirToolStripButton, Me.GraficaBarrasToolStripButton, Me.ToolStripSeparator1})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(728, 44)
+        Me.ToolStrip1.TabIndex = 168
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 44)
+        '
+        'NuevoToolStripButton
+        '
+        Me.NuevoToolStripButton.Image = CType(resources.GetObject("NuevoToolStripButton.Image"), System.Drawing.Image)
+        Me.NuevoToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.NuevoToolStripButton.Name = "NuevoToolStripButton"
+        Me.NuevoToolStripButton.Size = New System.Drawing.Size(46, 41)
+        Me.NuevoToolStripButton.Text = "&Nuevo"
+        Me.NuevoToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'ImprimirToolStripButton
+        '
+        Me.ImprimirToolStripButton.Image = CType(resources.GetObject("ImprimirToolStripButton.Image"), System.Drawing.Image)
+        Me.ImprimirToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ImprimirToolStripButton.Name = "ImprimirToolStripButton"
+        Me.ImprimirToolStripButton.Size = New System.Drawing.Size(57, 41)
+        Me.ImprimirToolStripButton.Text = "&Imprimir"
+        Me.ImprimirToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'GraficaBarrasToolStripButton
+        '
+        Me.GraficaBarrasToolStripButton.Image = CType(resources.GetObject("GraficaBarrasToolStripButton.Image"), System.Drawing.Image)
+        Me.GraficaBarrasToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.GraficaBarrasToolStripButton.Name = "GraficaBarrasToolStripButton"
+        Me.GraficaBarrasToolStripButton.Size = New System.Drawing.Size(48, 41)
+        Me.GraficaBarrasToolStripButton.Text = "&Gráfica"
+        Me.GraficaBarrasToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.GraficaBarrasToolStripButton.ToolTipText = "Gráfica de barras"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 44)
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Image = CType(resources.GetObject("PicLogo.Image"), System.Drawing.Image)
+        Me.PicLogo.Location = New System.Drawing.Point(16, 634)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(52, 22)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PicLogo.TabIndex = 243
+        Me.PicLogo.TabStop = False
+        '
+        'Plu
+        '
+        Me.Plu.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Plu.Format = ""
+        Me.Plu.FormatInfo = Nothing
+        Me.Plu.HeaderText = "Plu"
+        Me.Plu.MappingName = "aPlu"
+        Me.Plu.NullText = ""
+        Me.Plu.ReadOnly = True
+        Me.Plu.Width = 45
+        '
+        'Nombre
+        '
+        Me.Nombre.Format = ""
+        Me.Nombre.FormatInfo = Nothing
+        Me.Nombre.HeaderText = "Descripción ."
+        Me.Nombre.MappingName = "aNol"
+        Me.Nombre.NullText = ""
+        Me.Nombre.ReadOnly = True
+        Me.Nombre.Width = 190
+        '
+        'NombreC
+        '
+        Me.NombreC.Format = ""
+        Me.NombreC.FormatInfo = Nothing
+        Me.NombreC.HeaderText = "Nombre corto"
+        Me.NombreC.MappingName = "aNoc"
+        Me.NombreC.NullText = ""
+        Me.NombreC.ReadOnly = True
+        Me.NombreC.Width = 80
+        '
+        'Venta
+        '
+        Me.Venta.Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        Me.Venta.Format = "#,##0.00"
+        Me.Venta.FormatInfo = Nothing
+        Me.Venta.HeaderText = "Venta  Neta ."
+        Me.Venta.MappingName = "aImp"
+        Me.Venta.NullText = ""
+        Me.Venta.ReadOnly = True
+        Me.Venta.Width = 85
+        '
+        'Iva
+        '
+        Me.Iva.Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        Me.Iva.Format = "#,##0.00"
+        Me.Iva.FormatInfo = Nothing
+        Me.Iva.HeaderText = "Iva ."
+        Me.Iva.MappingName = "aIva"
+        Me.Iva.NullText = ""
+        Me.Iva.ReadOnly = True
+        Me.Iva.Width = 65
+        '
+        'Total
+        '
+        Me.Total.Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        Me.Total.Format = "#,##0.00"
+        Me.Total.FormatInfo = Nothing
+        Me.Total.HeaderText = "Vta Net c/Iva ."
+        Me.Total.MappingName = "aTot"
+        Me.Total.NullText = ""
+        Me.Total.ReadOnly = True
+        Me.Total.Width = 85
+        '
+        'Plus
+        '
+        Me.Plus.Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        Me.Plus.Format = "#,##0"
+        Me.Plus.FormatInfo = Nothing
+        Me.Plus.HeaderText = "Plus ."
+        Me.Plus.MappingName = "aCan"
+        Me.Plus.NullText = ""
+        Me.Plus.ReadOnly = True
+        Me.Plus.Width = 60
+        '
+        'PromPlu
+        '
+        Me.PromPlu.Alignment = System.Windows.Forms.HorizontalAlignment.Right
+        Me.PromPlu.Format = "#,##0.00"
+        Me.PromPlu.FormatInfo = Nothing
+        Me.PromPlu.HeaderText = "$/Plu ."
+        Me.PromPlu.MappingName = "aPrp"
+        Me.PromPlu.NullText = ""
+        Me.PromPlu.ReadOnly = True
+        Me.PromPlu.Width = 60
+        '
+        'frmAnv_FecMroPlu
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(728, 668)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox3)
+        Me.Controls.Add(Me.GroupBox4)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmAnv_FecMroPlu"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema Análisis de Ventas - Ventas por Empleado - Plu"
+        Me.GroupBox4.ResumeLayout(False)
+        Me.GroupBox4.PerformLayout()
+        Me.cmnGpo.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.grdVenta, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox3.ResumeLayout(False)
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class
