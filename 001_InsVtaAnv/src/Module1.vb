@@ -223,6 +223,29 @@ Module Module1
     Public modManualSis As String
     Public modPathMan As String
 
+    'Usados por los formularios de RalsaLor
+    Public mMet As Integer 'Atendido (0) / desatendido (1)
+    Public mWidht As Integer
+    Public mHeight As Integer
+    Public mGrd As DataGrid
+    Public mPre As Integer
+    Public mTip As Integer
+    Public mTipGra As Integer
+    Public mVta As Integer
+    Public mdecIeps As Decimal
+    Public mCnxOpe As String
+    Public modFiltros As String
+    Public mTitTip(9) As String
+    Public mPathPdf As String = modPathPdf & ""
+    Public modNumLoc As String
+    Public mRep1 As String
+    Public mRep2 As String
+    Public mRep3 As String
+    Public mRep4 As String
+    Public mRep5 As String
+    Public modstrBDPdv As String
+    Public modstrcnnBDPdv2 As String
+
     Public Sub Registra_seguridad()
         claRegSeg.NumeroUsuario = modClaveUsuarioAcceso
         claRegSeg.NombreUsuario = modNombreUsuarioAcceso

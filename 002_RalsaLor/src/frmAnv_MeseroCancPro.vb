@@ -555,7 +555,7 @@ Public Class frmAnv_MeseroCancPro
                         Next
                     Next
                     Me.PBar1.Visible = False
-                    modFecha = "Del " & dtpFechaIni.Value.Date.ToShortDateString & " al " & dtpFechaFin.Value.Date.ToShortDateString
+                    modFechas = "Del " & dtpFechaIni.Value.Date.ToShortDateString & " al " & dtpFechaFin.Value.Date.ToShortDateString
                     modRep = 96
                     modDataView = davVod
                     Dim frmRep As New frmAnv_ImpReportes

@@ -1,0 +1,8 @@
+#!/bin/bash
+# Construye la solución completa y corre las pruebas bajo Mono y Xvfb.
+set -e
+cd "$(dirname "$0")"
+dotnet build AnalisisVentas.sln
+export MONO_IOMAP=all
+RUNNER="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+xvfb-run -a mono "$RUNNER" tests/bin/Debug/net48/Tests.dll -parallel none "$@"
