@@ -2821,13 +2821,13 @@ Partial Public Class frmAnv_ImpReportes
                 Try
                     'SetDataSource
                     datTabla = modDataView.ToTable
-                    cyrReporte82.SetDataSource(datTabla)
+                    cyrReporte83.SetDataSource(datTabla)
 
                     'Definir parametros
-                    cyrReporte82.SetParameterValue("NombreEmpresa", modNombreEmpresa)
+                    cyrReporte83.SetParameterValue("NombreEmpresa", modNombreEmpresa)
 
                     'Exhibe Crystal Report
-                    CrystalReportViewer1.ReportSource = cyrReporte82
+                    CrystalReportViewer1.ReportSource = cyrReporte83
                     CrystalReportViewer1.Zoom(1)
 
                 Catch ex As Exception
@@ -3417,6 +3417,13 @@ Partial Public Class frmAnv_ImpReportes
         ' Always reached, including after a PDF branch has closed the form, since Close does not
         ' exit the Sub.
         Cursor.Current = Cursors.Default
+    End Sub
+
+    ' Las gráficas caben en una página y no traen texto: sin botones de página ni de búsqueda
+    Private Sub ConfiguraReporte()
+        CrystalReportViewer1.ShowPageNavigateButtons = False
+        CrystalReportViewer1.ShowGotoPageButton = False
+        CrystalReportViewer1.ShowTextSearchButton = False
     End Sub
 #End Region
 
