@@ -2781,7 +2781,7 @@ Partial Public Class frmAnv_ImpReportes
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
-            ' Reports 81, 82 and 84 take only the company name.
+            ' Reports 81 to 84 take only the company name.
             Case 81
                 'Conciliacion Bancaria
                 Try
