@@ -207,6 +207,8 @@ Partial Public Class frmAnv_ImpReportes
     Dim strPF As String
     Dim strReporte As String
     Dim strNombreEmpresa As String
+    'Encabezado sin la sucursal, para devolverlo al cerrar (ExhibeReporte usa strNombreEmpresa)
+    Dim strEmpresaSinLoc As String
 
     Private Sub frmCnt_ImpReportes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The wait cursor covers only the heading change and report loading. It is reset before
@@ -225,7 +227,7 @@ Partial Public Class frmAnv_ImpReportes
         ' unsaved value. Example: "Empresa" with branch "012" "Centro" becomes "Empresa  -  012
         ' Centro".
         If modNombreLoc <> "" Then
-            strNombreEmpresa = modNombreEmpresa
+            strEmpresaSinLoc = modNombreEmpresa
             modNombreEmpresa = modNombreEmpresa + "  -  " + modClaveLoc + " " + modNombreLoc
         End If
         ' This runs after the heading is extended, so anything it reads from modNombreEmpresa
@@ -255,7 +257,7 @@ Partial Public Class frmAnv_ImpReportes
         ' This must use the same condition as Load so that the saved heading is only written back
         ' when Load actually replaced it.
         If modNombreLoc <> "" Then
-            modNombreEmpresa = strNombreEmpresa
+            modNombreEmpresa = strEmpresaSinLoc
         End If
         Dim intRep As Integer = modRep
     End Sub

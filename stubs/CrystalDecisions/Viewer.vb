@@ -41,7 +41,9 @@ Namespace Windows.Forms
 
         ' 1 = ancho de página: las columnas llenan el visor
         Public Sub Zoom(ByVal zoomLevel As Integer)
-            grdDatos.AutoSizeColumnsMode = If(zoomLevel = 1, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.AllCells)
+            For Each col As DataGridViewColumn In grdDatos.Columns
+                col.AutoSizeMode = If(zoomLevel = 1, DataGridViewAutoSizeColumnMode.Fill, DataGridViewAutoSizeColumnMode.AllCells)
+            Next
         End Sub
 
         Private Sub Exhibe()
