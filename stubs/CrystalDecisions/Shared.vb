@@ -4,7 +4,7 @@ Namespace [Shared]
 
     ' Formato de ExportToDisk; el suplente escribe texto sea cual sea el formato
     Public Enum ExportFormatType
-        PortableDocFormat = 5
+        PortableDocFormat
     End Enum
 
     ' Solo se nombra en el ToolboxBitmap de las clases Cached*
