@@ -12,7 +12,7 @@ Partial Public Class frmAnv_MenuPrincipal
 
     ' Declaraciones para trabajar con BDAnalisis de Ventas.
 
-    Private Sub PicLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PicLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicLogo.Click
         If Mid(modVecRep, 14, 1) = "1" Then
             Beep()
             MessageBox.Show("Es una opción para TALBEK", _
@@ -215,7 +215,7 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub MenuItem44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorHoraLocalizaciónToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         modRep = 57
         mTipRep = 1
@@ -224,7 +224,7 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ModificarParametrosToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ModificarParametrosToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModificarParametrosToolStripMenuItem1.Click
         Cursor.Current = Cursors.WaitCursor
         ' Formulario a ejecutar
         Dim nInstance7 As New frmAnv_ManParametros()
@@ -232,7 +232,7 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ManualDelusuarioToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ManualDelusuarioToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualDelusuarioToolStripMenuItem1.Click
         Cursor.Current = Cursors.WaitCursor
         modManualSis = "Man_AnalisisDeVentas.pdf"
         modPathMan = "/NorveloDocumentacion/Norvelo/Manuales/Software/Ventas/"
@@ -254,14 +254,14 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ACercaDeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ACercaDeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AcercaDeToolStripMenuItem.Click
         Try
             frmAcercaDe.ShowDialog()
         Catch exc As Exception
         End Try
     End Sub
 
-    Private Sub ParámetrosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ParámetrosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ParámetrosToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         ' Formulario a ejecutar
         Dim nInstance10 As New frmAnv_ManParametros()
@@ -269,7 +269,7 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub picLogoM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub picLogoM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picLogoM.Click
         If Mid(modVecRep, 14, 1) = "1" Then
             Beep()
             MessageBox.Show("Es una opción para TALBEK", _
@@ -424,7 +424,7 @@ Partial Public Class frmAnv_MenuPrincipal
     ' VARIABLE GLOBALES 
     ' ********************************************************************** 
 
-    Private Sub PorDiaTotAnalíticoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PorDiaTotAnalíticoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaTotAnalíticoToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         modRep = 1
         Dim nInstance6 As New frmAnv_Detalle()
@@ -432,7 +432,7 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub PorDiaTotFomasDePagoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PorDiaTotFomasDePagoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaTotFomasDePagoToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         modRep = 3
         Dim nInstance7 As New frmAnv_Pagos()
@@ -440,7 +440,7 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub PorDiaTotCortesiasYCancelacionesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PorDiaTotCortesiasYCancelacionesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaTotCortesiasYCancelacionesToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         modRep = 4
         Dim nInstance8 As New frmAnv_CortYcanc()
@@ -448,7 +448,7 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub PorDiaTotPorTipoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PorDiaTotPorTipoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaTotPorTipoToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         modRep = 5
         Dim nInstance9 As New frmAnv_Tipo()

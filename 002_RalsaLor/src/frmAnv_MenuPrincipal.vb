@@ -136,17 +136,17 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim claLicMacAdrVista As claseMacAdrVista
     Dim ActualizaSsDat As dllActualizaSsDat.claActSsDat
     Dim ActualizaSskey As dllActualizaSsKey.claActSsKey
-    Dim claVersionAut As claseVersionAutorizada
-    Dim InstServSierra As dllInstServSierra.claInstServSierra
-    Dim claLeerSSkey As claseLeerSSkey
-    Dim frmAcceso As frmAnv_Acceso
-    Dim frmAnoOperacion As frmAnv_AnoOperacion
-    Dim frmAcercaDe As frmAnv_AcercaDe
-    Dim claValFormatoFecha As claseValidarFormatoFecha
+    Dim claVersionAut As New claseVersionAutorizada
+    Dim InstServSierra As New dllInstServSierra.claInstServSierra
+    Dim claLeerSSkey As New claseLeerSSkey
+    Dim frmAcceso As New frmAnv_Acceso
+    Dim frmAnoOperacion As New frmAnv_AnoOperacion
+    Dim frmAcercaDe As New frmAnv_AcercaDe
+    Dim claValFormatoFecha As New claseValidarFormatoFecha
     Dim claLicsServidor As claseLicsServidor
-    Dim InstalaLicencia As claseInstalaLicencia
+    Dim InstalaLicencia As New claseInstalaLicencia
     'SQL DEL MENÚ
-    Dim cnnBDANV As System.Data.SqlClient.SqlConnection
+    Dim cnnBDANV As New System.Data.SqlClient.SqlConnection
     ''' <summary>
     ''' These connections live as long as the form. An open one holds a pooled connection, so close
     ''' each one when its query ends, not when the form closes.
@@ -154,7 +154,7 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim cnnBDPdv As System.Data.SqlClient.SqlConnection
     Dim cnnBDEmp As System.Data.SqlClient.SqlConnection
     Dim cnnBDCnr As System.Data.SqlClient.SqlConnection
-    Dim cnnBDOpe As System.Data.SqlClient.SqlConnection
+    Dim cnnBDOpe As New System.Data.SqlClient.SqlConnection
     Dim cnnBDMes As System.Data.SqlClient.SqlConnection
     Dim cmdLoc As System.Data.SqlClient.SqlCommand
     Dim dasLoc As System.Data.DataSet
@@ -178,7 +178,7 @@ Partial Public Class frmAnv_MenuPrincipal
     ''' String and all start as Nothing.
     ''' </summary>
     Dim strCiudades, windir, strBDAnv, strDir As String
-    Dim dapAnv As System.Data.SqlClient.SqlDataAdapter
+    Dim dapAnv As New System.Data.SqlClient.SqlDataAdapter
     Dim dasAnv As System.Data.DataSet
     Dim darAnv As System.Data.SqlClient.SqlDataReader
     Dim cmdAnv As System.Data.SqlClient.SqlCommand
@@ -212,7 +212,7 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim strPdv As String
     Dim davPdv As System.Data.DataView
     Dim datPdv As System.Data.DataTable
-    Dim dapVersion As System.Data.SqlClient.SqlDataAdapter
+    Dim dapVersion As New System.Data.SqlClient.SqlDataAdapter
     Dim dasVersion As System.Data.DataSet
     Dim cmdVersion As System.Data.SqlClient.SqlCommand
     Dim darVersion As SqlDataReader
@@ -222,7 +222,7 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim intVer As Integer
     Dim intKont As Integer
 
-    Dim dapParametros As System.Data.SqlClient.SqlDataAdapter
+    Dim dapParametros As New System.Data.SqlClient.SqlDataAdapter
     Dim dasParametros As System.Data.DataSet
     Dim darParametros As SqlDataReader
     Dim cmdParametros As System.Data.SqlClient.SqlCommand
@@ -235,7 +235,7 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim strNombre As String
     Dim strVectorOpciones As String
 
-    Dim cnnBDSEG As System.Data.SqlClient.SqlConnection
+    Dim cnnBDSEG As New System.Data.SqlClient.SqlConnection
     Dim dapAnos As System.Data.SqlClient.SqlDataAdapter
     Dim dasAnos As System.Data.DataSet
     Dim darTemp As SqlDataReader
@@ -341,8 +341,8 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim strRegTem As RegistroTem
     Dim ExisteCarpeta As Boolean
     Dim strDirUti As String
-    Dim claValUtiKeyDoc As claseValidaUtiKeyDoc
-    Dim FuncCls As EncDecMD5
+    Dim claValUtiKeyDoc As New claseValidaUtiKeyDoc
+    Dim FuncCls As New EncDecMD5
     Dim strNomSvr As String
     Dim strPathSsDat As String
     Dim objStreamReader As System.IO.StreamReader
@@ -364,9 +364,9 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim strCnnBDAut As String
 
 
-    Dim claLic As claseLicenciamiento
-    Dim claManUsu As claseManualUsuario
-    Dim claLeerLicmacAdr As claseLeerLicMacAdr
+    Dim claLic As New claseLicenciamiento
+    Dim claManUsu As New claseManualUsuario
+    Dim claLeerLicmacAdr As New claseLeerLicMacAdr
     Dim dapLic As System.Data.SqlClient.SqlDataAdapter
     Dim cmdLic As System.Data.SqlClient.SqlCommand
     Dim darLic As SqlDataReader
