@@ -35,9 +35,6 @@ Partial Public Class frmAnv_MenuPrincipal
         Else
             strPF = Environment.GetEnvironmentVariable("programfiles")
         End If
-        'Carpetas de instalación (las mismas que claseValidaUtiKeyDoc y el arranque de InsVtaAnv)
-        strDirSie = "\Sistemas SIERRA"
-        strDirUti = "\Utilerias Sierra\Utilerias de Base de Datos SQL\"
 
         'Valida Key, se debe ejecutar antes de InstalaLicencia
         claValUtiKeyDoc.ValidarUtiKeyDoc()
@@ -231,11 +228,6 @@ Partial Public Class frmAnv_MenuPrincipal
         strPrm = "0001"
         Leer_Parametros()
 
-        'Carpetas de transferencias, exportaciones y del POS
-        strPathTrf = Mid(CurDir(), 1, 2) & "\TrfAnv"
-        strPluToCsv = "PLUtoCSV.csv"
-        strCarpReport = "\SierraDocs\Pdf"
-        strPathPos = "\Pos"
         Validar_CarpetaTrf()
         Validar_CarpetaPos()
 

@@ -311,7 +311,7 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim proLoc As Process
     Dim strUrl As String
     Dim strPathFs As String
-    Dim strDirSie As String
+    Dim strDirSie As String = "\Sistemas SIERRA"
     Dim strPF As String
     Dim strPathWget As String
     Dim str1 As String
@@ -331,8 +331,8 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim strNom As String
     Dim strNomL As String
     Dim strPathDocs As String
-    Dim strCarpReport As String
-    Dim strPathPos As String
+    Dim strCarpReport As String = "\SierraDocs\Pdf"
+    Dim strPathPos As String = "\Pos"
     Dim strVerSO As String
     ''' <summary>
     ''' Despite the str prefix, this field is a RegistroTem, not a String. The same holds for
@@ -340,7 +340,7 @@ Partial Public Class frmAnv_MenuPrincipal
     ''' </summary>
     Dim strRegTem As RegistroTem
     Dim ExisteCarpeta As Boolean
-    Dim strDirUti As String
+    Dim strDirUti As String = "\Utilerias Sierra\Utilerias de Base de Datos SQL\"
     Dim claValUtiKeyDoc As New claseValidaUtiKeyDoc
     Dim FuncCls As New EncDecMD5
     Dim strNomSvr As String
@@ -406,8 +406,8 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim intR As Integer
     Dim intSsl As Integer
     Dim intRep As Integer
-    Dim strPathTrf As String
-    Dim strPluToCsv As String
+    Dim strPathTrf As String = Mid(CurDir(), 1, 2) & "\TrfAnv"
+    Dim strPluToCsv As String = "PLUtoCSV.csv"
     Dim strBKmmddaaaa As String
 
     ''' <summary>
