@@ -145,14 +145,6 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ResumenPorPluToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorPluToolStripMenuItem.Click
-        Cursor.Current = Cursors.WaitCursor
-        modRep = 40
-        Dim nInstance As New frmAnv_FecPlu()
-        nInstance.ShowDialog()
-        Cursor.Current = Cursors.Default
-    End Sub
-
     Private Sub AnualVentasNetasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnualVentasNetasToolStripMenuItem.Click
         Exhibe_Anual2("01", "Ventas Netas")
     End Sub
@@ -320,13 +312,6 @@ Partial Public Class frmAnv_MenuPrincipal
     Private Sub CrearreportePersonalizadoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CrearreportePersonalizadoToolStripMenuItem.Click
         Cursor.Current = Cursors.WaitCursor
         Dim nInstance As New frmAnv_ManCrearRepPer()
-        nInstance.ShowDialog()
-        Cursor.Current = Cursors.Default
-    End Sub
-
-    Private Sub AcumularDíasAnterioresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AcumularDíasAnterioresToolStripMenuItem.Click
-        Cursor.Current = Cursors.WaitCursor
-        Dim nInstance As New frmAnv_ManAcuDiaAnt()
         nInstance.ShowDialog()
         Cursor.Current = Cursors.Default
     End Sub
