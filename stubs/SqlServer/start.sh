@@ -1,0 +1,49 @@
+#!/bin/bash
+# Sustituto de SQL Server: arranca un PostgreSQL propio y el servidor TDS de esta carpeta (SqlServer.vbproj),
+# que atiende en 127.0.0.1 al System.Data.SqlClient de los programas.
+# Uso: start.sh                        arranca (si ya corre, no hace nada)
+#      start.sh --create BD archivo    además crea la base BD (la borra si existe) con las sentencias T-SQL
+#                                      del archivo, en lotes separados por líneas GO
+# Variables: SQLSERVER_PORT (1433), SQLSERVER_PASSWORD (Pruebas2024).
+set -e
+cd "$(dirname "$0")"
+PUERTO=${SQLSERVER_PORT:-1433}
+CLAVE=${SQLSERVER_PASSWORD:-Pruebas2024}
+RUN=$PWD/.run
+PGD=$RUN/pg
+BIN=$(ls -d /usr/lib/postgresql/*/bin 2>/dev/null | sort -V | tail -1)
+if [ -z "$BIN" ]; then
+    SUDO=; [ "$(id -u)" = 0 ] || SUDO=sudo
+    $SUDO apt-get update
+    DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y --no-install-recommends postgresql-15 ||
+        DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y --no-install-recommends postgresql
+    BIN=$(ls -d /usr/lib/postgresql/*/bin | sort -V | tail -1)
+fi
+COMO=()
+[ "$(id -u)" = 0 ] && COMO=(runuser -u postgres --)
+mkdir -p "$RUN"
+if [ ! -f "$PGD/PG_VERSION" ]; then
+    mkdir -p "$PGD"
+    [ "$(id -u)" = 0 ] && chown postgres "$PGD"
+    "${COMO[@]}" "$BIN/initdb" -D "$PGD" -U postgres -A trust -E UTF8 --locale=C.UTF-8 >/dev/null
+fi
+if ! "${COMO[@]}" "$BIN/pg_ctl" -D "$PGD" status >/dev/null 2>&1; then
+    "${COMO[@]}" "$BIN/pg_ctl" -D "$PGD" -l "$PGD/log" -w start -o "-c listen_addresses='' \
+        -c unix_socket_directories='$PGD' -c fsync=off -c synchronous_commit=off -c full_page_writes=off \
+        -c max_connections=200" >/dev/null
+fi
+DLL=bin/Debug/net10.0/SqlServer.dll
+ARGS=(--port "$PUERTO" --password "$CLAVE" --pg "$PGD")
+if ! { [ -f "$RUN/pid" ] && kill -0 "$(cat "$RUN/pid")" 2>/dev/null; }; then
+    dotnet build -nologo -v q SqlServer.vbproj >/dev/null
+    nohup dotnet "$DLL" "${ARGS[@]}" >"$RUN/sqlserver.log" 2>&1 &
+    echo $! >"$RUN/pid"
+    for i in $(seq 1 60); do
+        (exec 3<>/dev/tcp/127.0.0.1/"$PUERTO") 2>/dev/null && break
+        kill -0 "$(cat "$RUN/pid")" 2>/dev/null || { cat "$RUN/sqlserver.log"; exit 1; }
+        sleep 0.5
+    done
+fi
+if [ "$1" = --create ]; then
+    dotnet "$DLL" "${ARGS[@]}" --create "$2" "$(realpath "$3")"
+fi
