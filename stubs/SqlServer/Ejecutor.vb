@@ -1,7 +1,6 @@
 ' Sustituto de SQL Server: ejecuta en PostgreSQL (por Npgsql) las sentencias T-SQL de una sesión.
 ' Una base de PostgreSQL por catálogo (nombre en minúsculas). Cada base guarda en el esquema tds los nombres
 ' tal como los escribió el DDL, los procedimientos (texto T-SQL) y las vistas por volver a crear.
-Imports System.Text.RegularExpressions
 
 ''' <summary>Error que llega al cliente como ficha ERROR (número y mensaje de SQL Server).</summary>
 Public Class ErrorSql
@@ -27,6 +26,7 @@ Public Class Ejecutor
     Public Shared strHostPg As String = "/tmp"
     Public cnn As NpgsqlConnection
     Public strBase As String
+    Private cmdActual As NpgsqlCommand
 
     Private Const strInicio As String =
         "CREATE SCHEMA tds;" &
@@ -59,6 +59,11 @@ Public Class Ejecutor
             Return Nothing
         End Try
     End Function
+
+    Public Sub Cancelar()
+        Dim cmd = cmdActual
+        If cmd IsNot Nothing Then cmd.Cancel()
+    End Sub
 
     Public Sub Cerrar()
         cnn.Dispose()
@@ -124,6 +129,7 @@ Public Class Ejecutor
         Dim r As New Resultado
         Using cmd As New NpgsqlCommand(strSql, cnn)
             cmd.AllResultTypesAreUnknown = True
+            cmdActual = cmd
             Using rd = cmd.ExecuteReader()
                 If rd.FieldCount = 0 Then r.lngCuenta = rd.RecordsAffected : Return r
                 r.lstNombres = New List(Of String) : r.lstTipos = New List(Of String)
@@ -147,6 +153,7 @@ Public Class Ejecutor
     Private Function Ejecutar(strSql As String) As Integer
         If Principal.bolBitacora Then Console.WriteLine(strBase & "> " & strSql)
         Using cmd As New NpgsqlCommand(strSql, cnn)
+            cmdActual = cmd
             Return cmd.ExecuteNonQuery()
         End Using
     End Function
@@ -391,6 +398,7 @@ Public Class Ejecutor
         New String() {"23505", "2627", """([^""]+)""", "Violation of PRIMARY KEY constraint '{0}'. Cannot insert duplicate key."},
         New String() {"23502", "515", "column ""([^""]+)""", "Cannot insert the value NULL into column '{0}'; column does not allow nulls. INSERT fails."},
         New String() {"42601", "102", "at or near ""([^""]*)""", "Incorrect syntax near '{0}'."},
+        New String() {"57014", "3617", "", "Operation cancelled by user."},
         New String() {"42883", "195", "function (\w+)", "'{0}' is not a recognized built-in function name."}}
 
     Private Shared Function ErrorDe(ex As PostgresException, s As List(Of Tok)) As ErrorSql

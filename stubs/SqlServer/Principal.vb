@@ -2,9 +2,6 @@
 ' Uso: SqlServer --pg <carpeta del socket de PostgreSQL> [--port 1433] [--password clave] [--log]
 '      SqlServer --pg <carpeta> --create <BD> <archivo.sql>   crea la base BD (la borra si existe) y corre el
 '                                                              archivo, lotes T-SQL separados por líneas GO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 
 Public Module Principal
     Public strClave As String = ""

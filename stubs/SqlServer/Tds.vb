@@ -1,9 +1,6 @@
 ' Sustituto de SQL Server: el protocolo TDS 7.4 que habla System.Data.SqlClient (el de Mono es el de corefx).
 ' PRELOGIN sin cifrado (ENCRYPT_NOT_SUP), LOGIN7 con usuario sa, lotes SQL, RPC sp_executesql y ATTENTION.
 ' Responde LOGINACK, ENVCHANGE, COLMETADATA, ROW, DONE/DONEINPROC/DONEPROC, RETURNSTATUS y ERROR.
-Imports System.Globalization
-Imports System.Net.Sockets
-Imports System.Numerics
 
 Public Class SesionTds
     Private ReadOnly cli As TcpClient
@@ -153,7 +150,9 @@ Public Class SesionTds
         End If
         ejec = Ejecutor.Abrir(strBase)
         If ejec Is Nothing Then
-            FallaLogin(New ErrorSql(4060, "Cannot open database """ & strBase & """ requested by the login. The login failed.", 11), strUsuario)
+            ' SQL Server manda antes el error 4060, que este cliente toma por pasajero y reintenta a los 10 s;
+            ' con el mismo texto bajo el 18456 el fallo es inmediato.
+            FallaLogin(New ErrorSql(18456, "Cannot open database """ & strBase & """ requested by the login. The login failed.", 14), strUsuario)
             Return False
         End If
         Dim intPedido = BitConverter.ToInt32(d, 8)
@@ -182,13 +181,16 @@ Public Class SesionTds
     Private Sub Lote(strSql As String, prm As Dictionary(Of String, String), bolRpc As Boolean)
         Dim res As New List(Of Resultado)
         Dim err As ErrorSql = Nothing
-        Try
-            ejec.EjecutarLote(strSql, prm, res)
-        Catch ex As ErrorSql
-            err = ex
-        Catch ex As Exception
-            err = New ErrorSql(50000, ex.Message)
-        End Try
+        ' Si mientras corre llega ATTENTION o el cliente cierra, se cancela la sentencia en PostgreSQL.
+        Using vigia As New Threading.Timer(Sub(o) If cli.Client.Poll(0, SelectMode.SelectRead) Then ejec.Cancelar(), Nothing, 200, 200)
+            Try
+                ejec.EjecutarLote(strSql, prm, res)
+            Catch ex As ErrorSql
+                err = ex
+            Catch ex As Exception
+                err = New ErrorSql(50000, ex.Message)
+            End Try
+        End Using
         If err IsNot Nothing Then
             Console.WriteLine(ejec.strBase & " error " & err.intNumero & ": " & err.Message & vbLf & "   " & strSql)
         End If

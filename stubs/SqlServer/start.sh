@@ -34,8 +34,10 @@ if ! "${COMO[@]}" "$BIN/pg_ctl" -D "$PGD" status >/dev/null 2>&1; then
 fi
 DLL=bin/Debug/net10.0/SqlServer.dll
 ARGS=(--port "$PUERTO" --password "$CLAVE" --pg "$PGD")
+dotnet build -nologo -v q -clp:NoSummary SqlServer.vbproj
+# Si corre una compilación anterior, se detiene
+if [ -f "$RUN/pid" ] && [ "$DLL" -nt "$RUN/pid" ]; then kill "$(cat "$RUN/pid")" 2>/dev/null || true; sleep 0.5; fi
 if ! { [ -f "$RUN/pid" ] && kill -0 "$(cat "$RUN/pid")" 2>/dev/null; }; then
-    dotnet build -nologo -v q SqlServer.vbproj >/dev/null
     nohup dotnet "$DLL" "${ARGS[@]}" >"$RUN/sqlserver.log" 2>&1 &
     echo $! >"$RUN/pid"
     for i in $(seq 1 60); do
