@@ -4,8 +4,9 @@
 # Uso: start.sh                        arranca (si ya corre, no hace nada)
 #      start.sh --create BD archivo    además crea la base BD (la borra si existe) con las sentencias T-SQL
 #                                      del archivo, en lotes separados por líneas GO
-# Variables: SQLSERVER_PORT (1433), SQLSERVER_PASSWORD (Pruebas2024).
+# Variables: SQLSERVER_PORT (1433), SQLSERVER_PASSWORD (Pruebas2024), SQLSERVER_LOG=1 (anota cada sentencia).
 set -e
+[ "$1" = --create ] && ARCHIVO=$(realpath "$3")
 cd "$(dirname "$0")"
 PUERTO=${SQLSERVER_PORT:-1433}
 CLAVE=${SQLSERVER_PASSWORD:-Pruebas2024}
@@ -34,12 +35,18 @@ if ! "${COMO[@]}" "$BIN/pg_ctl" -D "$PGD" status >/dev/null 2>&1; then
 fi
 DLL=bin/Debug/net10.0/SqlServer.dll
 ARGS=(--port "$PUERTO" --password "$CLAVE" --pg "$PGD")
-dotnet build -nologo -v q -clp:NoSummary SqlServer.vbproj
-# Si corre una compilación anterior, se detiene
-if [ -f "$RUN/pid" ] && [ "$DLL" -nt "$RUN/pid" ]; then kill "$(cat "$RUN/pid")" 2>/dev/null || true; sleep 0.5; fi
+[ -n "$SQLSERVER_LOG" ] && ARGS+=(--log)
+dotnet build -nologo -v q SqlServer.vbproj >"$RUN/build.log" || { cat "$RUN/build.log"; exit 1; }
+# Si corre una compilación anterior o en otro puerto, se detiene
+if [ -f "$RUN/pid" ] && { [ "$DLL" -nt "$RUN/pid" ] || [ "$(cat "$RUN/port" 2>/dev/null)" != "$PUERTO" ]; }; then
+    kill "$(cat "$RUN/pid")" 2>/dev/null || true; rm -f "$RUN/pid"; sleep 0.5
+fi
 if ! { [ -f "$RUN/pid" ] && kill -0 "$(cat "$RUN/pid")" 2>/dev/null; }; then
+    if (exec 3<>/dev/tcp/127.0.0.1/"$PUERTO") 2>/dev/null; then
+        echo "start.sh: el puerto $PUERTO ya está ocupado; elija otro con SQLSERVER_PORT" >&2; exit 1
+    fi
     nohup dotnet "$DLL" "${ARGS[@]}" >"$RUN/sqlserver.log" 2>&1 &
-    echo $! >"$RUN/pid"
+    echo $! >"$RUN/pid"; echo "$PUERTO" >"$RUN/port"
     for i in $(seq 1 60); do
         (exec 3<>/dev/tcp/127.0.0.1/"$PUERTO") 2>/dev/null && break
         kill -0 "$(cat "$RUN/pid")" 2>/dev/null || { cat "$RUN/sqlserver.log"; exit 1; }
@@ -47,5 +54,5 @@ if ! { [ -f "$RUN/pid" ] && kill -0 "$(cat "$RUN/pid")" 2>/dev/null; }; then
     done
 fi
 if [ "$1" = --create ]; then
-    dotnet "$DLL" "${ARGS[@]}" --create "$2" "$(realpath "$3")"
+    dotnet "$DLL" "${ARGS[@]}" --create "$2" "$ARCHIVO"
 fi
