@@ -41,8 +41,8 @@ Public Class Ejecutor
         "CREATE FUNCTION getdate() RETURNS timestamp(3) LANGUAGE sql AS 'SELECT localtimestamp(3)';"
 
     Public Shared Function Conexion(strBd As String) As NpgsqlConnection
-        Dim c As New NpgsqlConnection("Host=" & strHostPg & ";Username=postgres;Pooling=false;Timeout=60;Command Timeout=0;" &
-                                      "Server Compatibility Mode=NoTypeLoading;Database=" & strBd)
+        Dim c As New NpgsqlConnection(New NpgsqlConnectionStringBuilder With {.Host = strHostPg, .Username = "postgres", .Database = strBd,
+                                      .Pooling = False, .Timeout = 60, .CommandTimeout = 0, .ServerCompatibilityMode = ServerCompatibilityMode.NoTypeLoading}.ConnectionString)
         c.Open()
         Return c
     End Function
@@ -61,8 +61,10 @@ Public Class Ejecutor
     End Function
 
     Public Sub Cancelar()
-        Dim cmd = cmdActual
-        If cmd IsNot Nothing Then cmd.Cancel()
+        Try
+            cmdActual?.Cancel()
+        Catch ex As Exception  ' la sentencia ya terminó
+        End Try
     End Sub
 
     Public Sub Cerrar()

@@ -28,7 +28,12 @@ Public Class SesionTds
                     Case &H10
                         If Not Login(d) Then Enviar() : Exit Do
                     Case &H1 : Lote(Encoding.Unicode.GetString(d, Cabeceras(d), d.Length - Cabeceras(d)), Nothing, False)
-                    Case &H3 : Rpc(d)
+                    Case &H3
+                        Try
+                            Rpc(d)
+                        Catch ex As ErrorSql
+                            Errores(ex) : Done(&HFE, 2, 0)
+                        End Try
                     Case &H6 : Done(&HFD, &H20, 0)
                     Case Else : Done(&HFD, 0, 0)
                 End Select
@@ -182,14 +187,16 @@ Public Class SesionTds
         Dim res As New List(Of Resultado)
         Dim err As ErrorSql = Nothing
         ' Si mientras corre llega ATTENTION o el cliente cierra, se cancela la sentencia en PostgreSQL.
-        Using vigia As New Threading.Timer(Sub(o) If cli.Client.Poll(0, SelectMode.SelectRead) Then ejec.Cancelar(), Nothing, 200, 200)
-            Try
-                ejec.EjecutarLote(strSql, prm, res)
-            Catch ex As ErrorSql
-                err = ex
-            Catch ex As Exception
-                err = New ErrorSql(50000, ex.Message)
-            End Try
+        Dim vigia As New Timer(Sub(o) If cli.Client.Poll(0, SelectMode.SelectRead) Then ejec.Cancelar(), Nothing, 200, 200)
+        Try
+            ejec.EjecutarLote(strSql, prm, res)
+        Catch ex As ErrorSql
+            err = ex
+        Catch ex As Exception
+            err = New ErrorSql(50000, ex.Message)
+        End Try
+        Using h As New ManualResetEvent(False)
+            vigia.Dispose(h) : h.WaitOne()
         End Using
         If err IsNot Nothing Then
             Console.WriteLine(ejec.strBase & " error " & err.intNumero & ": " & err.Message & vbLf & "   " & strSql)

@@ -23,6 +23,9 @@ fi
 COMO=()
 [ "$(id -u)" = 0 ] && COMO=(runuser -u postgres --)
 mkdir -p "$RUN"
+# Si el usuario postgres no llega a esta carpeta, o la ruta del socket sería muy larga, el clúster va a /tmp
+if [ ${#PGD} -gt 80 ] || ! "${COMO[@]}" test -x "$RUN"; then PGD=/tmp/sqlserver-pg-$(echo "$PWD" | md5sum | cut -c1-8); fi
+echo "$PGD" >"$RUN/pgdir"
 if [ ! -f "$PGD/PG_VERSION" ]; then
     mkdir -p "$PGD"
     [ "$(id -u)" = 0 ] && chown postgres "$PGD"
