@@ -41,14 +41,15 @@ Public Module Principal
             ejec.EjecutarLote("CREATE DATABASE " & strBase, Nothing, res)
             ejec.Cerrar()
             ejec = Ejecutor.Abrir(strBase)
-            Dim lotes = RegularExpressions.Regex.Split(File.ReadAllText(strArchivo), "^\s*GO\s*$",
-                            RegularExpressions.RegexOptions.Multiline Or RegularExpressions.RegexOptions.IgnoreCase)
-            For Each l In lotes
-                If l.Trim() <> "" Then ejec.EjecutarLote(l, Nothing, res)
+            Dim lotes = Regex.Split(File.ReadAllText(strArchivo), "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
+            For Each l In lotes.Where(Function(x) x.Trim() <> "")
+                Try
+                    ejec.EjecutarLote(l, Nothing, res)
+                Catch ex As ErrorSql
+                    Console.Error.WriteLine(strArchivo & ": error " & ex.intNumero & ": " & ex.Message & vbLf & l.Trim())
+                    Return 1
+                End Try
             Next
-        Catch ex As ErrorSql
-            Console.Error.WriteLine(strArchivo & ": error " & ex.intNumero & ": " & ex.Message)
-            Return 1
         Finally
             ejec.Cerrar()
         End Try

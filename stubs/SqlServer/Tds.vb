@@ -322,7 +322,7 @@ Public Class SesionTds
     End Class
 
     Private Shared Function ColDe(strTipo As String, r As Resultado, i As Integer) As Col
-        Dim m = RegularExpressions.Regex.Match(strTipo, "^([a-z ]+?)(?:\((\d+)(?:, ?(\d+))?\))?( with(out)? time zone)?$")
+        Dim m = Regex.Match(strTipo, "^([a-z ]+?)(?:\((\d+)(?:, ?(\d+))?\))?( with(out)? time zone)?$")
         Dim strBase = If(m.Success, m.Groups(1).Value, strTipo)
         Dim n = If(m.Success AndAlso m.Groups(2).Success, CInt(m.Groups(2).Value), -1)
         Dim c As New Col With {.chrTipo = "M"c, .intLargo = n}
