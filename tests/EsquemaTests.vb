@@ -15,9 +15,7 @@ Public Class EsquemaTests
             p.WaitForExit()
             Assert.True(p.ExitCode = 0, strArchivo & ": " & strSalida)
         End Using
-        Return "Data Source=127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSERVER_PORT"), "1433") &
-               ";User ID=sa;Password=" & If(Environment.GetEnvironmentVariable("SQLSERVER_PASSWORD"), "Pruebas2024") &
-               ";Initial Catalog=" & strBD & ";POOLING=FALSE"
+        Return Conexion(strBD)
     End Function
 
     <Theory>
