@@ -12,14 +12,15 @@ Public Class MenuTests
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler tmr.Tick,
             Sub()
-                Dim formas = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frmMenu).ToList()
+                Dim formas = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frmMenu AndAlso Not f.IsDisposed).ToList()
                 For Each frm In formas.Where(Function(f) vistas.Add(f))
                     If frm.GetType().Assembly Is GetType(frmAnv_MenuPrincipal).Assembly Then
                         Dim lbl = frm.Controls.Find("lblTitRep", True)
                         abiertas.Add(frm.GetType().Name & " modRep=" & modRep & " mTipRep=" & mTipRep &
                                      " modRepP=" & modRepP & If(lbl.Length = 0, "", " lblTitRep=" & lbl(0).Text))
                     Else
-                        abiertas.Add("mensaje " & frm.Text)
+                        Dim texto = frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                        abiertas.Add("mensaje " & frm.Text & ": " & If(texto Is Nothing, "", texto.GetValue(frm)))
                     End If
                 Next
                 If formas.Count > 0 Then formas.Last.Close()
@@ -28,6 +29,10 @@ Public Class MenuTests
         Return tmr
     End Function
 
+
+    Private Shared Sub Ejecutar(ByVal frm As frmAnv_MenuPrincipal, ByVal strSub As String)
+        GetType(frmAnv_MenuPrincipal).GetMethod(strSub, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
+    End Sub
 
     ''' <summary>
     ''' En este equipo no hay utilerías, ss.dat ni llaves: el arranque avisa y se cierra antes de
@@ -47,9 +52,131 @@ Public Class MenuTests
         End Using
         Assert.True(frm.IsDisposed)
         'la primera validación: otra copia en ejecución o, si no la hay, las utilerías
-        Assert.Equal({"mensaje " & If(intCopias > 1, "Análisis de Ventas", "Acceso no autorizado...")}, abiertas)
+        Assert.StartsWith("mensaje " & If(intCopias > 1, "Análisis de Ventas", "Acceso no autorizado...") & ":", Assert.Single(abiertas))
         Assert.Equal("", modstrCnnBDSEG)
         Assert.False(modAccesoAutorizado)
+    End Sub
+
+    ''' <summary>
+    ''' Con la conexión que el arranque arma para el año, Verifica_Version aplica los 31 cambios a
+    ''' una BDAnv recién creada con el esquema base, sin errores, y Validar_Version la acepta.
+    ''' </summary>
+    <Fact>
+    Public Sub Version_LlevaLaBaseALos31Cambios()
+        mMet = 0
+        modstrcnnBDANV = EsquemaTests.Crear_BD("BDAnv_000999_2016", "BDAnv.sql")
+        Dim abiertas As New List(Of String)
+        Dim frm As New frmAnv_MenuPrincipal
+        Using tmr = Cerrar_Ventanas(frm, abiertas)
+            Ejecutar(frm, "Verifica_Version")
+        End Using
+        Assert.Empty(abiertas)
+        Assert.False(CBool(GetType(frmAnv_MenuPrincipal).GetField("bolError", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)))
+        Using cnn As New SqlClient.SqlConnection(modstrcnnBDANV)
+            cnn.Open()
+            Dim strVector = New SqlClient.SqlCommand("SELECT * FROM AnvVersion", cnn).ExecuteScalar().ToString.Trim
+            Assert.Equal(StrDup(31, "1") & StrDup(69, "0"), strVector)
+        End Using
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Cada opción del menú abre su forma con lo que ésta lee (modRep; modRepP y el título en las
+    ''' anuales; mTipRep en las de hora). Las opciones sin forma todavía no abren nada.
+    ''' </summary>
+    <Fact>
+    Public Sub Opciones_AbrenSuForma()
+        Dim esperado As String = "
+PorDiaTotAnalítico frmAnv_Detalle modRep=1
+PorDiaTotFomasDePago frmAnv_Pagos modRep=3
+PorDiaTotCortesiasYCancelaciones frmAnv_CortYcanc modRep=4
+PorDiaTotPorTipo frmAnv_Tipo modRep=5
+PorDiaLocAnalítico frmAnv_DetalleLoc modRep=6
+PorDiaLocFormasDePago frmAnv_PagosLoc modRep=8
+PorDiaLocCortesiasYCancelaciones frmAnv_CortYcanLoc modRep=9
+PorDiaLocPorTipoDePlu frmAnv_TipoLoc modRep=10
+PorDiaPluPorSupercategoria frmAnv_PlusSup modRep=11
+PorDiaPluPorCategoria frmAnv_PlusCat modRep=12
+PorDiaPluPorSubcategoria frmAnv_PlusSub modRep=13
+PorDiaPluPoePlu frmAnv_Plus modRep=14
+PorDiaPluPluEmpleado frmAnv_FecPluMro modRep=16
+PorDiaEmpAnalítico frmAnv_Mesero modRep=18
+PorDiaEmpCancelacionesYPropinas frmAnv_MeseroCancPro modRep=19
+PorDiaEmpPorSupercategoria frmAnv_MroSup modRep=20
+PorDiaEmpPorCategoria frmAnv_MroCat modRep=21
+PorDiaEmpPorSubcategoria frmAnv_MroSub modRep=22
+PorDiaEmpPorPlu frmAnv_MroPlu modRep=23
+PorDiaEmpEmpleadoPlu frmAnv_FecMroPlu modRep=24
+PorDiaHorAnalitico frmAnv_VentasHora modRep=26 mTipRep=0
+PorDiaHorAnaliticolLocalización frmAnv_VentasHoraLoc modRep=26 mTipRep=1
+ResumenPorSupercategoria frmAnv_FecSup modRep=31
+ResumenPorSubcategoria frmAnv_FecSub modRep=37
+ResumenPorPlu frmAnv_FecPlu modRep=40
+ResumenPorHoraLocalización frmAnv_FecHorLoc modRep=57 mTipRep=1
+AnualVentasNetas frmAnv_Anual2 modRepP=01 lblTitRep=Ventas Netas
+AnualVentasIva frmAnv_Anual2 modRepP=02 lblTitRep=Iva
+AnualVentasNetasconIva frmAnv_Anual2 modRepP=03 lblTitRep=Ventas Netas con Iva
+AnualVentasPropinasPorImporte frmAnv_Anual2 modRepP=14 lblTitRep=Propinas por Importe
+AnualVentasPropinasPorPorcentaje frmAnv_Anual3 modRepP=19 lblTitRep=Propinas por Porcentaje
+AnualPromedioPorCuenta frmAnv_Anual3 modRepP=15 lblTitRep=Promedio por Cuenta
+AnualPromedioPorNota frmAnv_Anual3 modRepP=16 lblTitRep=Promedio por Nota
+AnualPromedioPorCliente frmAnv_Anual3 modRepP=17 lblTitRep=Promedio por Cliente
+AnualVentasCuentas frmAnv_Anual2 modRepP=11 lblTitRep=Cuentas
+AnualVentasNotas frmAnv_Anual2 modRepP=12 lblTitRep=Notas
+AnualVentasClientes frmAnv_Anual2 modRepP=13 lblTitRep=Clientes
+AnualCancPorImporte frmAnv_Anual2 modRepP=06 lblTitRep=Cancelaciones por Importe
+AnualCancPoePlu frmAnv_Anual2 modRepP=07 lblTitRep=Cancelaciones por Plu
+AnualCancPorNúmero frmAnv_Anual2 modRepP=08 lblTitRep=Cancelaciones por Número
+AnualCancPorPromedio frmAnv_Anual3 modRepP=20 lblTitRep=Cancelaciones por Promedio
+AnualCancPorPorcentaje frmAnv_Anual3 modRepP=21 lblTitRep=Cancelaciones por Porcentaje
+AnualCortPorImporte frmAnv_Anual2 modRepP=09 lblTitRep=Cortesias y Descuentos por Importe
+ANualCortPorNúmero frmAnv_Anual2 modRepP=10 lblTitRep=Cortesias y Descuentos por Número
+AnualCortPorPorcentaje frmAnv_Anual3 modRepP=18 lblTitRep=Cortesias y Descuentos por Porcentaje
+AnualPlusPlusVendidos frmAnv_Anual2 modRepP=04 lblTitRep=Plus Vendidos
+AnualPlusPlusDiferentes frmAnv_Anual3 modRepP=05 lblTitRep=Plus Diferentes
+AnualPlusPlusRotaciónMenú frmAnv_Anual3 modRepP=22 lblTitRep=Plus Rotación Menú
+ConcVentasAnalAnalítico frmAnv_AnualConc2 modRep=70
+ConcVebtasAnalPorHora frmAnv_AnualConcHor modRep=73
+ConcVentasAnalPorPlu frmAnv_AnualConcPlu modRep=76
+ConcRepDiario frmAnv_ConsultarVtasPer modRep=95
+ConcRepAnual frmAnv_ConsultarVtasPer3 modRep=95
+ConcRepComparativoAnua frmAnv_ConsultarRepPerCompAnual modRep=89
+Parámetros frmAnv_ManParametros
+ReporteAnualanalíticoConcentrado frmAnv_PerTit
+ReporteAnualPorhoraPersonalizado frmAnv_PerHor
+AltaDeSalones frmAnv_ManAltaSalones
+Grupos frmAnv_ManAltaGrupos
+CrearreportePersonalizado frmAnv_ManCrearRepPer
+AcumularDíasAnteriores frmAnv_ManAcuDiaAnt
+BorrarDíasAnteriores frmAnv_ManBorDiaAnt
+ALtaDePromotores frmAnv_AltaRps
+Alta frmAnv_AltaMotCan
+Reporte frmAnv_ConsultaMotCan
+AltaDeServidorSmtpEmisorYM frmAnv_ManEmail
+AcercaDe frmAnv_AcercaDe
+ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
+        Dim frm As New frmAnv_MenuPrincipal
+        Dim errores As New List(Of String)
+        For Each strRenglon In esperado.Trim.Split(ChrW(10))
+            Dim partes = (strRenglon & " ").Split({" "c}, 3)
+            Dim strCampo = If(partes(0).Contains("ToolStripMenuItem"), partes(0), partes(0) & "ToolStripMenuItem")
+            Dim item = CType(GetType(frmAnv_MenuPrincipal).GetProperty(strCampo, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), ToolStripMenuItem)
+            modRep = -1 : mTipRep = -1 : modRepP = ""
+            Dim abiertas As New List(Of String)
+            Using tmr = Cerrar_Ventanas(frm, abiertas)
+                item.PerformClick()
+            End Using
+            'la primera forma que abrió, sus valores y, al final, su título
+            Dim strForma = abiertas.FirstOrDefault(Function(a) Not a.StartsWith("mensaje")) & " "
+            Dim valores = partes(2).Split({"lblTitRep="}, StringSplitOptions.None)
+            If Not strForma.StartsWith(partes(1) & " ") OrElse
+               valores(0).Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Any(Function(v) Not strForma.Contains(" " & v & " ")) OrElse
+               (valores.Length > 1 AndAlso Not strForma.EndsWith("lblTitRep=" & valores(1))) Then
+                errores.Add(strRenglon & "  <>  " & String.Join(" | ", abiertas))
+            End If
+        Next
+        Assert.Empty(errores)
+        frm.Dispose()
     End Sub
 
 End Class

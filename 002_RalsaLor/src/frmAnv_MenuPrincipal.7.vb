@@ -921,7 +921,7 @@ Partial Public Class frmAnv_MenuPrincipal
             Actualiza_BDAnv()
             strVersion = "CREATE VIEW vwVtaPluPag AS SELECT AnvVtaPluPag_Cve AS aCve, " & _
                          "AnvVtaPluPag_Fec AS aFec, AnvVtaPluPag_Plu AS aPlu, " & _
-                         "AnvVtaPluPag_NomL AS aNomL, AnvVtaPluPag_NomC AS aNomC, " & _
+                         "AnvVtaPluPag_NomL AS aNomL, " & _
                          "AnvVtaPluPag_Can AS aCan, AnvVtaPluPag_Imp AS aImp, " & _
                          "AnvVtaPluPag_Pro AS aPro, AnvVtaPluPag_Imp AS aCam, " & _
                          "AnvVtaPluPag_Dia AS aDia " & _
