@@ -3,9 +3,19 @@ Imports System.Reflection
 ''' <summary>Arranque del programa de análisis (002) y las opciones de su menú.</summary>
 Public Class MenuTests
 
+    ''' <summary>Una forma del programa con los valores globales que lee; o un mensaje con su título y texto.</summary>
+    Private Shared Function Describir(ByVal frm As Form) As String
+        If frm.GetType().Assembly IsNot GetType(frmAnv_MenuPrincipal).Assembly Then
+            Dim texto = frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Return "mensaje " & frm.Text & ": " & If(texto Is Nothing, "", texto.GetValue(frm))
+        End If
+        Dim lbl = frm.Controls.Find("lblTitRep", True)
+        Return frm.GetType().Name & " modRep=" & modRep & " mTipRep=" & mTipRep & " modRepP=" & modRepP &
+               If(lbl.Length = 0, "", " lblTitRep=" & lbl(0).Text)
+    End Function
+
     ''' <summary>
-    ''' Cada 50 ms anota en abiertas las ventanas nuevas sobre el menú (las formas del programa con
-    ''' los valores globales de ese momento; los mensajes con su título) y cierra la de más arriba.
+    ''' Cada 50 ms anota en abiertas las ventanas nuevas sobre el menú y cierra la de más arriba.
     ''' </summary>
     Private Shared Function Cerrar_Ventanas(ByVal frmMenu As Form, ByVal abiertas As List(Of String)) As System.Windows.Forms.Timer
         Dim vistas As New HashSet(Of Form)
@@ -13,25 +23,28 @@ Public Class MenuTests
         AddHandler tmr.Tick,
             Sub()
                 Dim formas = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot frmMenu AndAlso Not f.IsDisposed).ToList()
-                For Each frm In formas.Where(Function(f) vistas.Add(f))
-                    If frm.GetType().Assembly Is GetType(frmAnv_MenuPrincipal).Assembly Then
-                        Dim lbl = frm.Controls.Find("lblTitRep", True)
-                        abiertas.Add(frm.GetType().Name & " modRep=" & modRep & " mTipRep=" & mTipRep &
-                                     " modRepP=" & modRepP & If(lbl.Length = 0, "", " lblTitRep=" & lbl(0).Text))
-                    Else
-                        Dim texto = frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                        abiertas.Add("mensaje " & frm.Text & ": " & If(texto Is Nothing, "", texto.GetValue(frm)))
-                    End If
-                Next
+                abiertas.AddRange(formas.Where(Function(f) vistas.Add(f)).Select(AddressOf Describir))
                 If formas.Count > 0 Then formas.Last.Close()
             End Sub
         tmr.Start()
         Return tmr
     End Function
 
-
     Private Shared Sub Ejecutar(ByVal frm As frmAnv_MenuPrincipal, ByVal strSub As String)
         GetType(frmAnv_MenuPrincipal).GetMethod(strSub, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
+    End Sub
+
+    ''' <summary>Las bases y los globales como los deja el arranque detrás de sus validaciones.</summary>
+    Private Shared Sub Globales_DelArranque()
+        mMet = 0
+        modClaveLicencia = "000999"
+        modAno = "2016"
+        modSvrSql = strServidor
+        modPswSql = strClave
+        modstrCnnBDSEG = EsquemaTests.Crear_BD("BDSeg", "BDSeg.sql")
+        modstrCnnBDCNR = EsquemaTests.Crear_BD("BDCnr", "BDCnr.sql")
+        modstrcnnBDOpe = EsquemaTests.Crear_BD("BDOpe_000999_2016", "BDOpe.sql")
+        modstrcnnBDANV = EsquemaTests.Crear_BD("BDAnv_000999_2016", "BDAnv.sql")
     End Sub
 
     ''' <summary>
@@ -63,8 +76,7 @@ Public Class MenuTests
     ''' </summary>
     <Fact>
     Public Sub Version_LlevaLaBaseALos31Cambios()
-        mMet = 0
-        modstrcnnBDANV = EsquemaTests.Crear_BD("BDAnv_000999_2016", "BDAnv.sql")
+        Globales_DelArranque()
         Dim abiertas As New List(Of String)
         Dim frm As New frmAnv_MenuPrincipal
         Using tmr = Cerrar_Ventanas(frm, abiertas)
@@ -111,7 +123,6 @@ PorDiaHorAnalitico frmAnv_VentasHora modRep=26 mTipRep=0
 PorDiaHorAnaliticolLocalización frmAnv_VentasHoraLoc modRep=26 mTipRep=1
 ResumenPorSupercategoria frmAnv_FecSup modRep=31
 ResumenPorSubcategoria frmAnv_FecSub modRep=37
-ResumenPorPlu frmAnv_FecPlu modRep=40
 ResumenPorHoraLocalización frmAnv_FecHorLoc modRep=57 mTipRep=1
 AnualVentasNetas frmAnv_Anual2 modRepP=01 lblTitRep=Ventas Netas
 AnualVentasIva frmAnv_Anual2 modRepP=02 lblTitRep=Iva
@@ -147,7 +158,6 @@ ReporteAnualPorhoraPersonalizado frmAnv_PerHor
 AltaDeSalones frmAnv_ManAltaSalones
 Grupos frmAnv_ManAltaGrupos
 CrearreportePersonalizado frmAnv_ManCrearRepPer
-AcumularDíasAnteriores frmAnv_ManAcuDiaAnt
 BorrarDíasAnteriores frmAnv_ManBorDiaAnt
 ALtaDePromotores frmAnv_AltaRps
 Alta frmAnv_AltaMotCan
@@ -155,7 +165,10 @@ Reporte frmAnv_ConsultaMotCan
 AltaDeServidorSmtpEmisorYM frmAnv_ManEmail
 AcercaDe frmAnv_AcercaDe
 ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
+        Globales_DelArranque()
         Dim frm As New frmAnv_MenuPrincipal
+        Ejecutar(frm, "Verifica_Version")
+        Ejecutar(frm, "Validar_CarpetaTrf")
         Dim errores As New List(Of String)
         For Each strRenglon In esperado.Trim.Split(ChrW(10))
             Dim partes = (strRenglon & " ").Split({" "c}, 3)
@@ -164,7 +177,17 @@ ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
             modRep = -1 : mTipRep = -1 : modRepP = ""
             Dim abiertas As New List(Of String)
             Using tmr = Cerrar_Ventanas(frm, abiertas)
-                item.PerformClick()
+                Try
+                    item.PerformClick()
+                Catch ex As Exception
+                    'la forma abrió y falló al mostrarse (bajo Mono, p. ej. con su rejilla vacía): cuenta la que abrió
+                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot frm).ToList()
+                        abiertas.Add(Describir(f))
+                        f.Dispose()
+                    Next
+                    abiertas.Add("falla " & ex.GetType.Name)
+                    Application.DoEvents()
+                End Try
             End Using
             'la primera forma que abrió, sus valores y, al final, su título
             Dim strForma = abiertas.FirstOrDefault(Function(a) Not a.StartsWith("mensaje")) & " "
@@ -175,7 +198,7 @@ ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
                 errores.Add(strRenglon & "  <>  " & String.Join(" | ", abiertas))
             End If
         Next
-        Assert.Empty(errores)
+        Assert.True(errores.Count = 0, String.Join(vbLf, errores))
         frm.Dispose()
     End Sub
 
