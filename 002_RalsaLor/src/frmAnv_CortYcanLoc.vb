@@ -98,7 +98,7 @@ Public Class frmAnv_CortYcanLoc
 
     Private Sub Calcula_totales()
         Inicializa_tot()
-        intJ = Val(davVenta.Count.ToString)          'Días de venta
+        intJ = Val(davVenta.Count.ToString)          'Renglones (día y localización)
         If datVenta.Rows.Count <> 0 Then
             Try
                 decTot(1) = datVenta.Compute("SUM(aclTot)", strFiltro)

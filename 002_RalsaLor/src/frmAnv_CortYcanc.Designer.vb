@@ -169,52 +169,62 @@ Partial Class frmAnv_CortYcanc
         Me.colFecha.Format = "d"
         Me.colFecha.HeaderText = "Fecha"
         Me.colFecha.MappingName = "accFec"
+        Me.colFecha.NullText = ""
         Me.colFecha.Width = 70
         Me.colVtaNeta.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colVtaNeta.Format = "#,##0.00"
         Me.colVtaNeta.HeaderText = "Venta Neta ."
         Me.colVtaNeta.MappingName = "accVta"
+        Me.colVtaNeta.NullText = ""
         Me.colVtaNeta.Width = 75
         Me.colIva.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colIva.Format = "#,##0.00"
         Me.colIva.HeaderText = "Iva ."
         Me.colIva.MappingName = "accIva"
+        Me.colIva.NullText = ""
         Me.colIva.Width = 65
         Me.colVtaBruta.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colVtaBruta.Format = "#,##0.00"
         Me.colVtaBruta.HeaderText = "Vta Net c/Iva ."
         Me.colVtaBruta.MappingName = "accTot"
+        Me.colVtaBruta.NullText = ""
         Me.colVtaBruta.Width = 85
         Me.colCor.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colCor.Format = "#,##0.00"
         Me.colCor.HeaderText = "Cortesías ."
         Me.colCor.MappingName = "accCor"
+        Me.colCor.NullText = ""
         Me.colCor.Width = 75
         Me.colCon.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colCon.Format = "#,##0"
         Me.colCon.HeaderText = "# Cort ."
         Me.colCon.MappingName = "accCon"
+        Me.colCon.NullText = ""
         Me.colCon.Width = 50
         Me.colCop.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colCop.Format = "##0.0%"
         Me.colCop.HeaderText = "%Cort ."
         Me.colCop.MappingName = "accCop"
+        Me.colCop.NullText = ""
         Me.colCop.Width = 55
         Me.colCan.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colCan.Format = "#,##0.00"
         Me.colCan.HeaderText = "Cancelado ."
         Me.colCan.MappingName = "accCan"
+        Me.colCan.NullText = ""
         Me.colCan.Width = 75
         Me.colCap.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colCap.Format = "#,##0"
         Me.colCap.HeaderText = "Plus Canc ."
         Me.colCap.MappingName = "accCap"
+        Me.colCap.NullText = ""
         Me.colCap.Width = 65
         Me.colCar.Alignment = System.Windows.Forms.HorizontalAlignment.Right
         Me.colCar.Format = "#,##0"
         Me.colCar.HeaderText = "Regs Canc ."
         Me.colCar.MappingName = "accCar"
-        Me.colCar.Width = 65
+        Me.colCar.NullText = ""
+        Me.colCar.Width = 70
         '
         'GroupBox2
         '
@@ -364,7 +374,7 @@ Partial Class frmAnv_CortYcanc
         '
         Me.chkCancGte.Location = New System.Drawing.Point(216, 24)
         Me.chkCancGte.Name = "chkCancGte"
-        Me.chkCancGte.Size = New System.Drawing.Size(180, 24)
+        Me.chkCancGte.Size = New System.Drawing.Size(180, 20)
         Me.chkCancGte.TabIndex = 2
         Me.ToolTip1.SetToolTip(Me.chkCancGte, "Imprime las cancelaciones del periodo por gerente")
         Me.chkCancGte.Text = "Cancelaciones por gerente"
