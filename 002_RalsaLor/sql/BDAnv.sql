@@ -170,6 +170,13 @@ GO
 CREATE VIEW vwCat AS SELECT AnvVtaPlu_Cat AS aPlu, MIN(AnvVtaPlu_NomCat) AS aNol FROM AnvVtaPlu GROUP BY AnvVtaPlu_Cat
 GO
 
+-- Supercategorías y subcategorías vendidas (frmAnv_ConsultarSup, frmAnv_ConsultarSub).
+CREATE VIEW vwSup AS SELECT AnvVtaPlu_Sup AS aPlu, MIN(AnvVtaPlu_NomSup) AS aNol FROM AnvVtaPlu GROUP BY AnvVtaPlu_Sup
+GO
+
+CREATE VIEW vwSub AS SELECT AnvVtaPlu_Sub AS aPlu, MIN(AnvVtaPlu_NomSub) AS aNol FROM AnvVtaPlu GROUP BY AnvVtaPlu_Sub
+GO
+
 -- Tipos de venta. Su único lector (Carga_CatTip, frmAnv_FecPlu.4.vb) reemplaza la sentencia antes
 -- de ejecutarla; lleva las columnas aNum y aDes de la consulta que la reemplaza.
 CREATE VIEW vwTpo AS SELECT AnvTipTot_Tipo AS aNum, AnvTipTot_Tipo AS aDes FROM AnvTipTot GROUP BY AnvTipTot_Tipo

@@ -7,8 +7,8 @@ GO
 CREATE TABLE SegOpciones (SegOpciones_ClaveUsuarioSistema char(6), SegOpciones_NombreUsuario char(80), SegOpciones_VectorOpciones char(100))
 GO
 
--- Usuarios (frmSeg_ConsultarUsuarios).
-CREATE TABLE SegUsuarios (SegUsuarios_ClaveUsuario char(4), SegUsuarios_StatusActivo char(1), SegUsuarios_NombreUsuario char(80), SegUsuarios_NombreCorto char(20))
+-- Usuarios (frmSeg_ConsultarUsuarios; frmAnv_Acceso: activo con status "1" y su contraseña).
+CREATE TABLE SegUsuarios (SegUsuarios_ClaveUsuario char(4), SegUsuarios_StatusActivo char(1), SegUsuarios_NombreUsuario char(80), SegUsuarios_NombreCorto char(20), SegUsuarios_Password char(20))
 GO
 
 -- Bitácora de seguridad que graba claseRegistraSeguridad.Registra_Seguridad.

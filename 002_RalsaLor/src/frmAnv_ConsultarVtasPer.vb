@@ -48,7 +48,7 @@ Public Class frmAnv_ConsultarVtasPer
 
     Private Sub Exhibe_Grid(ByVal strClave As String)
         Try
-            dasCdx.Clear()
+            dasCdx = New DataSet            'un DataView nuevo hace que el grid vuelva a pintar los renglones
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             cnnBDAnv.Open()
             dapCdx.SelectCommand = New SqlCommand("SELECT * FROM vwRpx WHERE aRpe = @Rpe ORDER BY aPos", cnnBDAnv)

@@ -1,0 +1,136 @@
+''' <summary>Acceso, año de operación, parámetros y correo, como los abre el menú principal.</summary>
+Public Class MantenimientoTests
+
+    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
+
+    ''' <summary>BDAnv con AnvPrm como la dejan los pasos 1, 4 y 19 de la actualización.</summary>
+    Private Shared Sub BaseParametros()
+        modstrcnnBDANV = EsquemaTests.Crear_BD("BDAnv_000999_2024", "BDAnv.sql")
+        For Each strCol In {"Tab", "Tip", "RpPlu", "Id", "SvrSmtp", "CveSmtp", "SegSmtp", "PtoSmtp", "DeEmi", "PswEmi", "AsuEmi", "MsgEmi"}
+            Ejecutar("BDAnv_000999_2024", SqlDelPrograma(strMenu, "ALTER TABLE AnvPrm ADD AnvPrm_" & strCol & " "))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Parametros_SeGuardanEnLasPosicionesQueLeeLeerParametros()
+        BaseParametros()
+        Using frm As New frmAnv_ManParametros
+            frm.Show()
+            frm.txtVecRep.Text = StrDup(13, " ") & "1"
+            frm.txtVecPrm.Text = "12345678S"
+            frm.txtIva.Text = "16"
+            frm.txtClaveLoc.Text = "3"
+            frm.txtNombreLoc.Text = "Centro"
+            frm.txtTab.Text = "1"
+            frm.txtRpPlu.Text = "99"
+            frm.GuardarToolStripButton.PerformClick()
+            frm.Close()
+        End Using
+        Using frm As New frmAnv_ManParametros     'ya existe: se modifica
+            frm.Show()
+            Assert.Equal("Centro", frm.txtNombreLoc.Text)
+            frm.txtNombreLoc.Text = "Terraza"
+            frm.GuardarToolStripButton.PerformClick()
+            frm.Close()
+        End Using
+        'Lectura como Leer_Parametros (001 frmAnv_MenuPrincipal.4.vb): por posición
+        Using cnn As New SqlConnection(modstrcnnBDANV)
+            cnn.Open()
+            Dim cmd As New SqlCommand("SELECT * FROM AnvPrm WHERE AnvPrm_Clave= @Clave", cnn)
+            cmd.Parameters.AddWithValue("@Clave", "0001")
+            Using dar = cmd.ExecuteReader()
+                Assert.True(dar.Read())
+                Assert.Equal("1", Mid(dar.GetString(1), 14, 1))
+                Assert.Equal("S", Mid(dar.GetString(2).ToString, 9, 1))
+                Assert.Equal(16D, dar.GetDecimal(3))
+                Assert.Equal("3", dar.GetString(4))
+                Assert.Equal("Terraza", dar.GetString(5).Trim)
+                Assert.Equal("1", dar.GetString(6))
+                Assert.Equal("99", dar.GetString(8).Trim)
+                Assert.False(dar.Read())
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Email_SeGuardaYSeVuelveALeer()
+        BaseParametros()
+        Ejecutar("BDAnv_000999_2024", "INSERT INTO AnvPrm (AnvPrm_Clave) VALUES ('0001')")
+        Using frm As New frmAnv_ManEmail
+            frm.Show()
+            frm.txtSvrSmtp.Text = "smtp.prueba.local"
+            frm.txtPtoSmtp.Text = "587"
+            frm.chkSegSmtp.Checked = True
+            frm.txtDeEmi.Text = "ventas@prueba.local"
+            frm.txtMsgEmi.Text = "Reporte de ventas" & vbCrLf & "del día"
+            frm.GuardarToolStripButton.PerformClick()
+            frm.Close()
+        End Using
+        Using frm As New frmAnv_ManEmail
+            frm.Show()
+            Assert.Equal("smtp.prueba.local", frm.txtSvrSmtp.Text)
+            Assert.Equal("587", frm.txtPtoSmtp.Text)
+            Assert.False(frm.chkCveSmtp.Checked)
+            Assert.True(frm.chkSegSmtp.Checked)
+            Assert.Equal("ventas@prueba.local", frm.txtDeEmi.Text)
+            Assert.Equal("Reporte de ventas" & vbCrLf & "del día", frm.txtMsgEmi.Text)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Acceso_RechazaLaContrasenaEquivocadaYAceptaLaBuena()
+        modstrCnnBDSEG = EsquemaTests.Crear_BD("BDSeg", "BDSeg.sql")
+        Ejecutar("BDSeg", "INSERT INTO SegUsuarios VALUES ('0007', '1', 'ANA LOPEZ', 'ANA', 'secreta')")
+        modClaveUsuarioAcceso = ""
+        Dim strError As String = "", strClaveTrasError As String = "x"
+        ConsultasTests.AlAbrir(Of frmAnv_Acceso)(Sub(f)
+                                                     f.txtUsuario.Text = "0007"
+                                                     f.txtPassword.Text = "otra"
+                                                     f.btnAceptar.PerformClick()
+                                                     strError = f.ErrorProv.GetError(f.txtPassword)
+                                                     strClaveTrasError = modClaveUsuarioAcceso
+                                                     f.txtPassword.Text = "secreta"
+                                                     f.btnAceptar.PerformClick()
+                                                 End Sub)
+        Using frm As New frmAnv_Acceso
+            Assert.Equal(DialogResult.OK, frm.ShowDialog())
+        End Using
+        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        Assert.NotEqual("", strError)
+        Assert.Equal("", strClaveTrasError)
+        Assert.Equal("0007", modClaveUsuarioAcceso)
+        Assert.Equal("0007", modClaveUsuario)
+        Assert.Equal("ANA LOPEZ", modNombreUsuarioAcceso)
+    End Sub
+
+    <Fact>
+    Public Sub AnoOperacion_SoloAceptaUnAnoConBaseYCambiaLaConexion()
+        modstrCnnBDSEG = EsquemaTests.Crear_BD("BDSeg", "BDSeg.sql")
+        Ejecutar("BDSeg", "INSERT INTO SegAnos VALUES ('0001', '" & StrDup(64, " ") & "2024')")     'sistema 17: posiciones 65 a 68
+        EsquemaTests.Crear_BD("BDAnv_000999_2024", "BDAnv.sql")
+        Ejecutar("master", "DROP DATABASE IF EXISTS BDAnv_000999_2023")
+        modSvrSql = strServidor
+        modPswSql = strClave
+        modClaveLicencia = "000999"
+        modAno = "2016"
+        Dim strPrimero As String = "", strAnoTrasError As String = ""
+        ConsultasTests.AlAbrir(Of frmAnv_AnoOperacion)(Sub(f)
+                                                           strPrimero = f.cmbAno.Items(0).ToString
+                                                           f.cmbAno.SelectedItem = "2023"
+                                                           f.btnAceptar.PerformClick()
+                                                           strAnoTrasError = modAno
+                                                           f.cmbAno.SelectedItem = "2024"
+                                                           f.btnAceptar.PerformClick()
+                                                       End Sub)
+        Using frm As New frmAnv_AnoOperacion
+            Assert.Equal(DialogResult.OK, frm.ShowDialog())
+        End Using
+        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        Assert.Equal("2024", strPrimero)
+        Assert.Equal("2016", strAnoTrasError)
+        Assert.Equal("2024", modAno)
+        Assert.Equal(Conexion("BDAnv_000999_2024"), modstrcnnBDANV)
+    End Sub
+
+End Class
