@@ -1,0 +1,265 @@
+''' <summary>
+''' Pantallas diarias (totales, pagos, cortesías y cancelaciones, por total y por localización; resumen
+''' por hora y localización): la forma abierta sobre una BDAnv con ventas de dos días (1 y 3 de marzo),
+''' un rango elegido en sus fechas, y lo que muestran sus totales y lo que recibe el visor del reporte.
+''' </summary>
+Public Class DiariasTests
+
+    Private Const dat1 As Date = #3/1/2016#
+    Private Const dat2 As Date = #3/2/2016#
+    Private Const dat3 As Date = #3/3/2016#
+    Private Shared ReadOnly strCnn As String = Preparar_BD()
+
+    ''' <summary>BDAnv con el esquema base y las ventas de dos días en AnvVtaTot, AnvVtaLoc y AnvVtaHorLoc.</summary>
+    Private Shared Function Preparar_BD() As String
+        Dim strC = EsquemaTests.Crear_BD("BDAnv_000901_2016", "BDAnv.sql")
+        Using cnn As New SqlConnection(strC)
+            cnn.Open()
+            Dim intD = 0
+            For Each datF In {dat1, dat3}
+                intD += 1
+                Ejecuta(cnn, "INSERT INTO AnvVtaTot (AnvVtaTot_Fecha, AnvVtaTot_Importe, AnvVtaTot_Iva, AnvVtaTot_Unidades, " &
+                        "AnvVtaTot_Cuentas, AnvVtaTot_Notas, AnvVtaTot_Personas, AnvVtaTot_Propina, AnvVtaTot_Efectivo, AnvVtaTot_Tarjetas, " &
+                        "AnvVtaTot_AjustesImporte, AnvVtaTot_AjustesRegistros, AnvVtaTot_CancImporte, AnvVtaTot_CancUnidades, AnvVtaTot_CancRegistros) " &
+                        "VALUES (@f, @i, @i * 0.16, 40 * @d, 10 * @d, 12 * @d, 25 * @d, 50 * @d, @i * 0.6, @i * 0.56, 30 * @d, 2 * @d, 20 * @d, @d, @d)",
+                        datF, 1000D * intD, intD)
+                For Each strLoc In {"1", "2"}
+                    Dim decI = If(strLoc = "1", 600D, 400D) * intD
+                    Ejecuta(cnn, "INSERT INTO AnvVtaLoc (AnvVtaLoc_LocFecha, AnvVtaLoc_Fecha, AnvVtaLoc_Loc, AnvVtaLoc_Importe, AnvVtaLoc_Iva, " &
+                            "AnvVtaLoc_Unidades, AnvVtaLoc_Cuentas, AnvVtaLoc_Notas, AnvVtaLoc_Personas, AnvVtaLoc_Propina, AnvVtaLoc_Efectivo, " &
+                            "AnvVtaLoc_Tarjetas, AnvVtaLoc_AjustesImporte, AnvVtaLoc_AjustesRegistros, AnvVtaLoc_CancImporte, AnvVtaLoc_CancUnidades, " &
+                            "AnvVtaLoc_CancRegistros) VALUES (@t, @f, @l, @i, @i * 0.16, 20 * @d, 5 * @d, 6 * @d, 12 * @d, 25 * @d, @i * 0.6, " &
+                            "@i * 0.56, 15 * @d, @d, 10 * @d, @d, @d)", datF, decI, intD, strLoc, strLoc & Format(datF, "yyyyMMdd"))
+                    For Each strHor In {"13", "14"}
+                        Ejecuta(cnn, "INSERT INTO AnvVtaHorLoc VALUES (@t, @h, @f, @i / 2, @i * 0.08, 10 * @d, 3 * @d, 3 * @d, 6 * @d, @l)",
+                                datF, decI, intD, strLoc, strHor & Format(datF, "yyyyMMdd") & strLoc, strHor)
+                    Next
+                Next
+            Next
+        End Using
+        Return strC
+    End Function
+
+    Private Shared Sub Ejecuta(ByVal cnn As SqlConnection, ByVal strSql As String, ByVal datF As Date, ByVal decI As Decimal, ByVal intD As Integer,
+                               Optional ByVal strLoc As String = "", Optional ByVal strT As String = "", Optional ByVal strHor As String = "")
+        Using cmd As New SqlCommand(strSql, cnn)
+            cmd.Parameters.AddWithValue("@f", datF)
+            cmd.Parameters.AddWithValue("@i", decI)
+            cmd.Parameters.AddWithValue("@d", intD)
+            cmd.Parameters.AddWithValue("@l", strLoc)
+            cmd.Parameters.AddWithValue("@t", strT)
+            cmd.Parameters.AddWithValue("@h", strHor)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Lo que da la vista (o la tabla) para el rango: SUM de la columna con el WHERE dado.</summary>
+    Private Shared Function Suma(ByVal strSql As String, ByVal datIni As Date, ByVal datFin As Date) As Decimal
+        Using cnn As New SqlConnection(strCnn), cmd As New SqlCommand(strSql, cnn)
+            cnn.Open()
+            cmd.Parameters.AddWithValue("@a", datIni)
+            cmd.Parameters.AddWithValue("@b", datFin)
+            Dim obj = cmd.ExecuteScalar()
+            Return If(IsDBNull(obj), 0D, CDec(obj))
+        End Using
+    End Function
+
+    ''' <summary>Oprime el botón y, con frmAnv_ImpReportes abierta, copia el encabezado y los renglones del visor y la cierra.</summary>
+    Private Shared Function Imprime(ByVal btn As ToolStripButton, ByRef strEnc As String) As DataTable
+        Dim dt As New DataTable, strTxt As String = Nothing
+        Dim h As EventHandler = Sub(s, e)
+                                    For Each f In Application.OpenForms.OfType(Of frmAnv_ImpReportes)().ToList()
+                                        strTxt = f.CrystalReportViewer1.Controls.OfType(Of TextBox)().Single().Text
+                                        Dim grd = f.CrystalReportViewer1.Controls.OfType(Of DataGridView)().Single()
+                                        For Each c As DataGridViewColumn In grd.Columns
+                                            dt.Columns.Add(c.Name)
+                                        Next
+                                        For Each r As DataGridViewRow In grd.Rows
+                                            dt.Rows.Add(r.Cells.Cast(Of DataGridViewCell)().Select(Function(x) x.Value).ToArray())
+                                        Next
+                                        f.Close()
+                                    Next
+                                End Sub
+        AddHandler Application.Idle, h
+        btn.PerformClick()
+        RemoveHandler Application.Idle, h
+        strEnc = strTxt
+        Return dt
+    End Function
+
+    Private Shared Function SumaGrid(ByVal dt As DataTable, ByVal strCol As String) As Decimal
+        Return dt.Rows.Cast(Of DataRow)().Sum(Function(r) CDec(r(strCol)))
+    End Function
+
+    Private Shared Function Dinero(ByVal dec As Decimal) As String
+        Return Format(dec, "#,##0.00")
+    End Function
+
+    Private Shared Sub Globales()
+        modstrcnnBDANV = strCnn
+        modNombreEmpresa = "Restaurante Prueba"
+        mMet = 0
+    End Sub
+
+    <Fact>
+    Public Sub Detalle_TotalesYReporteDelRango()
+        Globales()
+        Using frm As New frmAnv_Detalle
+            frm.Show()
+            frm.dtpFechaIni.Value = dat3
+            Dim decImp = Suma("SELECT SUM(avtImp) FROM vwAnvVtaTot WHERE avtFecha >= @a AND avtFecha <= @b", dat3, dat3)
+            Assert.Equal(2000D, decImp)
+            Assert.Equal(Dinero(decImp), frm.lblVtaNeta.Text)
+            Assert.Equal(Dinero(Suma("SELECT SUM(avtBru) FROM vwAnvVtaTot WHERE avtFecha >= @a AND avtFecha <= @b", dat3, dat3)), frm.lblVtaBruta.Text)
+            Assert.Equal(1, DirectCast(frm.grdVenta.DataSource, DataView).Count)
+            Dim strEnc As String = Nothing
+            Dim grd = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrDetalle", strEnc)
+            Assert.Equal(decImp, SumaGrid(grd, "avtImp"))
+            grd = Imprime(frm.GraficaBarrasToolStripButton, strEnc)
+            Assert.StartsWith("cyrGrafVtas", strEnc)
+            Assert.Equal(1, grd.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Pagos_TotalesYReporteDelRango()
+        Globales()
+        Using frm As New frmAnv_Pagos
+            frm.Show()
+            Dim decTar = Suma("SELECT SUM(afpTar) FROM vwForPagTot WHERE afpFec >= @a AND afpFec <= @b", dat1, dat3)
+            Assert.Equal(Dinero(decTar), frm.lblTar.Text)
+            Assert.Equal(Dinero(Suma("SELECT SUM(afpEfe) FROM vwForPagTot WHERE afpFec >= @a AND afpFec <= @b", dat1, dat3)), frm.lblEfe.Text)
+            frm.cmbRep.SelectedIndex = 4
+            Dim strEnc As String = Nothing
+            Dim grd = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrPagos2", strEnc)
+            Assert.Equal(2, grd.Rows.Count)
+            Assert.Equal(decTar, SumaGrid(grd, "afpTar"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CortYcanc_RangoSinVentaDejaTotalesEnCero()
+        Globales()
+        Using frm As New frmAnv_CortYcanc
+            frm.Show()
+            frm.dtpFechaIni.Value = dat2
+            frm.dtpFechaFin.Value = dat2
+            Assert.Equal(0D, Suma("SELECT COUNT(*) FROM vwCorCanTot WHERE accFec >= @a AND accFec <= @b", dat2, dat2))
+            Assert.Equal("0", frm.lblDias.Text)
+            Assert.Equal(Dinero(0D), frm.lblCancImp.Text)
+            Dim strEnc As String = Nothing
+            Dim grd = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrCorCan", strEnc)
+            Assert.Equal(0, grd.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CortYcanc_CancelacionesPorGerenteDelRango()
+        Globales()
+        ' AnvVod y vwVod las crea el paso 15 de Verifica_Version: se corren esas sentencias del programa
+        Dim strBD = New SqlConnectionStringBuilder(strCnn).InitialCatalog
+        For Each strIni In {"CREATE TABLE AnvMoc", "CREATE TABLE AnvVod", "CREATE VIEW vwVod"}
+            Ejecutar(strBD, SqlDelPrograma("002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb", strIni))
+        Next
+        Using cnn As New SqlConnection(strCnn)
+            cnn.Open()
+            For Each strGer In {"0002", "0001"}
+                Ejecuta(cnn, "INSERT INTO AnvVod (AnvVod_Fec, AnvVod_Hor, AnvVod_Imp, AnvVod_Ger) VALUES (@f, @h, @i, @l)", dat1, 15D, 1, strGer, "", "1300")
+            Next
+            Ejecuta(cnn, "INSERT INTO AnvVod (AnvVod_Fec, AnvVod_Hor, AnvVod_Imp, AnvVod_Ger) VALUES (@f, @h, @i, @l)", dat3, 99D, 1, "0001", "", "1300")
+        End Using
+        Using frm As New frmAnv_CortYcanc
+            frm.Show()
+            frm.dtpFechaFin.Value = dat1
+            frm.chkCancGte.Checked = True
+            Dim strEnc As String = Nothing
+            Dim dt = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrCancGte", strEnc)
+            Assert.Contains("RangoFechas: Ventas Del " & modFec1 & " al " & modFec2, strEnc)
+            Assert.Equal(2, dt.Rows.Count)
+            Assert.Equal("0001", dt.Rows(0)("aGer").ToString.Trim)    'por gerente
+            Assert.Equal(30D, SumaGrid(dt, "aImp"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DetalleLoc_LocalizacionYPromediosAlReporte()
+        Globales()
+        Using frm As New frmAnv_DetalleLoc
+            frm.Show()
+            frm.cmbLoc.SelectedIndex = 2
+            Const strW = " FROM vwAnvVtaLoc WHERE avlLoc = '2' AND avlFecha >= @a AND avlFecha <= @b"
+            Dim decImp = Suma("SELECT SUM(avlImp)" & strW, dat1, dat3)
+            Assert.Equal(1200D, decImp)
+            Assert.Equal(Dinero(decImp), frm.lblVtaNeta.Text)
+            Dim strEnc As String = Nothing
+            Dim grd = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrDetalleLoc", strEnc)
+            Assert.Equal(decImp, SumaGrid(grd, "avlImp"))
+            Assert.Contains("Ppe: " & (decImp / Suma("SELECT SUM(avlPer)" & strW, dat1, dat3)).ToString, strEnc)
+            grd = Imprime(frm.GraficaBarrasToolStripButton, strEnc)
+            Assert.Contains("Localizacion: Localización: 2", strEnc)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PagosLoc_TotalesYReporteDelRango()
+        Globales()
+        Using frm As New frmAnv_PagosLoc
+            frm.Show()
+            frm.cmbLoc.SelectedIndex = 1
+            frm.dtpFechaFin.Value = dat1
+            Dim decTot = Suma("SELECT SUM(afplTot) FROM vwForPagLoc WHERE afplLoc = '1' AND afplFec >= @a AND afplFec <= @b", dat1, dat1)
+            Assert.Equal(Dinero(decTot), frm.lblVtaBruta.Text)
+            frm.cmbRep.SelectedIndex = 1
+            Dim strEnc As String = Nothing
+            Dim grd = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrPagosLoc3", strEnc)
+            Assert.Equal(1, grd.Rows.Count)
+            Assert.Equal(decTot, SumaGrid(grd, "afplTot"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CortYcanLoc_TotalesYReporteDelRango()
+        Globales()
+        Using frm As New frmAnv_CortYcanLoc
+            frm.Show()
+            frm.dtpFechaIni.Value = dat3
+            Dim decCor = Suma("SELECT SUM(aclCor) FROM vwCorCanLoc WHERE aclFec >= @a AND aclFec <= @b", dat3, dat3)
+            Assert.Equal(Dinero(decCor), frm.lblCor.Text)
+            Dim strEnc As String = Nothing
+            Dim grd = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrCorCanLoc", strEnc)
+            Assert.Equal(2, grd.Rows.Count)
+            Assert.Equal(decCor, SumaGrid(grd, "aclCor"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FecHorLoc_SumaDelPeriodoPorHoraYLocalizacion()
+        Globales()
+        Using frm As New frmAnv_FecHorLoc
+            frm.Show()
+            frm.dtpFechaFin.Value = dat1
+            frm.cmbLoc.SelectedIndex = 2
+            Const strW = " FROM AnvVtaHorLoc WHERE AnvVtaHorLoc_Loc = '2' AND AnvVtaHorLoc_Fecha >= @a AND AnvVtaHorLoc_Fecha <= @b"
+            Dim decImp = Suma("SELECT SUM(AnvVtaHorLoc_Importe)" & strW, dat1, dat1)
+            Assert.Equal(Dinero(decImp), frm.lblVtaNeta.Text)
+            Dim strEnc As String = Nothing
+            Dim grd = Imprime(frm.ImprimirToolStripButton1, strEnc)
+            Assert.StartsWith("cyrFecHorLoc", strEnc)
+            Assert.Contains("Localización: 2", strEnc)
+            Assert.Equal(2, grd.Rows.Count)                   'una por hora
+            Assert.Equal(decImp, SumaGrid(grd, "aImp"))
+            ' Todo el periodo: cada hora suma sus dos días
+            frm.dtpFechaFin.Value = dat3
+            Assert.Equal(Dinero(Suma("SELECT SUM(AnvVtaHorLoc_Importe)" & strW, dat1, dat3)), frm.lblVtaNeta.Text)
+            Assert.Equal(2, DirectCast(frm.grdVenta.DataSource, DataView).Count)
+        End Using
+    End Sub
+
+End Class
