@@ -552,4 +552,77 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Sub PorDiaHorPorSupercategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorSupercategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 27
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub PorDiaHorPorCategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorCategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 28
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub PorDiaHorPorSubcategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorSubcategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 29
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub PorDiaHorPorPluToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorPluToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 30
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorCategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorCategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 34
+        Dim nInstance As New frmAnv_FecCat()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorEmpleadoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorEmpleadoToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 54
+        Dim nInstance As New frmAnv_FecMro()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorHoraToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorHoraToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 57
+        mTipRep = 0
+        Dim nInstance As New frmAnv_FecHor()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorLocaliToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorLocaliToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 60
+        Dim nInstance As New frmAnv_FecLoc()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorTipoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorTipoToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 63
+        Dim nInstance As New frmAnv_FecTip()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
 End Class
