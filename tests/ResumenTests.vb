@@ -31,7 +31,29 @@ Public Class ResumenTests
             lotes.Add($"INSERT INTO AnvVtaTot (AnvVtaTot_Fecha) VALUES ('{d}')")
             lotes.Add($"INSERT INTO AnvVtaHor VALUES ('13{d}', '13', '{d}', {100 * n}, {16 * n}, {10 * n}, {2 * n}, {3 * n}, {4 * n})")
             lotes.Add($"INSERT INTO AnvVtaHor VALUES ('14{d}', '14', '{d}', 50, 8, 5, 1, 1, 1)")
+            For Each p In {$"13,10101,{10 * n},ALIMENTOS,ENTRADAS,SOPAS", $"13,10201,{20 * n},ALIMENTOS,ENTRADAS,ENSALADAS", $"14,20101,{30 * n},BEBIDAS,REFRESCOS,COLAS"}
+                Dim c = p.Split(","c)
+                lotes.Add($"INSERT INTO AnvHorPluFec VALUES ('', '{c(0)}', '{c(1)}', '{d}', {c(2)}, 0, {n}, 'PLU {c(1)}', '', '{c(3)}', '{c(4)}', '{c(5)}')")
+                lotes.Add("INSERT INTO AnvVtaPlu (AnvVtaPlu_Fecha, AnvVtaPlu_Plu, AnvVtaPlu_Cat, AnvVtaPlu_NomCat, AnvVtaPlu_VtaImporte, AnvVtaPlu_Iva, " &
+                          $"AnvVtaPlu_VtaUnidades, AnvVtaPlu_CancImporte, AnvVtaPlu_CancUnidades, AnvVtaPlu_CancRegs) VALUES ('{d}', '{c(1)}', '{c(1).Substring(0, 2)}', '{c(4)}', {c(2)}, 0, {n}, 1, 1, 1)")
+            Next
+            For Each l In {$"'1', {100 * n}, 10, {16 * n}, 2, 3, 4", "'2', 50, 5, 8, 1, 1, 1"}
+                lotes.Add("INSERT INTO AnvVtaLoc (AnvVtaLoc_Fecha, AnvVtaLoc_Loc, AnvVtaLoc_Importe, AnvVtaLoc_Unidades, AnvVtaLoc_Iva, AnvVtaLoc_Cuentas, " &
+                          $"AnvVtaLoc_Notas, AnvVtaLoc_Personas) VALUES ('{d}', {l})")
+            Next
+            For Each m In {$"'0001', 'ANA', {100 * n}, {16 * n}, {5 * n}, 2, 2, 3", "'0002', 'LUIS', 50, 8, 2, 1, 1, 1"}
+                lotes.Add("INSERT INTO AnvVtaMro (AnvVtaMro_Fecha, AnvVtaMro_Num, AnvVtaMro_NomLar, AnvVtaMro_Importe, AnvVtaMro_Iva, AnvVtaMro_Unidades, " &
+                          $"AnvVtaMro_Cuentas, AnvVtaMro_Notas, AnvVtaMro_Personas) VALUES ('{d}', {m})")
+            Next
+            For Each m In {$"'01', '0001', '{d}', {2 * n}, {100 * n}", $"'01', '0002', '{d}', 1, 50", $"'02', '0001', '{d}', 1, 30"}
+                lotes.Add($"INSERT INTO AnvVtaMroPos VALUES ({m}, {n})")
+            Next
+            lotes.Add($"INSERT INTO AnvClaTot VALUES (1, 'COMEDOR', '{d}', {100 * n}, {16 * n}, {10 * n}, {n})")
+            lotes.Add($"INSERT INTO AnvClaTot VALUES (2, 'LLEVAR', '{d}', 50, 8, 5, {n})")
         Next
+        lotes.AddRange({"INSERT INTO AnvPosCat VALUES ('01', 'BARRA')", "INSERT INTO AnvPosCat VALUES ('02', 'SALON')",
+                        "INSERT INTO AnvEmpCat VALUES ('0001', 'ANA', '1')", "INSERT INTO AnvEmpCat VALUES ('0002', 'LUIS', '1')",
+                        "INSERT INTO AnvLoc VALUES ('1', '01', 'CENTRO')", "INSERT INTO AnvLoc VALUES ('2', '02', 'TERRAZA')"})
         For Each l In lotes
             Ejecutar(strBD, l)
         Next
@@ -44,40 +66,51 @@ Public Class ResumenTests
     ''' Abre la pantalla con abrir (como su opción del menú), pulsa strBoton, guarda lo que muestra
     ''' el visor de frmAnv_ImpReportes y cierra las dos ventanas.
     ''' </summary>
-    Private Shared Function Imprimir(abrir As Action, strBoton As String) As Vista
+    Private Shared Function Imprimir(abrir As Action, strBoton As String, Optional preparar As Action(Of Form) = Nothing) As Vista
         Dim v As New Vista
         Dim intTicks As Integer
-        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tmr.Tick,
-            Sub()
-                Dim frmRep = Application.OpenForms.OfType(Of frmAnv_ImpReportes)().FirstOrDefault()
-                If frmRep IsNot Nothing Then
-                    Dim vis = frmRep.CrystalReportViewer1
-                    v.Reporte = vis.Controls.OfType(Of TextBox)().Single().Text
-                    Dim grd = vis.Controls.OfType(Of DataGridView)().Single()
-                    For Each r As DataGridViewRow In grd.Rows
-                        v.Renglones.Add(grd.Columns.Cast(Of DataGridViewColumn).ToDictionary(Function(c) c.Name, Function(c) Convert.ToString(r.Cells(c.Index).Value)))
-                    Next
-                    frmRep.Close()
-                ElseIf v.Pantalla Is Nothing Then
-                    v.Pantalla = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible)
-                    If v.Pantalla Is Nothing Then Exit Sub
-                    v.Rejilla = CType(v.Pantalla.Controls.Find("grdVenta", True)(0), DataGrid).DataSource
-                    Dim btn = CType(v.Pantalla.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items(strBoton)
-                    v.Pantalla.BeginInvoke(New Action(AddressOf btn.PerformClick))  'fuera del Tick: el reporte es modal
-                ElseIf v.Reporte <> "" OrElse intTicks > 100 Then
-                    v.Pantalla.Close()
-                End If
-                intTicks += 1
-            End Sub
-        tmr.Start()
-        abrir()
-        tmr.Dispose()
+        Using tmr As New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler tmr.Tick,
+                Sub()
+                    Dim frmRep = Application.OpenForms.OfType(Of frmAnv_ImpReportes)().FirstOrDefault()
+                    If frmRep IsNot Nothing Then
+                        Dim vis = frmRep.CrystalReportViewer1
+                        v.Reporte = vis.Controls.OfType(Of TextBox)().Single().Text
+                        Dim grd = vis.Controls.OfType(Of DataGridView)().Single()
+                        For Each r As DataGridViewRow In grd.Rows
+                            v.Renglones.Add(grd.Columns.Cast(Of DataGridViewColumn).ToDictionary(Function(c) c.Name, Function(c) Convert.ToString(r.Cells(c.Index).Value)))
+                        Next
+                        frmRep.Close()
+                    ElseIf v.Pantalla Is Nothing Then
+                        v.Pantalla = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible)
+                        If v.Pantalla Is Nothing Then Exit Sub
+                        preparar?.Invoke(v.Pantalla)
+                        v.Rejilla = CType(v.Pantalla.Controls.Find("grdVenta", True)(0), DataGrid).DataSource
+                        Dim btn = CType(v.Pantalla.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items(strBoton)
+                        v.Pantalla.BeginInvoke(New Action(AddressOf btn.PerformClick))  'fuera del Tick: el reporte es modal
+                    ElseIf v.Reporte <> "" OrElse intTicks > 100 Then
+                        v.Pantalla.Close()
+                    End If
+                    intTicks += 1
+                End Sub
+            tmr.Start()
+            abrir()
+        End Using
         Return v
     End Function
 
-    Private Shared Function Suma(dv As DataView, strCol As String) As Decimal
-        Return dv.Cast(Of DataRowView).Sum(Function(r) CDec(r(strCol)))
+    ''' <summary>Los renglones como "v1 v2|v1 v2"; una columna "#col" es un número (sin ceros de más).</summary>
+    Private Shared Function Texto(renglones As IEnumerable(Of Func(Of String, Object)), ParamArray cols As String()) As String
+        Return String.Join("|", renglones.Select(Function(r) String.Join(" ", cols.Select(
+            Function(c) If(c.StartsWith("#"), CDec(r(c.Substring(1))).ToString("0.##", CultureInfo.InvariantCulture), r(c).ToString.Trim)))))
+    End Function
+
+    Private Shared Function Texto(dv As DataView, ParamArray cols As String()) As String
+        Return Texto(dv.Cast(Of DataRowView).Select(Function(r) New Func(Of String, Object)(Function(c) r(c))), cols)
+    End Function
+
+    Private Shared Function Texto(v As Vista, ParamArray cols As String()) As String
+        Return Texto(v.Renglones.Select(Function(r) New Func(Of String, Object)(Function(c) r(c))), cols)
     End Function
 
     Private Shared Function Etiqueta(frm As Form, strNombre As String) As String
@@ -90,14 +123,79 @@ Public Class ResumenTests
                              modRep = 57 : mTipRep = 0
                              Call New frmAnv_FecHor().ShowDialog()
                          End Sub, "ImprimirToolStripButton1")
-        Assert.Equal({"13", "14"}, v.Rejilla.Cast(Of DataRowView).Select(Function(r) r("aHor").ToString))
-        Assert.Equal(300D, CDec(v.Rejilla(0)("aImp")))
-        Assert.Equal(400D, Suma(v.Rejilla, "aImp"))
-        Assert.Equal("400.00", Etiqueta(v.Pantalla, "lblVtaNeta"))
-        Assert.Equal("8", Etiqueta(v.Pantalla, "lblCta"))
+        Assert.Equal("13 300 48|14 100 16", Texto(v.Rejilla, "aHor", "#aImp", "#aIva"))
+        Assert.Equal("400.00 8", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblCta"))
         Assert.StartsWith("cyrFecHor" & Environment.NewLine, v.Reporte)
-        Assert.Contains("RangoFechas: Ventas Del " & CDate("2024-03-01").ToShortDateString, v.Reporte)
-        Assert.Equal({"300", "100"}, v.Renglones.Select(Function(r) CDec(r("aImp")).ToString("0")))
+        Assert.Contains("RangoFechas: Ventas Del " & #3/1/2024#.ToShortDateString & " al " & #3/2/2024#.ToShortDateString, v.Reporte)
+        Assert.Equal("13 300|14 100", Texto(v, "aHor", "#aImp"))
+    End Sub
+
+    <Theory>
+    <InlineData(27, "cyrHorSup", "13 1 ALIMENTOS 90|14 2 BEBIDAS 90")>
+    <InlineData(28, "cyrHorCat", "13 10 ENTRADAS 90|14 20 REFRESCOS 90")>
+    <InlineData(29, "cyrHorSub", "13 101 SOPAS 30|13 102 ENSALADAS 60|14 201 COLAS 90")>
+    <InlineData(30, "cyrHorPlu", "13 10101 PLU 10101 30|13 10201 PLU 10201 60|14 20101 PLU 20101 90")>
+    Public Sub HoraPorNivel_SumaLosDosDias(intRep As Integer, strReporte As String, strEsperado As String)
+        Dim v = Imprimir(Sub()
+                             modRep = intRep
+                             Call New frmAnv_HorPlu().ShowDialog()
+                         End Sub, "ImprimirToolStripButton1")
+        Assert.Equal(strEsperado, Texto(v.Rejilla, "aHor", "aPlu", "aNol", "#aImp"))
+        Assert.Equal("180.00 9", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblPlus"))
+        Assert.StartsWith(strReporte & Environment.NewLine, v.Reporte)
+        Assert.Equal(strEsperado, Texto(v, "aHor", "aPlu", "aNol", "#aImp"))
+    End Sub
+
+    <Fact>
+    Public Sub ResumenPorCategoria_SumaLosDosDias()
+        Dim v = Imprimir(Sub()
+                             modRep = 34
+                             Call New frmAnv_FecCat().ShowDialog()
+                         End Sub, "ImprimirToolStripButton")
+        Assert.Equal("10 ENTRADAS 90 6 4|20 REFRESCOS 90 3 2", Texto(v.Rejilla, "aPlu", "aNol", "#aImp", "#aCan", "#aCar"))
+        Assert.Equal("180.00 6", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblCancRegs"))
+        Assert.StartsWith("cyrFecCat" & Environment.NewLine, v.Reporte)
+        Assert.Equal("10 90|20 90", Texto(v, "aPlu", "#aImp"))
+    End Sub
+
+    <Theory>
+    <InlineData(0, "cyrFecMro", "aMro aNol #aImp", "0001 ANA 300|0002 LUIS 100")>
+    <InlineData(1, "cyrVtaMroPos", "aPos aMro #aImp #aPor", "01 0001 300 75|01 0002 100 25|02 0001 60 100")>
+    <InlineData(2, "cyrVtaMroLoc", "aPos aNomPos aMro #aImp", "1 CENTRO 0001 300|1 CENTRO 0002 100|2 TERRAZA 0001 60")>
+    Public Sub ResumenPorEmpleado_SumaLosDosDias(intTipo As Integer, strReporte As String, strCols As String, strEsperado As String)
+        Dim v = Imprimir(Sub()
+                             modRep = 54
+                             Call New frmAnv_FecMro().ShowDialog()
+                         End Sub, "ImprimirToolStripButton1", Sub(frm) CType(frm.Controls.Find("cmbTipo", True)(0), ComboBox).SelectedIndex = intTipo)
+        Assert.Equal(strEsperado, Texto(v.Rejilla, strCols.Split(" "c)))
+        Assert.StartsWith(strReporte & Environment.NewLine, v.Reporte)
+        Assert.Equal(strEsperado, Texto(v, strCols.Split(" "c)))
+    End Sub
+
+    <Fact>
+    Public Sub ResumenPorLocalizacion_SumaLosDosDias()
+        Dim v = Imprimir(Sub()
+                             modRep = 60
+                             Call New frmAnv_FecLoc().ShowDialog()
+                         End Sub, "ImprimirToolStripButton1")
+        Assert.Equal("1 300 48 4|2 100 16 2", Texto(v.Rejilla, "aLoc", "#aImp", "#aIva", "#aCta"))
+        Assert.Equal("400.00 464.00", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblVtaBruta"))
+        Assert.StartsWith("cyrFecLoc" & Environment.NewLine, v.Reporte)
+        Assert.Equal("1 300|2 100", Texto(v, "aLoc", "#aImp"))
+    End Sub
+
+    <Fact>
+    Public Sub ResumenPorTipo_SumaLosDosDias()
+        Dim v = Imprimir(Sub()
+                             modRep = 63
+                             Call New frmAnv_FecTip().ShowDialog()
+                         End Sub, "ImprimirToolStripButton1")
+        Const strEsperado As String = "COMEDOR 300 348 30 11.6 75|LLEVAR 100 116 10 11.6 25"
+        Assert.Equal(strEsperado, Texto(v.Rejilla, "aDes", "#aVta", "#aTot", "#aPlus", "#aPrm", "#aPorc"))
+        Assert.Equal("464.00", Etiqueta(v.Pantalla, "lblVtaBruta"))
+        Assert.StartsWith("cyrFecTip" & Environment.NewLine, v.Reporte)
+        Assert.Contains("Venta: 464", v.Reporte)
+        Assert.Equal(strEsperado, Texto(v, "aDes", "#aVta", "#aTot", "#aPlus", "#aPrm", "#aPorc"))
     End Sub
 
 End Class

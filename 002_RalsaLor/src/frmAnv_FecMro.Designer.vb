@@ -205,7 +205,6 @@ Partial Class frmAnv_FecMro
         Me.grdVenta.ReadOnly = True
         Me.grdVenta.Size = New System.Drawing.Size(768, 446)
         Me.grdVenta.TabIndex = 0
-        Me.grdVenta.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1, Me.DataGridTableStyle2})
         '
         'DataGridTableStyle1
         '
@@ -310,6 +309,8 @@ Partial Class frmAnv_FecMro
         Me.colPor.HeaderText = "% ."
         Me.colPor.MappingName = "aPor"
         Me.colPor.Width = 60
+        'Los estilos se agregan ya con su MappingName (dos vacíos chocan)
+        Me.grdVenta.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1, Me.DataGridTableStyle2})
         '
         'GroupBox2
         '
