@@ -26,9 +26,10 @@ Public Class ResumenTests
                                "CREATE TABLE AnvLoc (", "CREATE VIEW vwLoc AS"}
             lotes.Add(SqlDelPrograma(strMenu, strInicio))
         Next
-        For Each d In {"20240301", "20240302"}
-            Dim n = If(d = "20240301", 1, 2)  'el segundo día vende el doble
-            lotes.Add($"INSERT INTO AnvVtaTot (AnvVtaTot_Fecha) VALUES ('{d}')")
+        'El segundo día vende el doble; el tercero queda fuera del rango de las fechas (AnvVtaTot)
+        For Each d In {"20240301", "20240302", "20240303"}
+            Dim n = CInt(Choose(CInt(d.Substring(7)), 1, 2, 9))
+            If n < 9 Then lotes.Add($"INSERT INTO AnvVtaTot (AnvVtaTot_Fecha) VALUES ('{d}')")
             lotes.Add($"INSERT INTO AnvVtaHor VALUES ('13{d}', '13', '{d}', {100 * n}, {16 * n}, {10 * n}, {2 * n}, {3 * n}, {4 * n})")
             lotes.Add($"INSERT INTO AnvVtaHor VALUES ('14{d}', '14', '{d}', 50, 8, 5, 1, 1, 1)")
             For Each p In {$"13,10101,{10 * n},ALIMENTOS,ENTRADAS,SOPAS", $"13,10201,{20 * n},ALIMENTOS,ENTRADAS,ENSALADAS", $"14,20101,{30 * n},BEBIDAS,REFRESCOS,COLAS"}
