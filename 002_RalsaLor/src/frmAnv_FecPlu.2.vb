@@ -10,8 +10,8 @@ Partial Public Class frmAnv_FecPlu
     Inherits System.Windows.Forms.Form
 
     'Declaracion de variables de conexion
-    Private cnnBDANV As SqlConnection
-    Private cnnBDPlu As SqlConnection
+    Private cnnBDANV As New SqlConnection
+    Private cnnBDPlu As New SqlConnection
     Private cnnBDTipVta As SqlConnection
     Private cnnBDTipVta2 As SqlConnection
     'Declaracion de variables para tablas y vistas
@@ -33,7 +33,7 @@ Partial Public Class frmAnv_FecPlu
     Private davPlu As DataView
 
     'Declaracion de variables para ejecucion de comandos SQL y lectura del resultado
-    Private cnnBDAnvFec As SqlConnection
+    Private cnnBDAnvFec As New SqlConnection
     Private cmdAnv As SqlCommand
     Private strAnv As String
     Private datFecha As Date

@@ -413,7 +413,7 @@ Partial Public Class frmAnv_FecPlu
         ' Llama a Consulta de Localizaciones de PDV
         '
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        Dim frmAnvConsultarLocs As New RalsaLor.frmAnv_ConsultarLocs
+        Dim frmAnvConsultarLocs As New RalsaLor.frmAnv_ConsultaLoc
         frmAnvConsultarLocs.ShowDialog()
         ' txtLoc changes only when the dialog leaves a non-empty key. Setting a different text
         ' raises TextChanged, which validates and loads when the key is full length; the same text

@@ -7,19 +7,19 @@ Imports ControlTextBoxDecimal
 Partial Public Class frmAnv_FecPlu
     Inherits System.Windows.Forms.Form
 
-    Dim cnnBDSku As SqlConnection
+    Dim cnnBDSku As New SqlConnection
 
-    Dim dapSku As SqlDataAdapter
+    Dim dapSku As New SqlDataAdapter
     Dim dasSku As DataSet
     Dim strSku As String
     Dim davSku As DataView
     Dim datSku As DataTable
-    Dim davVenta As DataView
-    Dim davCat As DataView
-    Dim dapCatPlu As SqlDataAdapter
+    Dim davVenta As New DataView
+    Dim davCat As New DataView
+    Dim dapCatPlu As New SqlDataAdapter
     Dim dasCatPlu As DataSet
     Dim strCatPlu As String
-    Dim davCatPlu As DataView
+    Dim davCatPlu As New DataView
     Dim datCatPlu As DataTable
 
     Dim intJ As Integer

@@ -14,17 +14,17 @@ Partial Public Class frmAnv_FecPlu
 
 #Region " Variables "
 
-    Private cnnBDANV5 As SqlConnection
+    Private cnnBDANV5 As New SqlConnection
     Private strPlu As String
 
     '--- Tabla tblVenta ---
-    Private dapVenta As SqlDataAdapter
+    Private dapVenta As New SqlDataAdapter
     Private dasVenta As DataSet
     Private strVenta As String
     Private datVenta As DataTable
 
     '--- Tabla tblVenta5 ---
-    Private dapVenta5 As SqlDataAdapter
+    Private dapVenta5 As New SqlDataAdapter
     Private dasVenta5 As DataSet
     Private strVenta5 As String
     Private davVenta5 As DataView
