@@ -418,8 +418,8 @@ Partial Public Class frmAnv_FecPlu
         ' txtLoc changes only when the dialog leaves a non-empty key. Setting a different text
         ' raises TextChanged, which validates and loads when the key is full length; the same text
         ' raises nothing.
-        If modClaveLoc <> "" Then
-            txtLoc.Text = modClaveLoc
+        If modClave <> "" Then
+            txtLoc.Text = modClave
         End If
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
