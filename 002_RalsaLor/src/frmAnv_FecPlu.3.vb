@@ -170,9 +170,9 @@ Partial Public Class frmAnv_FecPlu
                 davVenta = dasVenta.Tables("tblVenta").DefaultView
                 Me.grdVenta.DataSource = davVenta
 
-                ' CurrentRowIndex is -1 when the grid has no rows, so Select(0) runs only when
-                ' there is a row.
-                If Me.grdVenta.CurrentRowIndex <> -1 Then
+                ' Select(0) runs only when there is a row (under Mono CurrentRowIndex stays 0 on an
+                ' empty grid).
+                If davVenta.Count > 0 Then
                     Me.grdVenta.Select(0)
                 End If
 

@@ -371,9 +371,8 @@ Partial Public Class frmAnv_FecPlu
                 davVenta = New DataView
                 davVenta = dasVenta.Tables("tblVenta").DefaultView
                 grdVenta.DataSource = davVenta
-                ' CurrentRowIndex is -1 when the result is empty, so the first row is selected
-                ' only when there is one.
-                If grdVenta.CurrentRowIndex = -1 Then
+                ' The first row is selected only when there is one.
+                If davVenta.Count = 0 Then
                 Else
                     grdVenta.Select(0)
                 End If

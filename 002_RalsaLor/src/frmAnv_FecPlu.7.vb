@@ -170,6 +170,8 @@ Partial Public Class frmAnv_FecPlu
             davPlu = New DataView
             davPlu = dasPlu.Tables("tabPlu").DefaultView
             grdPlu.DataSource = davPlu
+            ' Carga_Vista mueve el renglón actual de este grid oculto; Mono sólo lo permite con su ventana creada
+            Dim hGrd As IntPtr = grdPlu.Handle
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -195,6 +197,8 @@ Partial Public Class frmAnv_FecPlu
             davCdx = New DataView
             davCdx = dasCdx.Tables("tabCdx").DefaultView
             grdCdx.DataSource = davCdx
+            ' Carga_Vista mueve el renglón actual de este grid oculto; Mono sólo lo permite con su ventana creada
+            Dim hGrd As IntPtr = grdCdx.Handle
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
