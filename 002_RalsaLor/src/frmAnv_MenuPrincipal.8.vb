@@ -552,4 +552,45 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Sub ConcInfEnUnidadesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConcInfEnUnidadesToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 95
+        mTipRep = 0
+        Dim nInstance As New frmAnv_InformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ConcInfEnImporteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConcInfEnImporteToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 95
+        mTipRep = 1
+        Dim nInstance As New frmAnv_InformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub EnUnidadesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnUnidadesToolStripMenuItem1.Click
+        Cursor.Current = Cursors.WaitCursor
+        mTipRep = 0
+        Dim nInstance As New frmAnv_ManInformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub EnImporteToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnImporteToolStripMenuItem1.Click
+        Cursor.Current = Cursors.WaitCursor
+        mTipRep = 1
+        Dim nInstance As New frmAnv_ManInformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub AsignarPlusAGruposToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AsignarPlusAGruposToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        Dim nInstance As New frmAnv_ManAsignaPluGrupo()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
 End Class
