@@ -1,0 +1,139 @@
+''' <summary>
+''' Informe de ventas, su formato y los plus de los grupos, abiertos como los abren sus opciones del
+''' menú (mTipRep y ShowDialog).
+''' </summary>
+Public Class InformeTests
+
+    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
+    Private Const strBD As String = "BDAnv_000999_2024"
+
+    ''' <summary>BDAnv con las tablas de los pasos 5 y 6, ventas de enero a marzo de 2024, el grupo 001 y dos salones.</summary>
+    Private Shared Sub BaseInforme()
+        modstrcnnBDANV = EsquemaTests.Crear_BD(strBD, "BDAnv.sql")
+        For Each strInicio In {"CREATE TABLE AnvPer", "CREATE VIEW vwPer", "CREATE TABLE AnvPei", "CREATE VIEW vwPei", "CREATE TABLE AnvCatPlu", "CREATE VIEW vwCatPlu",
+                               "CREATE TABLE AnvSalon", "CREATE VIEW vwSalon", "CREATE TABLE AnvVtaSalon", "CREATE TABLE AnvGpo", "CREATE VIEW vwGpo", "CREATE TABLE AnvRef", "CREATE VIEW vwRef"}
+            Ejecutar(strBD, SqlDelPrograma(strMenu, strInicio))
+        Next
+        For Each v In {"'10101', '20240305', '1', 4, 100", "'10101', '20240310', '1', 2, 50", "'10101', '20240210', '1', 1, 25",
+                       "'20101', '20240310', '2', 3, 30", "'20202', '20240115', '2', 5, 40", "'20202', '20240310', '2', 9, 0"}
+            Ejecutar(strBD, "INSERT INTO AnvVtaPlu (AnvVtaPlu_Plu, AnvVtaPlu_Fecha, AnvVtaPlu_Sup, AnvVtaPlu_VtaUnidades, AnvVtaPlu_VtaImporte) VALUES (" & v & ")")
+        Next
+        For Each v In {"'20240115', 40", "'20240210', 25", "'20240305', 100", "'20240310', 80"}
+            Ejecutar(strBD, "INSERT INTO AnvVtaTot (AnvVtaTot_Fecha, AnvVtaTot_Importe) VALUES (" & v & ")")
+        Next
+        Ejecutar(strBD, "INSERT INTO AnvGpo VALUES ('001', 'BEBIDAS')")
+        Ejecutar(strBD, "INSERT INTO AnvSalon VALUES ('01', 'TERRAZA', '000001', '000500'), ('02', 'BARRA', '000501', '000999')")
+        Ejecutar(strBD, "INSERT INTO AnvVtaSalon VALUES ('0120240310', '20240310', '01', 500, 80, 10, 20), ('0120240305', '20240305', '01', 300, 48, 5, 10)")
+    End Sub
+
+    ''' <summary>Imprime el informe y devuelve, por reporte, los datos que recibió cada frmAnv_ImpReportes.</summary>
+    Private Shared Function Imprimir(ByVal frm As frmAnv_InformeVtas) As Dictionary(Of String, DataTable)
+        Dim reportes As New Dictionary(Of String, DataTable)
+        Using tm As New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler tm.Tick, Sub()
+                                    For Each r In Application.OpenForms.OfType(Of frmAnv_ImpReportes)().Where(Function(x) x.Visible).ToList()
+                                        reportes(r.CrystalReportViewer1.ReportSource.GetType().Name) = modDataView.ToTable()
+                                        r.Close()
+                                    Next
+                                End Sub
+            tm.Start()
+            frm.dtpFecVta.Value = New Date(2024, 3, 10)
+            frm.ImprimirToolStripButton.PerformClick()
+        End Using
+        frm.Close()
+        Return reportes
+    End Function
+
+    Private Shared Function Informe(ByVal intTipRep As Integer) As Dictionary(Of String, DataTable)
+        Dim reportes As Dictionary(Of String, DataTable) = Nothing
+        ConsultasTests.AlAbrir(Of frmAnv_InformeVtas)(Sub(f) reportes = Imprimir(f))
+        modRep = 95 : mTipRep = intTipRep
+        Using frm As New frmAnv_InformeVtas
+            frm.ShowDialog()
+        End Using
+        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        Return reportes
+    End Function
+
+    Private Shared Function Valores(ByVal dr As DataRow, ParamArray strCols() As String) As Decimal()
+        Return strCols.Select(Function(c) CDec(dr(c))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Unidades_PlusDelGrupoYFormatoGuardadoDanDiaMesYAno()
+        BaseInforme()
+        ConsultasTests.AlAbrir(Of frmAnv_ManAsignaPluGrupo)(Sub(f)
+                                                                f.txtGpo.Text = "001"
+                                                                For Each strPlu In {"20101", "20202"}
+                                                                    f.txtPlu.Text = strPlu
+                                                                    f.GuardarToolStripButton.PerformClick()
+                                                                Next
+                                                                Assert.Equal("BEBIDAS", f.lblNomGpo.Text)
+                                                                Assert.Equal("2", f.lblReg.Text)
+                                                                f.Close()
+                                                            End Sub)
+        Using frm As New frmAnv_ManAsignaPluGrupo
+            frm.ShowDialog()
+        End Using
+        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+
+        ConsultasTests.AlAbrir(Of frmAnv_ManInformeVtas)(Sub(f)
+                                                             f.txtPos.Text = "001"
+                                                             f.txtPlu1.Text = "10101"
+                                                             f.txtDes1.Text = "TACOS"
+                                                             f.cmbTip2.SelectedIndex = 1
+                                                             f.txtPlu2.Text = "001"
+                                                             f.GuardarToolStripButton.PerformClick()
+                                                             f.txtPos.Text = "001"      'ya existe: se modifica
+                                                             Assert.Equal("10101", f.txtPlu1.Text)
+                                                             f.txtDes2.Text = "BEBIDAS"
+                                                             f.GuardarToolStripButton.PerformClick()
+                                                             Assert.Equal("1", f.lblReg.Text)
+                                                             f.Close()
+                                                         End Sub)
+        mTipRep = 0
+        Using frm As New frmAnv_ManInformeVtas
+            frm.ShowDialog()
+        End Using
+        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+
+        Dim reportes = Informe(0)
+        Dim dr = reportes("cyrInformeVtas").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"TACOS", "BEBIDAS"}, {dr("aDes1").ToString.Trim, dr("aDes2").ToString.Trim})
+        Assert.Equal({2D, 6D, 7D}, Valores(dr, "aDia1", "aMes1", "aAno1"))
+        Assert.Equal({3D, 3D, 8D}, Valores(dr, "aDia2", "aMes2", "aAno2"))      'cola y agua; sin importe no cuenta
+        Assert.True(IsDBNull(dr("aDia3")))
+        Dim drSal = reportes("cyrInformeVtasSalon").Rows.Cast(Of DataRow).Single()   'BARRA no tiene venta
+        Assert.Equal("TERRAZA", drSal("aDes").ToString.Trim)
+        Assert.Equal({500D, 800D, 800D, 20D, 30D, 30D, 25D, 26.67D}, Valores(drSal, "aDia", "aMes", "aAno", "aPed", "aPem", "aPea", "aPod", "aPom"))
+    End Sub
+
+    <Fact>
+    Public Sub Importe_FormatoGuardadoDaDiaMesAnoYPorcentajes()
+        BaseInforme()
+        Ejecutar(strBD, "INSERT INTO AnvRef (AnvRef_Cve, AnvRef_Plu, AnvRef_Des) VALUES ('001', '20101', 'COLA'), ('001', '20202', 'AGUA')")
+        ConsultasTests.AlAbrir(Of frmAnv_ManInformeVtas)(Sub(f)
+                                                             Assert.False(f.txtPlu3.Visible)
+                                                             f.txtPos.Text = "001"
+                                                             f.txtPlu1.Text = "1"       'supercategoría
+                                                             f.cmbTip2.SelectedIndex = 1
+                                                             f.txtPlu2.Text = "001"
+                                                             f.GuardarToolStripButton.PerformClick()
+                                                             f.Close()
+                                                         End Sub)
+        mTipRep = 1
+        Using frm As New frmAnv_ManInformeVtas
+            frm.ShowDialog()
+        End Using
+        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+
+        Dim reportes = Informe(1)
+        Dim dr = reportes("cyrInformeVtasImp").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({50D, 150D, 175D}, Valores(dr, "aDia1", "aMes1", "aAno1"))
+        Assert.Equal({30D, 30D, 70D}, Valores(dr, "aDia2", "aMes2", "aAno2"))
+        'sobre la venta neta de AnvVtaTot: 80 el día, 180 el mes, 245 el año
+        Assert.Equal({62.5D, 83.33D, 71.43D, 37.5D}, Valores(dr, "aPd1", "aPm1", "aPa1", "aPd2"))
+        Assert.True(reportes.ContainsKey("cyrInformeVtasSalon"))
+    End Sub
+
+End Class
