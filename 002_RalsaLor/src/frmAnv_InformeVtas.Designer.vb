@@ -356,7 +356,7 @@ Partial Class frmAnv_InformeVtas
         'SalPea
         '
         Me.SalPea.Alignment = System.Windows.Forms.HorizontalAlignment.Right
-        Me.SalPea.Format = "#,##0.00"
+        Me.SalPea.Format = "#,##0"
         Me.SalPea.FormatInfo = Nothing
         Me.SalPea.HeaderText = "Personas año"
         Me.SalPea.MappingName = "aPea"

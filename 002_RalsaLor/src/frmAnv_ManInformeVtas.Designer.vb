@@ -330,7 +330,7 @@ Partial Class frmAnv_ManInformeVtas
         Me.Plu1.MappingName = "aPlu1"
         Me.Plu1.NullText = ""
         Me.Plu1.ReadOnly = True
-        Me.Plu1.Width = 45
+        Me.Plu1.Width = 55
         '
         'Des1
         '
@@ -350,7 +350,7 @@ Partial Class frmAnv_ManInformeVtas
         Me.Plu2.MappingName = "aPlu2"
         Me.Plu2.NullText = ""
         Me.Plu2.ReadOnly = True
-        Me.Plu2.Width = 45
+        Me.Plu2.Width = 55
         '
         'Des2
         '
@@ -370,7 +370,7 @@ Partial Class frmAnv_ManInformeVtas
         Me.Plu3.MappingName = "aPlu3"
         Me.Plu3.NullText = ""
         Me.Plu3.ReadOnly = True
-        Me.Plu3.Width = 45
+        Me.Plu3.Width = 55
         '
         'Des3
         '
