@@ -552,4 +552,51 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Sub CierreAnualToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CierreAnualToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        mCieAnu = 0
+        Dim nInstance As New frmAnv_ManCieAnu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ConsultarSeguridadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultarSeguridadToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 90
+        Dim nInstance As New frmSeg_ConsultarSeguridad()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub BorrarSeguridadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarSeguridadToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        Dim nInstance As New frmSeg_BorrarSeguridad()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ReporteDetalleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReporteDetalleToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 92
+        Dim nInstance As New frmAnv_RepProVta()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ReporteResúmenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReporteResúmenToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 93
+        Dim nInstance As New frmAnv_RepProVta()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ReporteAnualToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReporteAnualToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 88
+        Dim nInstance As New frmAnv_RepProVta()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
 End Class
