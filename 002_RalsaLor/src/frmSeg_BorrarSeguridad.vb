@@ -35,20 +35,19 @@ Public Class frmSeg_BorrarSeguridad
     End Sub
 
     Private Sub IniciarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IniciarToolStripButton.Click
-        Dim intRegs As Integer
         Dim cnnBDSeg As New SqlConnection(modstrCnnBDSEG)
         Try
             cnnBDSeg.Open()
             Dim cmdSeg As New SqlCommand("DELETE FROM SegBitacora WHERE SegBitacora_Fecha < @Fecha", cnnBDSeg)
             cmdSeg.Parameters.AddWithValue("@Fecha", dtpFecha.Value.Date.AddDays(1))
-            intRegs = cmdSeg.ExecuteNonQuery()
+            cmdSeg.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
             cnnBDSeg.Close()
         End Try
-        lblMsg.Text = "Se borraron " & intRegs.ToString & " registros hasta el " & dtpFecha.Value.ToShortDateString
+        lblMsg.Text = "Se borraron los registros hasta el " & dtpFecha.Value.ToShortDateString
         strTipo = "P"
         strActividad = "Proceso: Fueron borrados los registros de seguridad hasta el " & dtpFecha.Value.ToShortDateString
         Registra_seguridad()

@@ -1,0 +1,229 @@
+''' <summary>
+''' Cierre anual, consultar y borrar seguridad y reportes de promotores de venta, cada forma abierta
+''' como la abre su opción del menú (modRep y ShowDialog).
+''' </summary>
+Public Class CierreTests
+
+    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
+
+    ''' <summary>Abre la forma como su opción del menú y corre accion sobre ella (accion la cierra).</summary>
+    Private Shared Sub Abrir(Of T As {Form, New})(ByVal intRep As Integer, ByVal accion As Action(Of T))
+        If intRep <> 0 Then modRep = intRep
+        ConsultasTests.AlAbrir(Of T)(accion)
+        Using frm As New T
+            frm.ShowDialog()
+        End Using
+        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+    End Sub
+
+    ''' <summary>Oprime Imprimir y devuelve el reporte y sus parámetros (strTxt) y sus renglones en el visor.</summary>
+    Private Shared Function Imprime(ByVal btn As ToolStripButton, ByRef strTxt As String) As DataTable
+        Dim dt As New DataTable, strT As String = ""
+        ConsultasTests.AlAbrir(Of frmAnv_ImpReportes)(Sub(r)
+                                                          Dim vis = r.CrystalReportViewer1
+                                                          strT = vis.ReportSource.GetType().Name & vbLf & vis.Controls.OfType(Of TextBox)().Single().Text
+                                                          Dim grd = vis.Controls.OfType(Of DataGridView)().Single()
+                                                          For Each c As DataGridViewColumn In grd.Columns
+                                                              dt.Columns.Add(c.Name)
+                                                          Next
+                                                          For Each g As DataGridViewRow In grd.Rows
+                                                              dt.Rows.Add(g.Cells.Cast(Of DataGridViewCell)().Select(Function(x) x.Value).ToArray())
+                                                          Next
+                                                          r.Close()
+                                                      End Sub)
+        btn.PerformClick()
+        strTxt = strT
+        Return dt
+    End Function
+
+    Private Shared Function Bitacora() As List(Of String)
+        Dim lst As New List(Of String)
+        Using cnn As New SqlConnection(modstrCnnBDSEG)
+            cnn.Open()
+            Dim dar = New SqlCommand("SELECT * FROM SegBitacora ORDER BY SegBitacora_Fecha, SegBitacora_Actividad", cnn).ExecuteReader()
+            While dar.Read()
+                lst.Add(dar.GetString(0).Trim & " " & dar.GetString(3))
+            End While
+        End Using
+        Return lst
+    End Function
+
+    Private Shared Sub Registra(ByVal strUsr As String, ByVal strAct As String)
+        modClaveUsuarioAcceso = strUsr
+        modNombreUsuarioAcceso = "U" & strUsr
+        strTipo = "E"
+        strActividad = strAct
+        Registra_seguridad()
+    End Sub
+
+    <Fact>
+    Public Sub ConsultarSeguridad_ElUsuarioElegidoYSuReporte()
+        modstrCnnBDSEG = EsquemaTests.Crear_BD("BDSeg", "BDSeg.sql")
+        Ejecutar("BDSeg", "INSERT INTO SegUsuarios VALUES ('0007', '1', 'ANA LOPEZ', 'ANA', 'x')")
+        Ejecutar("BDSeg", "INSERT INTO SegUsuarios VALUES ('0008', '1', 'LUIS PEREZ', 'LUIS', 'y')")
+        Registra("0007", "Entrada")
+        Registra("0008", "Entrada")
+        Registra("0007", "Salida")
+        Dim lstGrid As New List(Of String), strNom As String = "", strTxt As String = ""
+        Dim lstRep As DataTable = Nothing
+        Abrir(Of frmSeg_ConsultarSeguridad)(90, Sub(f)
+                                                    Assert.Equal("3", f.lblReg.Text)
+                                                    ConsultasTests.AlAbrir(Of frmSeg_ConsultarUsuarios)(
+                                                        Sub(c)
+                                                            c.grdUsuarios.CurrentRowIndex = If(c.grdUsuarios.Item(0, 0).ToString = "0007", 0, 1)
+                                                            c.InsertarToolStripButton.PerformClick()
+                                                        End Sub)
+                                                    f.MenuItem1.PerformClick()
+                                                    strNom = f.lblDescripcion.Text
+                                                    For Each r As DataRowView In CType(f.grdVenta.DataSource, DataView)
+                                                        lstGrid.Add(r("SegBitacora_NumeroUsuario").ToString.Trim & " " & r("SegBitacora_Actividad").ToString)
+                                                    Next
+                                                    lstRep = Imprime(f.ImprimirToolStripButton1, strTxt)
+                                                    f.Close()
+                                                End Sub)
+        Assert.Equal("ANA LOPEZ", strNom)
+        Assert.Equal({"0007 Entrada", "0007 Salida"}, lstGrid.OrderBy(Function(x) x))
+        Assert.StartsWith("cyrRepSeguridad", strTxt)
+        Assert.Contains("Usuario: 0007 ANA LOPEZ", strTxt)
+        Assert.Equal(2, lstRep.Rows.Count)
+        Assert.Contains("0007 Reporte: Bitácora de seguridad", Bitacora())     'la impresión queda registrada
+    End Sub
+
+    <Fact>
+    Public Sub BorrarSeguridad_DejaSoloLoPosteriorALaFecha()
+        modstrCnnBDSEG = EsquemaTests.Crear_BD("BDSeg", "BDSeg.sql")
+        Registra("0007", "Entrada vieja")
+        Using cnn As New SqlConnection(modstrCnnBDSEG)
+            cnn.Open()
+            Dim cmd As New SqlCommand("UPDATE SegBitacora SET SegBitacora_Fecha = @Fec", cnn)
+            cmd.Parameters.AddWithValue("@Fec", Today.AddDays(-10))
+            cmd.ExecuteNonQuery()
+        End Using
+        Registra("0008", "Entrada nueva")
+        Dim datPropuesta As Date, strMsg As String = ""
+        Abrir(Of frmSeg_BorrarSeguridad)(0, Sub(f)
+                                                datPropuesta = f.dtpFecha.Value.Date
+                                                f.dtpFecha.Value = Today.AddDays(-5)
+                                                f.IniciarToolStripButton.PerformClick()
+                                                strMsg = f.lblMsg.Text
+                                                f.Close()
+                                            End Sub)
+        Assert.Equal(Today.AddDays(-10), datPropuesta)       'propone la fecha más antigua
+        Assert.StartsWith("Se borraron los registros hasta el", strMsg)
+        Assert.Equal({"0008 Entrada nueva", "0008 Proceso: Fueron borrados los registros de seguridad hasta el " & Today.AddDays(-5).ToShortDateString}, Bitacora())
+    End Sub
+
+    <Fact>
+    Public Sub CierreAnual_PasaElVectorAlAnoSiguienteSoloConSuBase()
+        modstrCnnBDSEG = EsquemaTests.Crear_BD("BDSeg", "BDSeg.sql")
+        modSvrSql = strServidor
+        modPswSql = strClave
+        modClaveLicencia = "000914"
+        Dim intAno = Today.Year - 1
+        Ejecutar("master", "DROP DATABASE IF EXISTS BDAnv_000914_" & Today.Year)
+        Dim strMsg As String = "", bolIniciar As Boolean
+        Dim Cierre = Sub(strVec As String, bolClic As Boolean)
+                         Ejecutar("BDSeg", "DELETE FROM SegAnos")
+                         Ejecutar("BDSeg", "INSERT INTO SegAnos VALUES ('0001', '" & strVec & "')")
+                         Abrir(Of frmAnv_ManCieAnu)(0, Sub(f)
+                                                           bolIniciar = f.IniciarToolStripButton.Enabled
+                                                           If bolClic Then f.IniciarToolStripButton.PerformClick()
+                                                           strMsg = f.lblMsg.Text
+                                                           f.Close()
+                                                       End Sub)
+                     End Sub
+        Dim strOtros = String.Concat(Enumerable.Repeat("2010", 16))     'años de los otros sistemas
+        Dim strVector = strOtros & intAno & "2011"         'sistema 17: posiciones 65 a 68
+        Cierre(strOtros & Today.Year & "2011", False)
+        Assert.False(bolIniciar)
+        Assert.Equal("El año " & Today.Year & " no ha terminado", strMsg)
+        Cierre(strVector, False)
+        Assert.False(bolIniciar)
+        Assert.Equal("No existe la base de datos del año " & Today.Year, strMsg)
+
+        CrearBase("BDAnv_000914_" & Today.Year)
+        mCieAnu = 0
+        Cierre(strVector, True)
+        Assert.True(bolIniciar)
+        Assert.Equal(1, mCieAnu)
+        Using cnn As New SqlConnection(modstrCnnBDSEG)
+            cnn.Open()
+            Assert.Equal(strOtros & Today.Year & "2011", New SqlCommand("SELECT SegAnos_VectorAnos FROM SegAnos", cnn).ExecuteScalar().ToString.Trim)
+        End Using
+        Assert.EndsWith("Proceso: Cierre anual del año " & intAno, Bitacora().Last)
+    End Sub
+
+    ''' <summary>Promotores y cuentas como los graba la acumulación diaria (Alta_ProVta, Grabar_CtaProVta).</summary>
+    Private Shared Sub BasePromotores()
+        CrearBase("BDAnv_000914_2024", SqlDelPrograma(strMenu, "CREATE TABLE AnvRps"), SqlDelPrograma(strMenu, "CREATE VIEW vwRps"),
+                  SqlDelPrograma(strMenu, "CREATE TABLE AnvCta"), SqlDelPrograma(strMenu, "CREATE VIEW vwCta"),
+                  "INSERT INTO AnvRps VALUES ('P01','ALTA AUTOMATICA')", "INSERT INTO AnvRps VALUES ('P02','JUAN')",
+                  "INSERT INTO AnvRps VALUES ('P03','SIN VENTA')",
+                  "INSERT INTO AnvCta VALUES ('P01','20240105','13:05','000001','C1','3','100.50','1')",
+                  "INSERT INTO AnvCta VALUES ('P01','20240120','14:00','000002','C2','2','50','1')",
+                  "INSERT INTO AnvCta VALUES ('P02','20240120','14:10','000003','C3','1','30','2')",
+                  "INSERT INTO AnvCta VALUES ('P01','20240210','20:00','000004','C4','4','200','1')",
+                  "INSERT INTO AnvCta VALUES ('P02','20240301','21:00','000005','C5','2','70','1')")
+        modstrcnnBDANV = Conexion("BDAnv_000914_2024")
+        modAno = "2024"
+        modNombreEmpresa = "Restaurante Prueba"
+        mMet = 0
+    End Sub
+
+    ''' <summary>Abre el reporte de promotores con intRep, fija fechas (y promotor), imprime y devuelve los renglones del visor.</summary>
+    Private Shared Function Promotores(ByVal intRep As Integer, ByRef strTxt As String, ByRef strTot As String,
+                                       Optional ByVal datIni As Date = Nothing, Optional ByVal datFin As Date = Nothing,
+                                       Optional ByVal bolP01 As Boolean = False) As DataTable
+        Dim lst As DataTable = Nothing, strT As String = "", strV As String = ""
+        BasePromotores()
+        Abrir(Of frmAnv_RepProVta)(intRep, Sub(f)
+                                               If datIni <> Nothing Then f.dtpFechaIni.Value = datIni
+                                               If datFin <> Nothing Then f.dtpFechaFin.Value = datFin
+                                               If bolP01 Then
+                                                   ConsultasTests.AlAbrir(Of frmAnv_ConsultarRps)(Sub(c)
+                                                                                                     c.grdPlu.CurrentRowIndex = 0
+                                                                                                     c.InsertarToolStripButton.PerformClick()
+                                                                                                 End Sub)
+                                                   f.MenuItem1.PerformClick()
+                                               End If
+                                               strV = f.lblReg.Text & " " & f.lblCta.Text & " " & f.lblPer.Text & " " & f.lblVta.Text
+                                               lst = Imprime(f.ImprimirToolStripButton1, strT)
+                                               f.Close()
+                                           End Sub)
+        strTxt = strT
+        strTot = strV
+        Return lst
+    End Function
+
+    <Fact>
+    Public Sub PromotoresDetalle_LasCuentasDelPromotorEnElRango()
+        Dim strTxt As String = "", strTot As String = ""
+        Dim lst = Promotores(92, strTxt, strTot, #1/1/2024#, #1/31/2024#, True)
+        Assert.StartsWith("cyrPromVtaDet", strTxt)
+        Assert.Contains("RangoFechas: Ventas Del " & #1/1/2024#.ToShortDateString & " al " & #1/31/2024#.ToShortDateString, strTxt)
+        Assert.Equal({"000001", "000002"}, lst.Rows.Cast(Of DataRow)().Select(Function(r) r("aFol").ToString.Trim))
+        Assert.Equal("2 2 5 150.50", strTot)
+    End Sub
+
+    <Fact>
+    Public Sub PromotoresResumen_SumaLasCuentasDeCadaPromotor()
+        Dim strTxt As String = "", strTot As String = ""
+        Dim lst = Promotores(93, strTxt, strTot, #1/1/2024#, #2/29/2024#)
+        Assert.StartsWith("cyrPromRes", strTxt)
+        Assert.Equal({"P01 3 9 350.50", "P02 1 1 30.00"},
+                     lst.Rows.Cast(Of DataRow)().Select(Function(r) r("aCve").ToString.Trim & " " & r("aCtas").ToString & " " &
+                                            r("aPer").ToString & " " & CDec(r("aVta")).ToString("0.00")))
+        Assert.Equal("2 4 10 380.50", strTot)
+    End Sub
+
+    <Fact>
+    Public Sub PromotoresAnual_LaVentaDeCadaMesPorPromotor()
+        Dim strTxt As String = "", strTot As String = ""
+        Dim lst = Promotores(88, strTxt, strTot)
+        Assert.StartsWith("cyrPromotVta", strTxt)
+        Dim Mes = Function(r As DataRow) String.Join(" ", {"aCve", "aEne", "aFeb", "aMar", "aTot"}.Select(Function(c) r(c).ToString.Trim))
+        Assert.Equal({"P01 150.50 200.00 0.00 350.50", "P02 30.00 0.00 70.00 100.00", "P03 0.00 0.00 0.00 0.00"}, lst.Rows.Cast(Of DataRow)().Select(Mes))
+        Assert.Equal("450.50", strTot.Split(" "c).Last)
+    End Sub
+
+End Class
