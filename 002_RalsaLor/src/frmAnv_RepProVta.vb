@@ -31,7 +31,7 @@ Public Class frmAnv_RepProVta
                 Me.Text = Me.Text & " - Reporte Anual " & modAno
                 GroupBox3.Visible = False
                 GroupBox4.Visible = False
-                Estilo_grid("aCve|Promotor|45", "aNom|Nombre|130", "aEne|Ene|50", "aFeb|Feb|50", "aMar|Mar|50", "aAbr|Abr|50",
+                Estilo_grid("aCve|Promotor|55", "aNom|Nombre|120", "aEne|Ene|50", "aFeb|Feb|50", "aMar|Mar|50", "aAbr|Abr|50",
                             "aMay|May|50", "aJun|Jun|50", "aJul|Jul|50", "aAgo|Ago|50", "aSep|Sep|50", "aOct|Oct|50",
                             "aNov|Nov|50", "aDic|Dic|50", "aTot|Total|70")
         End Select
@@ -68,6 +68,8 @@ Public Class frmAnv_RepProVta
             col.ReadOnly = True
             If a(0) = "aVta" Or a(0) = "aTot" Or Array.IndexOf(aMes, a(0)) >= 0 Then
                 col.Format = "#,##0.00"
+                col.Alignment = HorizontalAlignment.Right
+            ElseIf a(0) = "aCtas" Or a(0) = "aPer" Then
                 col.Alignment = HorizontalAlignment.Right
             ElseIf a(0) = "aFec" Then
                 col.Format = "dd/MM/yyyy"
