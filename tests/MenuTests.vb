@@ -123,6 +123,7 @@ PorDiaHorAnalitico frmAnv_VentasHora modRep=26 mTipRep=0
 PorDiaHorAnaliticolLocalización frmAnv_VentasHoraLoc modRep=26 mTipRep=1
 ResumenPorSupercategoria frmAnv_FecSup modRep=31
 ResumenPorSubcategoria frmAnv_FecSub modRep=37
+ResumenPorPlu frmAnv_FecPlu modRep=40
 ResumenPorHoraLocalización frmAnv_FecHorLoc modRep=57 mTipRep=1
 AnualVentasNetas frmAnv_Anual2 modRepP=01 lblTitRep=Ventas Netas
 AnualVentasIva frmAnv_Anual2 modRepP=02 lblTitRep=Iva

@@ -552,4 +552,165 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Sub PorDiaHorPorSupercategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorSupercategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 27
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub PorDiaHorPorCategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorCategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 28
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub PorDiaHorPorSubcategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorSubcategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 29
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub PorDiaHorPorPluToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PorDiaHorPorPluToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 30
+        Dim nInstance As New frmAnv_HorPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorCategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorCategoriaToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 34
+        Dim nInstance As New frmAnv_FecCat()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorEmpleadoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorEmpleadoToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 54
+        Dim nInstance As New frmAnv_FecMro()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorHoraToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorHoraToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 57
+        mTipRep = 0
+        Dim nInstance As New frmAnv_FecHor()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorLocaliToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorLocaliToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 60
+        Dim nInstance As New frmAnv_FecLoc()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ResumenPorTipoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorTipoToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 63
+        Dim nInstance As New frmAnv_FecTip()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ConcInfEnUnidadesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConcInfEnUnidadesToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 95
+        mTipRep = 0
+        Dim nInstance As New frmAnv_InformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ConcInfEnImporteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConcInfEnImporteToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 95
+        mTipRep = 1
+        Dim nInstance As New frmAnv_InformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub EnUnidadesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnUnidadesToolStripMenuItem1.Click
+        Cursor.Current = Cursors.WaitCursor
+        mTipRep = 0
+        Dim nInstance As New frmAnv_ManInformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub EnImporteToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnImporteToolStripMenuItem1.Click
+        Cursor.Current = Cursors.WaitCursor
+        mTipRep = 1
+        Dim nInstance As New frmAnv_ManInformeVtas()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub AsignarPlusAGruposToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AsignarPlusAGruposToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        Dim nInstance As New frmAnv_ManAsignaPluGrupo()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub CierreAnualToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CierreAnualToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        mCieAnu = 0
+        Dim nInstance As New frmAnv_ManCieAnu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ConsultarSeguridadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultarSeguridadToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 90
+        Dim nInstance As New frmSeg_ConsultarSeguridad()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub BorrarSeguridadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarSeguridadToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        Dim nInstance As New frmSeg_BorrarSeguridad()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ReporteDetalleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReporteDetalleToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 92
+        Dim nInstance As New frmAnv_RepProVta()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ReporteResúmenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReporteResúmenToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 93
+        Dim nInstance As New frmAnv_RepProVta()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub ReporteAnualToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReporteAnualToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 88
+        Dim nInstance As New frmAnv_RepProVta()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
 End Class

@@ -145,6 +145,14 @@ Partial Public Class frmAnv_MenuPrincipal
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Sub ResumenPorPluToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResumenPorPluToolStripMenuItem.Click
+        Cursor.Current = Cursors.WaitCursor
+        modRep = 40
+        Dim nInstance As New frmAnv_FecPlu()
+        nInstance.ShowDialog()
+        Cursor.Current = Cursors.Default
+    End Sub
+
     Private Sub AnualVentasNetasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnualVentasNetasToolStripMenuItem.Click
         Exhibe_Anual2("01", "Ventas Netas")
     End Sub
