@@ -4,8 +4,8 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class frmAnv_ManAcuDiaAnt
     Inherits System.Windows.Forms.Form
 
-    Private cnnBDAnvVod As SqlConnection
-    Private cnnBDCat As SqlConnection
+    Private cnnBDAnvVod As New SqlConnection
+    Private cnnBDCat As New SqlConnection
 
     Private dasAnv As DataSet
 

@@ -4,17 +4,17 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     Inherits System.Windows.Forms.Form
 
     'Declaro las conexiones
-    Dim cnnBDSum As SqlConnection
-    Dim cnnBDPlu As SqlConnection
-    Dim cnnBDCla As SqlConnection
-    Dim cnnBDCtas As SqlConnection
-    Dim cnnBDTve As SqlConnection
-    Dim dapCtas As SqlDataAdapter
+    Dim cnnBDSum As New SqlConnection
+    Dim cnnBDPlu As New SqlConnection
+    Dim cnnBDCla As New SqlConnection
+    Dim cnnBDCtas As New SqlConnection
+    Dim cnnBDTve As New SqlConnection
+    Dim dapCtas As New SqlDataAdapter
     Dim dasCtas As DataSet
     Dim strCtas As String
     Dim davCtas As DataView
     Dim datCtas As DataTable
-    Dim dapTve As SqlDataAdapter
+    Dim dapTve As New SqlDataAdapter
     Dim dasTve As DataSet
     Dim strTve As String
     Dim davTve As DataView

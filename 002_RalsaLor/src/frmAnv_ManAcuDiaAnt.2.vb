@@ -5,16 +5,16 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
 #End Region
 
-    Dim cnnBDAnv As System.Data.SqlClient.SqlConnection
-    Dim cnnBDAnvPlu As System.Data.SqlClient.SqlConnection
-    Dim dapPlu As System.Data.SqlClient.SqlDataAdapter
+    Dim cnnBDAnv As New System.Data.SqlClient.SqlConnection
+    Dim cnnBDAnvPlu As New System.Data.SqlClient.SqlConnection
+    Dim dapPlu As New System.Data.SqlClient.SqlDataAdapter
     Dim strPlu As String
-    Dim dapVenta As System.Data.SqlClient.SqlDataAdapter
+    Dim dapVenta As New System.Data.SqlClient.SqlDataAdapter
     Dim dasVenta As DataSet
     Dim strVenta As String
     Dim davVenta As DataView
     Dim datVenta As DataTable
-    Dim dapAnv As System.Data.SqlClient.SqlDataAdapter
+    Dim dapAnv As New System.Data.SqlClient.SqlDataAdapter
     Dim strAnv As String
     Dim cmdDatos As System.Data.SqlClient.SqlCommand
     Dim darDatos As System.Data.SqlClient.SqlDataReader
@@ -156,21 +156,26 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             ' When both pickers hold the same date, the message reports a single day instead of
             ' counts.
             If dtpFecha1.Value <> dtpFecha2.Value Then
-                Beep()
-                MessageBox.Show("Fueron acumulados " & intDiasAcum.ToString & " días, de " & intMaxFecha.ToString & " solicitados" & Chr(13) & "Fueron borrados " & intVtaZro.ToString & " días sin Venta", "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                strMsgLog = "Fueron acumulados " & intDiasAcum.ToString & " días, de " & intMaxFecha.ToString & " solicitados" & Chr(13) & "Fueron borrados " & intVtaZro.ToString & " días sin Venta"
             Else
-                Beep()
-                MessageBox.Show("Fueron borrados " & intVtaZro.ToString & " días sin Venta", "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                strMsgLog = "Fueron borrados " & intVtaZro.ToString & " días sin Venta"
             End If
         Else
             If dtpFecha1.Value <> dtpFecha2.Value Then
-                Beep()
-                MessageBox.Show("Fueron acumulados " & intDiasAcum.ToString & " días, de " & intMaxFecha.ToString & " solicitados" & Chr(13), "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                strMsgLog = "Fueron acumulados " & intDiasAcum.ToString & " días, de " & intMaxFecha.ToString & " solicitados" & Chr(13)
             Else
-                Beep()
-                MessageBox.Show("Fue acumulado el día " & dtpFecha2.Value.ToShortDateString & "", "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                strMsgLog = "Fue acumulado el día " & dtpFecha2.Value.ToShortDateString & ""
             End If
         End If
+        ' mMet 0 lo muestra; 1 (desatendido) lo graba en la bitácora y cierra la forma
+        Select Case mMet
+            Case 0
+                Beep()
+                MessageBox.Show(strMsgLog, "Fin de proceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Case 1
+                Grabar_ErrLog()
+                Me.Invoke(New MethodInvoker(AddressOf Close))
+        End Select
     End Sub
 
     Private Sub Borrar_VtasCero()

@@ -473,7 +473,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
 
         ' The +1 makes the count inclusive, so equal dates still run the loop once.
-        intMaxFecha = DateDiff(intEquipo, dtpFecha1.Value.Date, dtpFecha2.Value.Date, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
+        intMaxFecha = DateDiff(CType(intEquipo, DateInterval), dtpFecha1.Value.Date, dtpFecha2.Value.Date, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
 
         'Este valor se obtiene de la resta de Fecha_Mayor-Fecha_Menor+1
 
@@ -684,8 +684,13 @@ Partial Public Class frmAnv_ManAcuDiaAnt
                 ' The warning appears only for a single date, so a range is not interrupted on
                 ' each missing day.
                 If dtpFecha1.Value = dtpFecha2.Value Then
-                    MessageBox.Show("No existe la venta del " & datFecha.Date.ToString, _
-                                     "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    strMsgLog = "No existe la venta del " & datFecha.Date.ToString
+                    Select Case mMet
+                        Case 0
+                            MessageBox.Show(strMsgLog, "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        Case 1
+                            Grabar_ErrLog()
+                    End Select
                 End If
 
 
@@ -694,8 +699,13 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Else
 
             If dtpFecha1.Value = dtpFecha2.Value Then
-                MessageBox.Show("No existe la venta del " & Mid(datFecha.Date.ToString, 1, 10), _
-"Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                strMsgLog = "No existe la venta del " & Mid(datFecha.Date.ToString, 1, 10)
+                Select Case mMet
+                    Case 0
+                        MessageBox.Show(strMsgLog, "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Case 1
+                        Grabar_ErrLog()
+                End Select
             End If
 
         End If

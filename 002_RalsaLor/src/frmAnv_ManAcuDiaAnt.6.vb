@@ -8,25 +8,26 @@ Imports Microsoft.Win32
 Imports System.Text
 Partial Public Class frmAnv_ManAcuDiaAnt
     Inherits System.Windows.Forms.Form
-    Private ZipForge1 As ComponentAce.Compression.ZipForge.ZipForge
+    Private ZipForge1 As New ComponentAce.Compression.ZipForge.ZipForge
     Dim strZip As String
 #Region " Código generado por el Diseñador de Windows Forms "
     Dim bolError As Boolean
-    Dim strPosb As String
+    Dim strPosb As String = "POS-B"
     Dim strPPosb As String
-    Dim strPosbxxx As String
-    Dim strPluToCsv As String
-    Dim strOrder1 As String
-    Dim strPathTrf As String
-    Dim strPathBak As String
+    Dim strPosbxxx As String = "POS-B.XXX"
+    Dim strPluToCsv As String = "PLUtoCSV.csv"
+    Dim strOrder1 As String = "ORDER1"
+    ' Carpetas en la raíz de la unidad del directorio actual, como las crean los arranques
+    Dim strPathTrf As String = Mid(CurDir(), 1, 2) & "\TrfAnv"
+    Dim strPathBak As String = Mid(CurDir(), 1, 2) & "\BDrive\ZBack"
     Dim strFue As String
     Dim strDes As String
-    Dim strPathPos As String
+    Dim strPathPos As String = Mid(CurDir(), 1, 2) & "\Pos"
     Dim strPtrRp As String
     Dim strCveProVta As String
 
 
-    Private cnnBDAnvPv2 As SqlClient.SqlConnection
+    Private cnnBDAnvPv2 As New SqlClient.SqlConnection
     Private proLoc As System.Diagnostics.Process
 #End Region
     Private Sub Leer_ProVta()
@@ -184,7 +185,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
     Private Sub Copiar_BKmmddaaaa()
         ' An empty or "000" location key uses the base backup folder. Any other key is appended
-        ' with no separator, so strPathBak must already end in "\".
+        ' with no separator, giving the \BDrive\ZBack<loc> folder that Instalar fills.
         If modClaveLoc = "" Or modClaveLoc = "000" Then
             ChDir(strPathBak)
         Else

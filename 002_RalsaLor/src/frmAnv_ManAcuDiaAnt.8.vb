@@ -7,9 +7,9 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
 
 #Region " Definiciones "
-    Private cnnBDAnvPv As SqlConnection
-    Private cnnBDMro As SqlConnection
-    Private dapMro As SqlDataAdapter
+    Private cnnBDAnvPv As New SqlConnection
+    Private cnnBDMro As New SqlConnection
+    Private dapMro As New SqlDataAdapter
     Private dasMro As DataSet
     Private davMro As DataView
     Private intJ, intK As Integer

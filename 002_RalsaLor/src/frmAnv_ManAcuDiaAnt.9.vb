@@ -9,7 +9,7 @@ Imports ZipForgeLib
 Partial Public Class frmAnv_ManAcuDiaAnt
     Inherits System.Windows.Forms.Form
 
-    Dim cnnBDAnvSum As SqlConnection
+    Dim cnnBDAnvSum As New SqlConnection
 
     Dim cmdSum As SqlCommand
     Dim strSum As String

@@ -367,7 +367,11 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     End Sub
 
 #End Region
-    Private Sub frmAnv_ManAcuDiaAnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub frmAnv_ManAcuDiaAnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' MinDate is set before MaxDate. modAno must give a year no later than today's, or the
         ' MaxDate line throws because it would fall below MinDate.
         dtpFecha1.MinDate = New Date(CInt(modAno), 1, 1)
@@ -404,5 +408,12 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             Me.Icon = myLogo.clase_icon
         Catch ex As Exception
         End Try
+
+        ' Desatendido (InsVtaAnv): acumula sin clic el día de venta que deja el arranque (ayer)
+        If mMet = 1 Then
+            dtpFecha1.Value = modDatVenta.Date
+            dtpFecha2.Value = modDatVenta.Date
+            AcumularToolStripButton_Click(AcumularToolStripButton, EventArgs.Empty)
+        End If
     End Sub
 End Class
