@@ -3,6 +3,11 @@ Partial Public Class frmAnv_MenuPrincipal
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
 #End Region
 
 End Class

@@ -229,6 +229,8 @@ Partial Public Class frmAnv_MenuPrincipal
         ' The sale date is yesterday; a run on the 10th works on the 9th. The dialog is modal, so
         ' the form closes only after it returns.
         modDatVenta = DateAdd(DateInterval.Day, -1, Today().Date())
+        ' Desatendido: la forma acumula sin clic, deja sus avisos en la bitácora y se cierra
+        mMet = 1
         Dim ND As New frmAnv_ManAcuDiaAnt
         ND.ShowDialog()
 

@@ -13,15 +13,15 @@ Partial Public Class frmAnv_MenuPrincipal
 
     Private ActualizaSsDat As dllActualizaSsDat.claActSsDat 'Clase ActualizaDll
     Private ActualizaSskey As dllActualizaSsKey.claActSsKey
-    Private claVersionAut As claseVersionAutorizada 'Clase para mandar llamar la ClaseVersionAutorizada.
+    Private claVersionAut As New claseVersionAutorizada 'Clase para mandar llamar la ClaseVersionAutorizada.
 
-    Private InstServSierra As dllInstServSierra.claInstServSierra
-    Private claLeerSSkey As claseLeerSSkey
-    Private claValFormatoFecha As claseValidarFormatoFecha
+    Private InstServSierra As New dllInstServSierra.claInstServSierra
+    Private claLeerSSkey As New claseLeerSSkey
+    Private claValFormatoFecha As New claseValidarFormatoFecha
     Private claLicsServidor As claseLicsServidor
-    Private InstalaLicencia As claseInstalaLicencia
+    Private InstalaLicencia As New claseInstalaLicencia
     'declaro conexiones que se vayan a utilizar.---
-    Private cnnBDANV As SqlConnection
+    Private cnnBDANV As New SqlConnection
     Private strcnnBDANV As String
 
     'Declaro variables para cargar el combo de Ciudades en el la pantalla de actualizar datos.---
@@ -75,7 +75,7 @@ Partial Public Class frmAnv_MenuPrincipal
     'Defino las variables para accesar a la Tabla de Parametros.---
 
     'Variables para la BDSEG.---
-    Dim dapParametros As SqlDataAdapter   'Defino la variable par el DataAdapter.---
+    Dim dapParametros As New SqlDataAdapter   'Defino la variable par el DataAdapter.---
     Dim dasParametros As DataSet      'Defino la variable para el DataSet.---
     Dim darParametros As SqlDataReader    'Defino la variable para el DataReader.---
     Dim cmdParametros As SqlCommand    'Defino la variable para el Command.---
@@ -92,7 +92,7 @@ Partial Public Class frmAnv_MenuPrincipal
     Dim strVectorOpciones As String
 
     'Defino las variables para accesar a la Tabla de Años.---
-    Dim cnnBDSEG As SqlConnection
+    Dim cnnBDSEG As New SqlConnection
     Dim dapAnos As SqlDataAdapter    'Defino la variable par el DataAdapter.---
     Dim dasAnos As DataSet       'Defino la variable para el DataSet.---
     Dim darTemp As SqlDataReader     'Defino la variable para el DataReader.---
@@ -219,8 +219,8 @@ Partial Public Class frmAnv_MenuPrincipal
 
     Dim ExisteCarpeta As Boolean
     Dim strDirUti As String
-    Dim claValUtiKeyDoc As claseValidaUtiKeyDoc
-    Dim FuncCls As EncDecMD5
+    Dim claValUtiKeyDoc As New claseValidaUtiKeyDoc
+    Dim FuncCls As New EncDecMD5
     Dim strNomSvr As String
 
     Dim strPathSsDat As String 'Path de ssdat
@@ -241,9 +241,9 @@ Partial Public Class frmAnv_MenuPrincipal
     ''' strcnnBDANV and strSvrSqlCnx, gets its own pool.
     ''' </summary>
     Dim strCnnBDAut As String
-    Dim claLic As claseLicenciamiento
+    Dim claLic As New claseLicenciamiento
     Private claManUsu As claseManualUsuario
-    Dim claLeerLicmacAdr As claseLeerLicMacAdr
+    Dim claLeerLicmacAdr As New claseLeerLicMacAdr
 
     Dim dapLic As SqlDataAdapter   'Defino la variable par el DataAdapter.---
     Dim cmdLic As SqlCommand    'Defino la variable para el Command.---

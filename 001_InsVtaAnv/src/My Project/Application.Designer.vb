@@ -1,0 +1,23 @@
+' Arranque de InsVtaAnv con el marco de aplicación de Visual Basic (MyType WindowsForms): la forma
+' principal es frmAnv_MenuPrincipal, que revisa la licencia, acumula el día anterior y se cierra.
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutDownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.InsVtaAnv.frmAnv_MenuPrincipal
+        End Sub
+
+    End Class
+
+End Namespace
