@@ -784,7 +784,6 @@ Partial Public Class frmAnv_MenuPrincipal
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.Menu = Me.MainMenu1
         Me.Name = "frmAnv_MenuPrincipal"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Sistema Análisis de Ventas - Menú Principal"
