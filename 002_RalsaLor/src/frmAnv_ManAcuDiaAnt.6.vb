@@ -112,16 +112,16 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Catch ex As Exception
         End Try
         Try
-            ' Mid(CurDir(), 1, 2) keeps only the drive, such as "C:", so the source and target
-            ' paths sit at that drive's root (\POS, \TrfAnv), not under strPathPos or strPathTrf.
-            strFue = Mid(CurDir(), 1, 2) & "\POS\POS-B"
-            strDes = Mid(CurDir(), 1, 2) & "\POS\BakPOS-B"
+            ' Mid(CurDir(), 1, 2) keeps only the drive, such as "C:", so the source sits at that
+            ' drive's root (\TrfAnv); the POS copies go to strPathPos, the folder just entered.
+            strFue = strPathPos & "\POS-B"
+            strDes = strPathPos & "\BakPOS-B"
             FileCopy(strFue, strDes)
         Catch ex As Exception
         End Try
         Try
-            strFue = Mid(CurDir(), 1, 2) & "\POS\POS-B.xxx"
-            strDes = Mid(CurDir(), 1, 2) & "\POS\BakPOS-B.xxx"
+            strFue = strPathPos & "\POS-B.XXX"
+            strDes = strPathPos & "\BakPOS-B.XXX"
             FileCopy(strFue, strDes)
         Catch ex As Exception
         End Try
@@ -136,13 +136,13 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         ChDir(strPathTrf)
         Try
             strFue = Mid(CurDir(), 1, 2) & "\TrfAnv\POS-B"
-            strDes = Mid(CurDir(), 1, 2) & "\POS\POS-B"
+            strDes = strPathPos & "\POS-B"
             FileCopy(strFue, strDes)
         Catch ex As Exception
         End Try
         Try
             strFue = Mid(CurDir(), 1, 2) & "\TrfAnv\POS-B.XXX"
-            strDes = Mid(CurDir(), 1, 2) & "\POS\POS-B.XXX"
+            strDes = strPathPos & "\POS-B.XXX"
             FileCopy(strFue, strDes)
         Catch ex As Exception
         End Try
@@ -162,14 +162,14 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Catch ex As Exception
         End Try
         Try
-            strFue = Mid(CurDir(), 1, 2) & "\POS\BakPOS-B"
-            strDes = Mid(CurDir(), 1, 2) & "\POS\POS-B"
+            strFue = strPathPos & "\BakPOS-B"
+            strDes = strPathPos & "\POS-B"
             FileCopy(strFue, strDes)
         Catch ex As Exception
         End Try
         Try
-            strFue = Mid(CurDir(), 1, 2) & "\POS\BakPOS-B.xxx"
-            strDes = Mid(CurDir(), 1, 2) & "\POS\POS-B.xxx"
+            strFue = strPathPos & "\BakPOS-B.XXX"
+            strDes = strPathPos & "\POS-B.XXX"
             FileCopy(strFue, strDes)
         Catch ex As Exception
         End Try

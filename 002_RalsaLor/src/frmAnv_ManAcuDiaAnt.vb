@@ -378,12 +378,12 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         dtpFecha1.MaxDate = Date.Today
         ' The start date goes in only after both bounds are set, so it lies inside the allowed
         ' range.
-        dtpFecha1.Text = (New Date(CInt(modAno), 1, 1)).ToString
+        dtpFecha1.Text = (New Date(CInt(modAno), 1, 1)).ToShortDateString
 
         dtpFecha2.MinDate = New Date(CInt(modAno), 1, 1)
         dtpFecha2.MaxDate = Date.Today
 
-        dtpFecha2.Text = Today.ToString
+        dtpFecha2.Text = Today.ToShortDateString
 
         Limite_Fechas()
         Activar_botones()
