@@ -160,6 +160,27 @@ AltaDeSalones frmAnv_ManAltaSalones
 Grupos frmAnv_ManAltaGrupos
 CrearreportePersonalizado frmAnv_ManCrearRepPer
 BorrarDíasAnteriores frmAnv_ManBorDiaAnt
+PorDiaHorPorSupercategoria frmAnv_HorPlu modRep=27
+PorDiaHorPorCategoria frmAnv_HorPlu modRep=28
+PorDiaHorPorSubcategoria frmAnv_HorPlu modRep=29
+PorDiaHorPorPlu frmAnv_HorPlu modRep=30
+ResumenPorCategoria frmAnv_FecCat modRep=34
+ResumenPorEmpleado frmAnv_FecMro modRep=54
+ResumenPorHora frmAnv_FecHor modRep=57 mTipRep=0
+ResumenPorLocali frmAnv_FecLoc modRep=60
+ResumenPorTipo frmAnv_FecTip modRep=63
+ConcInfEnUnidades frmAnv_InformeVtas modRep=95 mTipRep=0
+ConcInfEnImporte frmAnv_InformeVtas modRep=95 mTipRep=1
+EnUnidadesToolStripMenuItem1 frmAnv_ManInformeVtas mTipRep=0
+EnImporteToolStripMenuItem1 frmAnv_ManInformeVtas mTipRep=1
+AsignarPlusAGrupos frmAnv_ManAsignaPluGrupo
+AcumularDíasAnteriores frmAnv_ManAcuDiaAnt
+CierreAnual frmAnv_ManCieAnu
+ConsultarSeguridad frmSeg_ConsultarSeguridad modRep=90
+BorrarSeguridad frmSeg_BorrarSeguridad
+ReporteDetalle frmAnv_RepProVta modRep=92
+ReporteResúmen frmAnv_RepProVta modRep=93
+ReporteAnual frmAnv_RepProVta modRep=88
 ALtaDePromotores frmAnv_AltaRps
 Alta frmAnv_AltaMotCan
 Reporte frmAnv_ConsultaMotCan

@@ -367,19 +367,23 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     End Sub
 
 #End Region
-    Private Sub frmAnv_ManAcuDiaAnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub frmAnv_ManAcuDiaAnt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' MinDate is set before MaxDate. modAno must give a year no later than today's, or the
         ' MaxDate line throws because it would fall below MinDate.
         dtpFecha1.MinDate = New Date(CInt(modAno), 1, 1)
         dtpFecha1.MaxDate = Date.Today
         ' The start date goes in only after both bounds are set, so it lies inside the allowed
         ' range.
-        dtpFecha1.Text = (New Date(CInt(modAno), 1, 1)).ToString
+        dtpFecha1.Text = (New Date(CInt(modAno), 1, 1)).ToShortDateString
 
         dtpFecha2.MinDate = New Date(CInt(modAno), 1, 1)
         dtpFecha2.MaxDate = Date.Today
 
-        dtpFecha2.Text = Today.ToString
+        dtpFecha2.Text = Today.ToShortDateString
 
         Limite_Fechas()
         Activar_botones()
@@ -404,5 +408,12 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             Me.Icon = myLogo.clase_icon
         Catch ex As Exception
         End Try
+
+        ' Desatendido (InsVtaAnv): acumula sin clic el día de venta que deja el arranque (ayer)
+        If mMet = 1 Then
+            dtpFecha1.Value = modDatVenta.Date
+            dtpFecha2.Value = modDatVenta.Date
+            AcumularToolStripButton_Click(AcumularToolStripButton, EventArgs.Empty)
+        End If
     End Sub
 End Class
