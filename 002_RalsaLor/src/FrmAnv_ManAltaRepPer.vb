@@ -129,7 +129,8 @@ Public Class frmAnv_ManAltaRepPer
 		'Conocer el reglón seleccionado.
 		intCRI = grdCdx.CurrentRowIndex
 		'mandar posicionar en la primera columna de row seleccionado.
-		grdCdx.CurrentRowIndex = intCRI
+		' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+		If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
 		If Val(davCdx.Count) <= 0 Then
 		Else
 			'Asignar valores al formulario.
@@ -164,7 +165,8 @@ Public Class frmAnv_ManAltaRepPer
 				davCdx = dasCdx.Tables("tabCdx").DefaultView
 				' The last row is selected only when the grid already has a current row. An empty
 				' grid reports -1.
-				If grdCdx.CurrentRowIndex <> -1 Then
+				' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+				If Renglon_Actual(grdCdx) <> -1 Then
 					grdCdx.CurrentRowIndex = davCdx.Count - 1
 					grdCdx.Select(davCdx.Count - 1)
 				End If

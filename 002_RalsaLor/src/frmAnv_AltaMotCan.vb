@@ -145,7 +145,8 @@ Public Class frmAnv_AltaMotCan
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
         intCRI = grdCdx.CurrentRowIndex
-        grdCdx.CurrentRowIndex = intCRI
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
         If Val(davCdx.Count) > 0 Then
             Try
                 ' Setting the code fires TextChanged, which loads that row for editing. If aCve
@@ -176,7 +177,8 @@ Public Class frmAnv_AltaMotCan
                 grdCdx.DataSource = dasCdx.Tables("tabCdx")
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
                 ' Moves to the last row only when the grid already has a current row.
-                If grdCdx.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdCdx) <> -1 Then
                     grdCdx.CurrentRowIndex = davCdx.Count - 1
                     grdCdx.Select(davCdx.Count - 1)
                 End If

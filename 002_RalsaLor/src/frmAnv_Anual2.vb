@@ -95,7 +95,8 @@ Public Class frmAnv_Anual2
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.DoubleClick, grdVenta.Click
         ' CurrentRowIndex is -1 when there is no current row, and that index is never passed to
         ' Select.
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
     End Sub

@@ -102,7 +102,8 @@ Public Class frmAnv_AnualConc
     End Sub
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
             ' The row is remembered so that reloads and charts can select it again.
             intS = grdVenta.CurrentRowIndex
@@ -193,7 +194,8 @@ Public Class frmAnv_AnualConc
         If bolSel = False Then
 
         Else
-            If grdVenta.CurrentRowIndex <> -1 Then
+            ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+            If Renglon_Actual(grdVenta) <> -1 Then
                 grdVenta.Select(intS)
                 grdVenta.CurrentRowIndex = intS
             End If
@@ -248,7 +250,8 @@ Public Class frmAnv_AnualConc
         If bolSel = False Then
 
         Else
-            If grdVenta.CurrentRowIndex <> -1 Then
+            ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+            If Renglon_Actual(grdVenta) <> -1 Then
                 grdVenta.Select(intS)
                 grdVenta.CurrentRowIndex = intS
             End If

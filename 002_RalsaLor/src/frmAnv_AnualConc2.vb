@@ -114,7 +114,8 @@ Public Class frmAnv_AnualConc2
     ''' Keeps the clicked row in intS so it can be reselected after a reload or a report dialog.
     ''' </summary>
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.DoubleClick, grdVenta.Click
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
             intS = grdVenta.CurrentRowIndex
         End If
@@ -207,14 +208,16 @@ Public Class frmAnv_AnualConc2
         End If
 
         If bolSel = True Then
-            If grdVenta.CurrentRowIndex <> -1 Then
+            ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+            If Renglon_Actual(grdVenta) <> -1 Then
                 grdVenta.Select(intS)
                 grdVenta.CurrentRowIndex = intS
             End If
         End If
         ' Calcular_Anual leaves the current row on the last row. This moves it back to row 0 every
         ' time, even after the intS selection above.
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.CurrentRowIndex = 0
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
@@ -487,7 +490,8 @@ Public Class frmAnv_AnualConc2
         End Try
         If bolSel = False Then Exit Sub
 
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(intS)
             grdVenta.CurrentRowIndex = intS
         End If

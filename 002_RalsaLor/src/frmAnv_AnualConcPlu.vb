@@ -186,7 +186,8 @@ Public Class frmAnv_AnualConcPlu
     ''' intS remembers the clicked row so the chart buttons can select it again.
     ''' </summary>
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
             intS = grdVenta.CurrentRowIndex
         End If
@@ -244,7 +245,8 @@ Public Class frmAnv_AnualConcPlu
         ' "grdVenta", which matches DataGridTableStyle1.MappingName. The aliases aPlu, aNol, aNoc,
         ' Ene to Dic and aTot must also match the column MappingNames.
         grdVenta.DataSource = davVenta
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(0)
         End If
     End Sub

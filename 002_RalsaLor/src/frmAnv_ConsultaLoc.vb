@@ -60,7 +60,8 @@ Public Class frmAnv_ConsultaLoc
 
     Private Sub grdLoc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdLoc.DoubleClick
         'Validar posicionamiento del registro 
-        If grdLoc.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdLoc) <> -1 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -68,7 +69,8 @@ Public Class frmAnv_ConsultaLoc
     End Sub
 
     Private Sub grdLoc_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdLoc.CurrentCellChanged
-        If grdLoc.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdLoc) <> -1 Then
             grdLoc.Select(grdLoc.CurrentRowIndex)
         End If
     End Sub
@@ -80,7 +82,8 @@ Public Class frmAnv_ConsultaLoc
     End Sub
 
     Private Sub Asigna_campos()
-        If grdLoc.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdLoc) <> -1 Then
             ' The grid shows the table's DefaultView, so the row index matches davLoc's order even
             ' after sorting.
             strLoc = davLoc.Item(grdLoc.CurrentRowIndex).Item("AnvLoc_Cve").ToString
@@ -139,7 +142,8 @@ Public Class frmAnv_ConsultaLoc
             modStrSort = grdLoc.TableStyles.Item(0).GridColumnStyles(intCol).MappingName & " " & strColSort
 
         End If
-        intRenglon = grdLoc.CurrentRowIndex
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        intRenglon = Renglon_Actual(grdLoc)
         If intRenglon <> -1 Then
             grdLoc.Select(intRenglon)
         End If
@@ -171,7 +175,8 @@ Public Class frmAnv_ConsultaLoc
                 davLoc = dasLoc.Tables("TblGrid").DefaultView()
 
                 ' CurrentRowIndex is -1 when the query returned no rows.
-                If grdLoc.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdLoc) <> -1 Then
                     grdLoc.Select(0)
                 End If
             End If

@@ -41,13 +41,15 @@ Public Class frmAnv_ConsultaMeseros
     ''' copies it and closes the form.
     ''' </summary>
     Private Sub grdMro_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMro.DoubleClick, grdMro.Click
-        If grdMro.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdMro) <> -1 Then
             grdMro.Select(grdMro.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdMro_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMro.DoubleClick
-        If grdMro.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdMro) <> -1 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -100,7 +102,8 @@ Public Class frmAnv_ConsultaMeseros
                 grdMro.DataSource = dasMro.Tables("tblGrid")
                 davMro = dasMro.Tables("tblGrid").DefaultView
 
-                If grdMro.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdMro) <> -1 Then
                     grdMro.Select(0)
                 End If
             End If

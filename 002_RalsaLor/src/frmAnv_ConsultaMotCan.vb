@@ -76,7 +76,8 @@ Public Class frmAnv_ConsultaMotCan
         Handles grdCdx.DoubleClick, grdCdx.Click
 
         ' Selects the whole current row whenever a row is clicked.
-        If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(grdCdx.CurrentRowIndex)
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then grdCdx.Select(grdCdx.CurrentRowIndex)
 
     End Sub
 

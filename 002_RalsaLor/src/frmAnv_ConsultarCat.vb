@@ -55,14 +55,16 @@ Public Class frmAnv_ConsultarCat
     ''' row.
     ''' </summary>
     Private Sub grdPlu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPlu.Click, grdPlu.DoubleClick
-        If grdPlu.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdPlu) <> -1 Then
             grdPlu.Select(grdPlu.CurrentRowIndex)
         End If
     End Sub
 
 
     Private Sub grdPlu_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPlu.DoubleClick
-        If grdPlu.CurrentRowIndex <> -1 Then        'Si esta en un rengión activo
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdPlu) <> -1 Then        'Si esta en un rengión activo
             Asigna_campos()                         'Almacena datos del rengión
             Me.Close()
         End If

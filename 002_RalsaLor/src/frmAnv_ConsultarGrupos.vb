@@ -84,7 +84,8 @@ Public Class frmAnv_ConsultarGrupos
     End Sub
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
-        If grdCdx.CurrentRowIndex = -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) = -1 Then
         Else
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
@@ -93,7 +94,8 @@ Public Class frmAnv_ConsultarGrupos
     Private Sub grdCdx_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick
         ' CurrentRowIndex is -1 when the view has no rows, so a double-click on an empty grid does
         ' nothing.
-        If grdCdx.CurrentRowIndex = -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) = -1 Then
         Else
             Call Asigna_campos()
             Me.Close()
@@ -117,7 +119,8 @@ Public Class frmAnv_ConsultarGrupos
                 ' grid shows its default columns instead of No, Descripcion, De Cta and A Cta.
                 grdCdx.DataSource = dasCdx.Tables("tabCdx")
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
-                If grdCdx.CurrentRowIndex = -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdCdx) = -1 Then
                 Else
                     grdCdx.Select(0)
                 End If

@@ -94,7 +94,8 @@ Public Class frmAnv_ConsultarGruposPdv
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
 
-        If grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
 
@@ -102,7 +103,8 @@ Public Class frmAnv_ConsultarGruposPdv
     End Sub
     Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick
         ' A double-click on an empty grid neither returns a choice nor closes the form.
-        If grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then
             Asigna_campos()
             Me.Close()
         End If
@@ -132,7 +134,8 @@ Public Class frmAnv_ConsultarGruposPdv
 
                 ' CurrentRowIndex is -1 when the query returns no rows. Row 0 is selected only
                 ' when one exists.
-                If grdCdx.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdCdx) <> -1 Then
                     grdCdx.Select(0)
                 End If
 

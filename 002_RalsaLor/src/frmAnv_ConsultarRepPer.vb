@@ -38,11 +38,13 @@ Public Class frmAnv_ConsultarRepPer
     End Sub
 
     Private Sub grdPlu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPlu.Click
-        If grdPlu.CurrentRowIndex <> -1 Then grdPlu.Select(grdPlu.CurrentRowIndex)
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdPlu) <> -1 Then grdPlu.Select(grdPlu.CurrentRowIndex)
     End Sub
 
     Private Sub grdPlu_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPlu.DoubleClick, InsertarToolStripButton.Click
-        If grdPlu.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdPlu) <> -1 Then
             modRepPer = davRep(grdPlu.CurrentRowIndex)("aCve").ToString.Trim
             modNomRepPer = davRep(grdPlu.CurrentRowIndex)("aDes").ToString.Trim
             Me.Close()

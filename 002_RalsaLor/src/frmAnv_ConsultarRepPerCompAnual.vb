@@ -205,7 +205,8 @@ Public Class frmAnv_ConsultarRepPerCompAnual
         Me.Exhibe_Grid()
         Cursor.Current = Cursors.Default
         intCon = 0
-        If Me.grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(Me.grdCdx) <> -1 Then
             Asigna_Campos()
         End If
         ImprimirToolStripButton.Enabled = False
@@ -340,7 +341,8 @@ Public Class frmAnv_ConsultarRepPerCompAnual
     ''' Handles single and double clicks alike.
     ''' </summary>
     Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click, grdCdx.DoubleClick
-        If grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then
             Asigna_Campos()
             Me.grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
@@ -842,7 +844,8 @@ Public Class frmAnv_ConsultarRepPerCompAnual
             davCdx = New DataView
             davCdx = dasCdx.Tables("tblGrid").DefaultView
             grdCdx.DataSource = davCdx
-            If grdCdx.CurrentRowIndex <> -1 Then
+            ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+            If Renglon_Actual(grdCdx) <> -1 Then
                 Asigna_Campos()
             End If
 

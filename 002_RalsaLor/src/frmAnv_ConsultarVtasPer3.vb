@@ -853,7 +853,8 @@ Public Class frmAnv_ConsultarVtasPer3
     End Sub
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
-        If grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then
             Try
                 strPluX = davCdx(grdCdx.CurrentRowIndex)("aPlu")
                 strDesPluX = davCdx(grdCdx.CurrentRowIndex)("aDes")
@@ -919,7 +920,8 @@ Public Class frmAnv_ConsultarVtasPer3
 
     Private Sub GraficaToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GraficaToolStripButton.Click
         ' Charting needs a selected row to take its aCon.
-        If grdCdx.CurrentRowIndex = -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) = -1 Then
             Exit Sub
         End If
         Cursor.Current = Cursors.WaitCursor

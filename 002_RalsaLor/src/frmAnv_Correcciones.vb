@@ -98,7 +98,8 @@ Public Class frmAnv_Correcciones
     End Sub
 
     Private Sub grdventa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
     End Sub
@@ -175,7 +176,8 @@ Public Class frmAnv_Correcciones
         Ejecuta_Proceso()
         grdVenta.DataSource = davVenta
         ' Select(0) runs only when the grid has a current row, i.e. the view is not empty.
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(0)
         End If
     End Sub
@@ -272,7 +274,8 @@ Public Class frmAnv_Correcciones
                 davVenta = New DataView
                 davVenta = dasVenta.Tables("tblVenta").DefaultView
                 grdVenta.DataSource = davVenta
-                If grdVenta.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdVenta) <> -1 Then
                     grdVenta.Select(0)
                 End If
             End If

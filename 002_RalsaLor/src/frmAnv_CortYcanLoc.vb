@@ -53,7 +53,8 @@ Public Class frmAnv_CortYcanLoc
     End Sub
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.DoubleClick, grdVenta.Click
-        If grdVenta.CurrentRowIndex = -1 Then Exit Sub
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) = -1 Then Exit Sub
         grdVenta.Select(grdVenta.CurrentRowIndex)
     End Sub
 

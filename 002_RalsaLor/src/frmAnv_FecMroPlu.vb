@@ -143,7 +143,8 @@ Public Class frmAnv_FecMroPlu
     End Sub
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
         End If
     End Sub
 
@@ -398,7 +399,8 @@ Public Class frmAnv_FecMroPlu
             End Try
         Next
         ' Puts the selection back on the first row when the list is not empty.
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.CurrentRowIndex = 0
         End If
 

@@ -210,7 +210,8 @@ Public Class frmAnv_FecPag
     Private Sub grdventa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdVenta.DoubleClick, _
         grdVenta.Click
         ' CurrentRowIndex is -1 when the grid has no rows, and selecting that row would fail.
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
     End Sub

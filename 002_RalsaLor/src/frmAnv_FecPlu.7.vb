@@ -131,7 +131,8 @@ Partial Public Class frmAnv_FecPlu
 
     Private Sub grdventa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdVenta.DoubleClick, _
         grdVenta.Click
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
     End Sub

@@ -143,7 +143,8 @@ Partial Public Class frmAnv_FecPluMro
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.DoubleClick, grdVenta.Click
 
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             ' Selects the whole row on click; -1 means no current row.
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If

@@ -116,7 +116,8 @@ Public Class frmAnv_FecSup
 
         ' CurrentRowIndex is -1 when the grid has no rows. Select then highlights the whole
         ' current row.
-        If grdVenta.CurrentRowIndex <> -1 Then                                          'determina el renglon de la celda del grid
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then                                          'determina el renglon de la celda del grid
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
 

@@ -141,7 +141,8 @@ Public Class frmAnv_ManAltaGrupos
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
         intCRI = grdCdx.CurrentRowIndex
-        grdCdx.CurrentRowIndex = intCRI
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
         If Val(davCdx.Count) > 0 Then
             Try
                 ' Loading the key this way reaches Leer_Grupo through TextChanged. The "00"
@@ -168,7 +169,8 @@ Public Class frmAnv_ManAltaGrupos
                 davCdx = dasCdx.Tables("tabCdx").DefaultView()
                 ' CurrentRowIndex is -1 when the grid has no current row, and then nothing is
                 ' selected.
-                If grdCdx.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdCdx) <> -1 Then
                     grdCdx.CurrentRowIndex = davCdx.Count - 1
                     grdCdx.Select(davCdx.Count - 1)
                 End If

@@ -172,7 +172,8 @@ Public Class frmAnv_ManAltaSalones
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click
         Dim strCve As String
         intCRI = grdCdx.CurrentRowIndex
-        grdCdx.CurrentRowIndex = intCRI
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
         If Val(davCdx.Count) > 0 Then
             Try
                 strCve = davCdx.Item(grdCdx.CurrentRowIndex).Item("aCve")

@@ -205,10 +205,11 @@ Public Class frmAnv_ManAsignaPluGrupo
         txtDes.Text = ""
         txtPlu.Enabled = False
         txtDes.Enabled = False
+        ' Mono: el grid con el foco y sin DataSource falla al perderlo; el foco sale antes de vaciarlo
+        txtGpo.Focus()
         grdCdx.DataSource = Nothing
         davCdx = New DataView
         lblReg.Text = "0"
-        txtGpo.Focus()
     End Sub
 
     Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click

@@ -279,7 +279,8 @@ Public Class frmAnv_ManCrearRepPer
     ''' </summary>
     Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick, grdCdx.Click
         intCRI = grdCdx.CurrentRowIndex
-        grdCdx.CurrentRowIndex = intCRI
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
         If Val(davCdx.Count) > 0 Then
             Try
                 ' aCon is the row key used by the UPDATE and DELETE WHERE clauses. If it cannot be
@@ -359,7 +360,8 @@ Public Class frmAnv_ManCrearRepPer
                 grdCdx.DataSource = dasCdx.Tables("tabCdx")
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
                 ' After a refill the last row is selected.
-                If grdCdx.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdCdx) <> -1 Then
                     grdCdx.CurrentRowIndex = davCdx.Count - 1
                     grdCdx.Select(davCdx.Count - 1)
                 End If
@@ -1007,7 +1009,8 @@ Public Class frmAnv_ManCrearRepPer
     Private Sub BorrarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarToolStripButton.Click
         ' Deletes by the intCon of the row last clicked. The audit text uses whatever the editor
         ' fields show.
-        If grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then
             respuesta = MessageBox.Show("Desea borrar el registro?", "Aviso!", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
             If respuesta = vbYes Then
                 Try
@@ -1031,7 +1034,8 @@ Public Class frmAnv_ManCrearRepPer
                 strCdx = "SELECT * FROM vwRpx WHERE aRpe = @Rpe ORDER BY aPos"
                 Exhibe_Grid()
                 Proceso_inicializar2()
-                If grdCdx.CurrentRowIndex <> -1 Then
+                ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+                If Renglon_Actual(grdCdx) <> -1 Then
                     grdCdx.CurrentRowIndex = davCdx.Count - 1
                     grdCdx.Select(davCdx.Count - 1)
                 End If
@@ -1061,7 +1065,8 @@ Public Class frmAnv_ManCrearRepPer
             cmbPos.SelectedIndex = cmbPos.SelectedIndex + 1
         End If
 
-        If grdCdx.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdCdx) <> -1 Then
             grdCdx.CurrentRowIndex = davCdx.Count - 1
             grdCdx.Select(davCdx.Count - 1)
         End If

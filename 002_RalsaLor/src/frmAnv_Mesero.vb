@@ -128,7 +128,8 @@ Public Class frmAnv_Mesero
     End Sub
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             ' Highlights the whole current row on click or double click.
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If

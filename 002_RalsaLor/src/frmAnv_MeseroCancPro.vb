@@ -121,7 +121,8 @@ Public Class frmAnv_MeseroCancPro
     End Sub
     Private Sub grdventa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
         ' -1 means the grid has no current row.
-        If Me.grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(Me.grdVenta) <> -1 Then
             Me.grdVenta.Select(Me.grdVenta.CurrentRowIndex)
         End If
     End Sub

@@ -132,7 +132,8 @@ Public Class frmAnv_MroCat
     End Sub
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
         ' CurrentRowIndex is -1 when the grid has no current row.
-        If grdVenta.CurrentRowIndex = -1 Then Exit Sub
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) = -1 Then Exit Sub
         grdVenta.Select(grdVenta.CurrentRowIndex)
     End Sub
     Private Sub dtpFechaIni_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFechaIni.ValueChanged

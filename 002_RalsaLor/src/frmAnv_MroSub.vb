@@ -110,7 +110,8 @@ Public Class frmAnv_MroSub
     End Sub
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
-        If Not grdVenta.CurrentRowIndex = -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Not Renglon_Actual(grdVenta) = -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
     End Sub

@@ -101,7 +101,8 @@ Public Class frmAnv_MroSup
     End Sub
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             ' Selects the whole row because the grid is read-only and has no row headers.
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If

@@ -127,7 +127,8 @@ Public Class frmAnv_PerHor
 
     Private Sub grdventa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdVenta.DoubleClick, grdVenta.Click
         ' CurrentRowIndex is -1 when the grid has no rows.
-        If Not grdVenta.CurrentRowIndex = -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Not Renglon_Actual(grdVenta) = -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
             Asigna_campos()
         End If

@@ -122,7 +122,8 @@ Public Class frmAnv_PlusCat
 
 
         ' Selects the whole current row so a click highlights the row instead of a single cell.
-        If grdVenta.CurrentRowIndex <> -1 Then grdVenta.Select(grdVenta.CurrentRowIndex) 'seleccionar renglón
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then grdVenta.Select(grdVenta.CurrentRowIndex) 'seleccionar renglón
 
     End Sub
 

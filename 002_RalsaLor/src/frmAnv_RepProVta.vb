@@ -194,7 +194,8 @@ Public Class frmAnv_RepProVta
     End Sub
 
     Private Sub grdVenta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click
-        If grdVenta.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) <> -1 Then
             grdVenta.Select(grdVenta.CurrentRowIndex)
         End If
     End Sub

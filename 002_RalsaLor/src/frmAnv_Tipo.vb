@@ -102,7 +102,8 @@ Public Class frmAnv_Tipo
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
         ' Selects the whole row. CurrentRowIndex is -1 when the grid has no rows.
-        If Not grdVenta.CurrentRowIndex = -1 Then grdVenta.Select(grdVenta.CurrentRowIndex)
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Not Renglon_Actual(grdVenta) = -1 Then grdVenta.Select(grdVenta.CurrentRowIndex)
     End Sub
 
     Private Sub dtpFechaIni_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFechaIni.ValueChanged

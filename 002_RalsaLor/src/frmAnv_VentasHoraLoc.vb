@@ -125,7 +125,8 @@ Public Class frmAnv_VentasHoraLoc
 
     Private Sub grdventa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdVenta.Click, grdVenta.DoubleClick
 
-        If grdVenta.CurrentRowIndex = -1 Then                   'Si no hay un renglon seleccionado 
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdVenta) = -1 Then                   'Si no hay un renglon seleccionado 
             Exit Sub
         End If
         ' Selects the whole row, because the cells are read-only and take no active cell.

@@ -67,13 +67,15 @@ Public Class frmCnr_ConsultarLoc
     ''' open.
     ''' </summary>
     Private Sub grdLoc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdLoc.DoubleClick
-        If grdLoc.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdLoc) <> -1 Then
             Call Asigna_campos()
             Me.Close()
         End If
     End Sub
     Private Sub grdLoc_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdLoc.CurrentCellChanged
-        If grdLoc.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdLoc) <> -1 Then
             grdLoc.Select(grdLoc.CurrentRowIndex)
         End If
     End Sub
@@ -128,7 +130,8 @@ Public Class frmCnr_ConsultarLoc
             modStrSort = grdLoc.TableStyles(0).GridColumnStyles.Item(intCol).MappingName & " " & strColSort
         End If
 
-        intRenglon = grdLoc.CurrentRowIndex
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        intRenglon = Renglon_Actual(grdLoc)
         If intRenglon <> -1 Then
             grdLoc.Select(intRenglon)
         End If
@@ -185,7 +188,8 @@ Public Class frmCnr_ConsultarLoc
 
     End Sub
     Private Sub InsertarToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertarToolStripButton.Click
-        If grdLoc.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdLoc) <> -1 Then
             Call Asigna_campos()
         End If
         ' The form closes even with no row selected; the caller then gets the empty values set at

@@ -59,13 +59,15 @@ Public Class frmSeg_ConsultarUsuarios
         End Try
     End Sub
     Private Sub grdUsuarios_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdUsuarios.DoubleClick, grdUsuarios.DoubleClick, grdUsuarios.Click
-        If grdUsuarios.CurrentRowIndex <> -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdUsuarios) <> -1 Then
             grdUsuarios.Select(grdUsuarios.CurrentRowIndex)
         End If
     End Sub
     Private Sub grdUsuarios_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdUsuarios.DoubleClick
         'Procedimiento de doble click en grid para iniciar área de captura
-        If grdUsuarios.CurrentRowIndex = -1 Then
+        ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
+        If Renglon_Actual(grdUsuarios) = -1 Then
         Else
             Asigna_campos()
             Me.Close()
