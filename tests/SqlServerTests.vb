@@ -45,6 +45,12 @@ Public Class SqlServerTests
         Assert.Equal("AnvCta_Con", t.Columns(0).ColumnName)
         t = Llenar("BDPruebaSql", "SELECT * FROM AnvCta WHERE AnvCta_Per = @Per AND AnvCta_Fec <= @Fec", "@Per", "2", "@Fec", "20240210")
         Assert.Equal({2, "002  ", #2/10/2024#, "14:00", "F2    ", "C2    ", 2, 10D, "2"}, t.Rows.Cast(Of DataRow).Single().ItemArray)
+        ' Con parámetros (sp_executesql) ExecuteNonQuery da las filas borradas, como frmSeg_BorrarSeguridad las muestra
+        Using cnn As New SqlConnection(Conexion("BDPruebaSql"))
+            Dim cmd As New SqlCommand("DELETE FROM AnvCta WHERE AnvCta_Fec <= @Fec", cnn)
+            cmd.Parameters.AddWithValue("@Fec", "20240210") : cnn.Open()
+            Assert.Equal(2, cmd.ExecuteNonQuery())
+        End Using
     End Sub
 
     <Fact>

@@ -19,6 +19,8 @@ Public Class Resultado
     Public lstTipos As List(Of String)
     Public lstFilas As New List(Of String())
     Public lngCuenta As Long = -1
+    ''' <summary>Comando que anota DONE (CurCmd): SELECT &HC1, INSERT &HC3, DELETE &HC4, UPDATE &HC5; el cliente cuenta las filas salvo en SELECT.</summary>
+    Public intComando As Integer = &HC1
     Public bolFinProc As Boolean
 End Class
 
@@ -133,7 +135,15 @@ Public Class Ejecutor
             cmd.AllResultTypesAreUnknown = True
             cmdActual = cmd
             Using rd = cmd.ExecuteReader()
-                If rd.FieldCount = 0 Then r.lngCuenta = rd.RecordsAffected : Return r
+                If rd.FieldCount = 0 Then
+                    r.lngCuenta = rd.RecordsAffected
+                    Select Case strSql.TrimStart().Split(" "c)(0).ToLowerInvariant()
+                        Case "insert" : r.intComando = &HC3
+                        Case "delete" : r.intComando = &HC4
+                        Case "update" : r.intComando = &HC5
+                    End Select
+                    Return r
+                End If
                 r.lstNombres = New List(Of String) : r.lstTipos = New List(Of String)
                 For i = 0 To rd.FieldCount - 1
                     r.lstNombres.Add(rd.GetName(i)) : r.lstTipos.Add(rd.GetDataTypeName(i))

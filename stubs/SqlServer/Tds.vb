@@ -114,8 +114,8 @@ Public Class SesionTds
         ms.Position = p : bw.Write(CUShort(fin - p - 2)) : ms.Position = fin
     End Sub
 
-    Private Sub Done(bytFicha As Byte, intEstado As Integer, lngCuenta As Long)
-        bw.Write(bytFicha) : bw.Write(CUShort(intEstado)) : bw.Write(CUShort(&HC1)) : bw.Write(lngCuenta)
+    Private Sub Done(bytFicha As Byte, intEstado As Integer, lngCuenta As Long, Optional intComando As Integer = &HC1)
+        bw.Write(bytFicha) : bw.Write(CUShort(intEstado)) : bw.Write(CUShort(intComando)) : bw.Write(lngCuenta)
     End Sub
 
     Private Sub EnvChange(bytTipo As Byte, strNuevo As String, strViejo As String)
@@ -207,7 +207,7 @@ Public Class SesionTds
                 Continue For
             End If
             If r.lstNombres IsNot Nothing Then Filas(r)
-            Done(If(bolRpc, &HFF, &HFD), 1 Or If(r.lngCuenta >= 0, &H10, 0), Math.Max(r.lngCuenta, 0))
+            Done(If(bolRpc, &HFF, &HFD), 1 Or If(r.lngCuenta >= 0, &H10, 0), Math.Max(r.lngCuenta, 0), r.intComando)
         Next
         If err IsNot Nothing Then Errores(err)
         Dim intFin = If(err Is Nothing, 0, 2)
