@@ -202,12 +202,13 @@ ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
                 Try
                     item.PerformClick()
                 Catch ex As Exception
-                    'la forma abrió y falló al mostrarse (bajo Mono, p. ej. con su rejilla vacía): cuenta la que abrió
+                    'la forma abrió y falló al mostrarse (bajo Mono, p. ej. con su rejilla vacía): cuenta la que abrió y es error
                     For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot frm).ToList()
                         abiertas.Add(Describir(f))
                         f.Dispose()
                     Next
                     abiertas.Add("falla " & ex.GetType.Name)
+                    errores.Add(strRenglon & "  falla " & ex.GetType.Name & ": " & ex.Message)
                     Application.DoEvents()
                 End Try
             End Using
