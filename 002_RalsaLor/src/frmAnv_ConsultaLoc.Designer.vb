@@ -98,7 +98,7 @@ Partial Class frmAnv_ConsultaLoc
         Me.Clav.Format = ""
         Me.Clav.FormatInfo = Nothing
         Me.Clav.HeaderText = "Clave"
-        Me.Clav.MappingName = "AnvLoc_Cve"
+        Me.Clav.MappingName = "AnvLoc_Loc"
         Me.Clav.NullText = ""
         Me.Clav.ReadOnly = True
         Me.Clav.Width = 40
@@ -108,7 +108,7 @@ Partial Class frmAnv_ConsultaLoc
         Me.Local.Format = ""
         Me.Local.FormatInfo = Nothing
         Me.Local.HeaderText = "Localización"
-        Me.Local.MappingName = "AnvLoc_Nom"
+        Me.Local.MappingName = "AnvLoc_Des"
         Me.Local.NullText = ""
         Me.Local.ReadOnly = True
         Me.Local.Width = 230

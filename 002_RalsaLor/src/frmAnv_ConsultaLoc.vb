@@ -86,7 +86,7 @@ Public Class frmAnv_ConsultaLoc
         If Renglon_Actual(grdLoc) <> -1 Then
             ' The grid shows the table's DefaultView, so the row index matches davLoc's order even
             ' after sorting.
-            strLoc = davLoc.Item(grdLoc.CurrentRowIndex).Item("AnvLoc_Cve").ToString
+            strLoc = davLoc.Item(grdLoc.CurrentRowIndex).Item("AnvLoc_Loc").ToString
 
             modClave = strLoc
         End If
@@ -137,7 +137,7 @@ Public Class frmAnv_ConsultaLoc
 
             intCol = ghtiInfo.Column
             ' Builds "<column mapping> <direction>"; for example, two clicks on the Localización
-            ' header give "AnvLoc_Nom Asc" then "AnvLoc_Nom Desc". The index counts
+            ' header give "AnvLoc_Des Asc" then "AnvLoc_Des Desc". The index counts
             ' GridColumnStyles, which holds Clav, Local and Urlx.
             modStrSort = grdLoc.TableStyles.Item(0).GridColumnStyles(intCol).MappingName & " " & strColSort
 
@@ -169,8 +169,6 @@ Public Class frmAnv_ConsultaLoc
             If dasLoc IsNot Nothing Then
                 'Se establece origen del grid
                 grdLoc.DataSource = dasLoc.Tables("TblGrid")
-                'Se asigna el estilo 
-                grdLoc.TableStyles.Add(DataGridTableStyle1)
                 ' Creo un nuevo DataView para almacenar la tabla default 
                 davLoc = dasLoc.Tables("TblGrid").DefaultView()
 
