@@ -383,10 +383,10 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         strActividad = "Proceso automático: Fueron acumulados los días del " + dtpFecha1.Value.ToShortDateString + " al " + dtpFecha2.Value.ToShortDateString
         Registra_seguridad()
 
-        ' The work runs on its own thread so the handler returns at once and the form stays
-        ' responsive. The audit record above is already written before any day is processed.
-        Dim thrAcumulaFechas As New System.Threading.Thread(AddressOf Acumula_Fechas)
-        thrAcumulaFechas.Start()
+        ' The audit record above is already written before any day is processed. La acumulación
+        ' se encola en el hilo de la forma: el clic vuelve en seguida y sólo ese hilo toca los
+        ' controles (bajo Mono, otro hilo que los pinta choca con el de la forma).
+        BeginInvoke(New MethodInvoker(AddressOf Acumula_Fechas))
 
     End Sub
 
