@@ -6,12 +6,11 @@ Public Class CierreTests
 
     Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
 
-    ''' <summary>Abre la forma como su opción del menú y corre accion sobre ella (accion la cierra).</summary>
-    Private Shared Sub Abrir(Of T As {Form, New})(ByVal intRep As Integer, ByVal accion As Action(Of T))
-        If intRep <> 0 Then modRep = intRep
-        ConsultasTests.AlAbrir(Of T)(accion)
-        Using frm As New T
-            frm.ShowDialog()
+    ''' <summary>Oprime la opción del menú y corre accion sobre la forma que abre (accion la cierra).</summary>
+    Private Shared Sub Abrir(Of T As Form)(ByVal item As Func(Of frmAnv_MenuPrincipal, ToolStripItem), ByVal accion As Action(Of T))
+        Using frmMenu As New frmAnv_MenuPrincipal
+            ConsultasTests.AlAbrir(Of T)(accion)
+            item(frmMenu).PerformClick()
         End Using
         If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
     End Sub
@@ -66,7 +65,7 @@ Public Class CierreTests
         Registra("0007", "Salida")
         Dim lstGrid As New List(Of String), strNom As String = "", strTxt As String = ""
         Dim lstRep As DataTable = Nothing
-        Abrir(Of frmSeg_ConsultarSeguridad)(90, Sub(f)
+        Abrir(Of frmSeg_ConsultarSeguridad)(Function(m) m.ConsultarSeguridadToolStripMenuItem, Sub(f)
                                                     Assert.Equal("3", f.lblReg.Text)
                                                     ConsultasTests.AlAbrir(Of frmSeg_ConsultarUsuarios)(
                                                         Sub(c)
@@ -101,7 +100,7 @@ Public Class CierreTests
         End Using
         Registra("0008", "Entrada nueva")
         Dim datPropuesta As Date, strMsg As String = ""
-        Abrir(Of frmSeg_BorrarSeguridad)(0, Sub(f)
+        Abrir(Of frmSeg_BorrarSeguridad)(Function(m) m.BorrarSeguridadToolStripMenuItem, Sub(f)
                                                 datPropuesta = f.dtpFecha.Value.Date
                                                 f.dtpFecha.Value = Today.AddDays(-5)
                                                 f.IniciarToolStripButton.PerformClick()
@@ -125,7 +124,7 @@ Public Class CierreTests
         Dim Cierre = Sub(strVec As String, bolClic As Boolean)
                          Ejecutar("BDSeg", "DELETE FROM SegAnos")
                          Ejecutar("BDSeg", "INSERT INTO SegAnos VALUES ('0001', '" & strVec & "')")
-                         Abrir(Of frmAnv_ManCieAnu)(0, Sub(f)
+                         Abrir(Of frmAnv_ManCieAnu)(Function(m) m.CierreAnualToolStripMenuItem, Sub(f)
                                                            bolIniciar = f.IniciarToolStripButton.Enabled
                                                            If bolClic Then f.IniciarToolStripButton.PerformClick()
                                                            strMsg = f.lblMsg.Text
@@ -142,7 +141,7 @@ Public Class CierreTests
         Assert.Equal("No existe la base de datos del año " & Today.Year, strMsg)
 
         CrearBase("BDAnv_000914_" & Today.Year)
-        mCieAnu = 0
+        mCieAnu = 5
         Cierre(strVector, True)
         Assert.True(bolIniciar)
         Assert.Equal(1, mCieAnu)
@@ -176,7 +175,7 @@ Public Class CierreTests
                                        Optional ByVal bolP01 As Boolean = False) As DataTable
         Dim lst As DataTable = Nothing, strT As String = "", strV As String = ""
         BasePromotores()
-        Abrir(Of frmAnv_RepProVta)(intRep, Sub(f)
+        Abrir(Of frmAnv_RepProVta)(Function(m) Choose(intRep - 87, m.ReporteAnualToolStripMenuItem, Nothing, Nothing, Nothing, m.ReporteDetalleToolStripMenuItem, m.ReporteResúmenToolStripMenuItem), Sub(f)
                                                If datIni <> Nothing Then f.dtpFechaIni.Value = datIni
                                                If datFin <> Nothing Then f.dtpFechaFin.Value = datFin
                                                If bolP01 Then
