@@ -26,9 +26,7 @@ Public Class AcumuladoTests
         modVecRep = ""
         mPluProVta = ""
         modClaveLoc = ""
-        modstrcnnBDANV = EsquemaTests.Crear_BD("BDAnv_000999_" & modAno, "BDAnv.sql")
-        Dim frmMenu As Object = Activator.CreateInstance(GetType(frmAnv_ImpReportes).Assembly.GetType("RalsaLor.frmAnv_MenuPrincipal", True))
-        frmMenu.GetType().GetMethod("Verifica_Version", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmMenu, Nothing)
+        BDAnvAlDia("BDAnv_000999_" & modAno)
     End Sub
 
     ' ---- Respaldo del día: ORDER1 (renglones de ancho fijo), POS-B (registros de 64) y POS-B.XXX ----

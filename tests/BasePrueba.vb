@@ -24,6 +24,75 @@ Public Module BasePrueba
         End Using
     End Sub
 
+    ''' <summary>Crea strBD con 002_RalsaLor/sql/BDAnv.sql y la pone al día con Verifica_Version del
+    ''' programa, como al arrancar; deja su conexión en modstrcnnBDANV y la devuelve.</summary>
+    Public Function BDAnvAlDia(strBD As String) As String
+        modstrcnnBDANV = EsquemaTests.Crear_BD(strBD, "BDAnv.sql")
+        Using frm As New frmAnv_MenuPrincipal
+            GetType(frmAnv_MenuPrincipal).GetMethod("Verifica_Version", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
+        End Using
+        Return modstrcnnBDANV
+    End Function
+
+    Public exDialogo As Exception
+
+    ''' <summary>Cuando se vea una forma T (la abre un ShowDialog), corre accion, que debe cerrarla; un
+    ''' error la cierra y queda en exDialogo. Devuelve el reloj que la espera.</summary>
+    Public Function AlAbrir(Of T As Form)(accion As Action(Of T)) As System.Windows.Forms.Timer
+        exDialogo = Nothing
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                If f Is Nothing Then Exit Sub
+                                tm.Stop()
+                                Try
+                                    accion(f)
+                                Catch ex As Exception
+                                    exDialogo = ex
+                                    f.Close()
+                                End Try
+                            End Sub
+        tm.Start()
+        Return tm
+    End Function
+
+    ''' <summary>La opción strItem (con o sin "ToolStripMenuItem") del menú principal frm.</summary>
+    Public Function Item(frm As frmAnv_MenuPrincipal, strItem As String) As ToolStripMenuItem
+        If Not strItem.Contains("ToolStripMenuItem") Then strItem &= "ToolStripMenuItem"
+        Return CType(GetType(frmAnv_MenuPrincipal).GetProperty(strItem, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), ToolStripMenuItem)
+    End Function
+
+    ''' <summary>Oprime la opción strItem de un menú principal nuevo y corre accion sobre la forma T
+    ''' que abre (accion la cierra).</summary>
+    Public Sub Opcion(Of T As Form)(strItem As String, accion As Action(Of T))
+        Using tm = AlAbrir(accion), frm As New frmAnv_MenuPrincipal
+            Item(frm, strItem).PerformClick()
+        End Using
+        If exDialogo IsNot Nothing Then Throw exDialogo
+    End Sub
+
+    ''' <summary>Oprime btn y, con frmAnv_ImpReportes abierta, devuelve en strTxt el texto del visor (el
+    ''' reporte y sus parámetros) y sus renglones, y la cierra.</summary>
+    Public Function Imprime(btn As ToolStripItem, Optional ByRef strTxt As String = Nothing) As DataTable
+        Dim dt As New DataTable, strT As String = Nothing
+        Using tm = AlAbrir(Of frmAnv_ImpReportes)(Sub(r)
+                                                      strT = r.CrystalReportViewer1.Controls.OfType(Of TextBox)().Single().Text
+                                                      Dim grd = r.CrystalReportViewer1.Controls.OfType(Of DataGridView)().Single()
+                                                      For Each c As DataGridViewColumn In grd.Columns
+                                                          dt.Columns.Add(c.Name)
+                                                      Next
+                                                      For Each g As DataGridViewRow In grd.Rows
+                                                          dt.Rows.Add(g.Cells.Cast(Of DataGridViewCell)().Select(Function(x) x.Value).ToArray())
+                                                      Next
+                                                      r.Close()
+                                                  End Sub)
+            btn.PerformClick()
+        End Using
+        If exDialogo IsNot Nothing Then Throw exDialogo
+        strTxt = strT
+        Return dt
+    End Function
+
     ''' <summary>Texto de una sentencia que arma el código del programa: las cadenas desde la línea que
     ''' contiene strInicio hasta la que llama a Actualiza_BDAnv.</summary>
     Public Function SqlDelPrograma(strArchivo As String, strInicio As String) As String

@@ -1,39 +1,10 @@
 ''' <summary>
 ''' Cierre anual, consultar y borrar seguridad y reportes de promotores de venta, cada forma abierta
-''' como la abre su opción del menú (modRep y ShowDialog).
+''' con su opción del menú principal.
 ''' </summary>
 Public Class CierreTests
 
-    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
-
-    ''' <summary>Oprime la opción del menú y corre accion sobre la forma que abre (accion la cierra).</summary>
-    Private Shared Sub Abrir(Of T As Form)(ByVal item As Func(Of frmAnv_MenuPrincipal, ToolStripItem), ByVal accion As Action(Of T))
-        Using frmMenu As New frmAnv_MenuPrincipal
-            ConsultasTests.AlAbrir(Of T)(accion)
-            item(frmMenu).PerformClick()
-        End Using
-        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
-    End Sub
-
-    ''' <summary>Oprime Imprimir y devuelve el reporte y sus parámetros (strTxt) y sus renglones en el visor.</summary>
-    Private Shared Function Imprime(ByVal btn As ToolStripButton, ByRef strTxt As String) As DataTable
-        Dim dt As New DataTable, strT As String = ""
-        ConsultasTests.AlAbrir(Of frmAnv_ImpReportes)(Sub(r)
-                                                          Dim vis = r.CrystalReportViewer1
-                                                          strT = vis.ReportSource.GetType().Name & vbLf & vis.Controls.OfType(Of TextBox)().Single().Text
-                                                          Dim grd = vis.Controls.OfType(Of DataGridView)().Single()
-                                                          For Each c As DataGridViewColumn In grd.Columns
-                                                              dt.Columns.Add(c.Name)
-                                                          Next
-                                                          For Each g As DataGridViewRow In grd.Rows
-                                                              dt.Rows.Add(g.Cells.Cast(Of DataGridViewCell)().Select(Function(x) x.Value).ToArray())
-                                                          Next
-                                                          r.Close()
-                                                      End Sub)
-        btn.PerformClick()
-        strTxt = strT
-        Return dt
-    End Function
+    Private Shared bolPromotores As Boolean
 
     Private Shared Function Bitacora() As List(Of String)
         Dim lst As New List(Of String)
@@ -65,9 +36,9 @@ Public Class CierreTests
         Registra("0007", "Salida")
         Dim lstGrid As New List(Of String), strNom As String = "", strTxt As String = ""
         Dim lstRep As DataTable = Nothing
-        Abrir(Of frmSeg_ConsultarSeguridad)(Function(m) m.ConsultarSeguridadToolStripMenuItem, Sub(f)
+        Opcion(Of frmSeg_ConsultarSeguridad)("ConsultarSeguridad", Sub(f)
                                                     Assert.Equal("3", f.lblReg.Text)
-                                                    ConsultasTests.AlAbrir(Of frmSeg_ConsultarUsuarios)(
+                                                    AlAbrir(Of frmSeg_ConsultarUsuarios)(
                                                         Sub(c)
                                                             c.grdUsuarios.CurrentRowIndex = If(c.grdUsuarios.Item(0, 0).ToString = "0007", 0, 1)
                                                             c.InsertarToolStripButton.PerformClick()
@@ -100,7 +71,7 @@ Public Class CierreTests
         End Using
         Registra("0008", "Entrada nueva")
         Dim datPropuesta As Date, strMsg As String = ""
-        Abrir(Of frmSeg_BorrarSeguridad)(Function(m) m.BorrarSeguridadToolStripMenuItem, Sub(f)
+        Opcion(Of frmSeg_BorrarSeguridad)("BorrarSeguridad", Sub(f)
                                                 datPropuesta = f.dtpFecha.Value.Date
                                                 f.dtpFecha.Value = Today.AddDays(-5)
                                                 f.IniciarToolStripButton.PerformClick()
@@ -124,7 +95,7 @@ Public Class CierreTests
         Dim Cierre = Sub(strVec As String, bolClic As Boolean)
                          Ejecutar("BDSeg", "DELETE FROM SegAnos")
                          Ejecutar("BDSeg", "INSERT INTO SegAnos VALUES ('0001', '" & strVec & "')")
-                         Abrir(Of frmAnv_ManCieAnu)(Function(m) m.CierreAnualToolStripMenuItem, Sub(f)
+                         Opcion(Of frmAnv_ManCieAnu)("CierreAnual", Sub(f)
                                                            bolIniciar = f.IniciarToolStripButton.Enabled
                                                            If bolClic Then f.IniciarToolStripButton.PerformClick()
                                                            strMsg = f.lblMsg.Text
@@ -154,35 +125,38 @@ Public Class CierreTests
 
     ''' <summary>Promotores y cuentas como los graba la acumulación diaria (Alta_ProVta, Grabar_CtaProVta).</summary>
     Private Shared Sub BasePromotores()
-        CrearBase("BDAnv_000914_2024", SqlDelPrograma(strMenu, "CREATE TABLE AnvRps"), SqlDelPrograma(strMenu, "CREATE VIEW vwRps"),
-                  SqlDelPrograma(strMenu, "CREATE TABLE AnvCta"), SqlDelPrograma(strMenu, "CREATE VIEW vwCta"),
-                  "INSERT INTO AnvRps VALUES ('P01','ALTA AUTOMATICA')", "INSERT INTO AnvRps VALUES ('P02','JUAN')",
-                  "INSERT INTO AnvRps VALUES ('P03','SIN VENTA')",
-                  "INSERT INTO AnvCta VALUES ('P01','20240105','13:05','000001','C1','3','100.50','1')",
-                  "INSERT INTO AnvCta VALUES ('P01','20240120','14:00','000002','C2','2','50','1')",
-                  "INSERT INTO AnvCta VALUES ('P02','20240120','14:10','000003','C3','1','30','2')",
-                  "INSERT INTO AnvCta VALUES ('P01','20240210','20:00','000004','C4','4','200','1')",
-                  "INSERT INTO AnvCta VALUES ('P02','20240301','21:00','000005','C5','2','70','1')")
+        If Not bolPromotores Then
+            BDAnvAlDia("BDAnv_000914_2024")
+            For Each v In {"AnvRps VALUES ('P01','ALTA AUTOMATICA')", "AnvRps VALUES ('P02','JUAN')", "AnvRps VALUES ('P03','SIN VENTA')",
+                           "AnvCta VALUES ('P01','20240105','13:05','000001','C1','3','100.50','1')",
+                           "AnvCta VALUES ('P01','20240120','14:00','000002','C2','2','50','1')",
+                           "AnvCta VALUES ('P02','20240120','14:10','000003','C3','1','30','2')",
+                           "AnvCta VALUES ('P01','20240210','20:00','000004','C4','4','200','1')",
+                           "AnvCta VALUES ('P02','20240301','21:00','000005','C5','2','70','1')"}
+                Ejecutar("BDAnv_000914_2024", "INSERT INTO " & v)
+            Next
+            bolPromotores = True
+        End If
         modstrcnnBDANV = Conexion("BDAnv_000914_2024")
         modAno = "2024"
         modNombreEmpresa = "Restaurante Prueba"
         mMet = 0
     End Sub
 
-    ''' <summary>Abre el reporte de promotores con intRep, fija fechas (y promotor), imprime y devuelve los renglones del visor.</summary>
-    Private Shared Function Promotores(ByVal intRep As Integer, ByRef strTxt As String, ByRef strTot As String,
+    ''' <summary>Abre el reporte de promotores con su opción strItem, fija fechas (y promotor), imprime y devuelve los renglones del visor.</summary>
+    Private Shared Function Promotores(ByVal strItem As String, ByRef strTxt As String, ByRef strTot As String,
                                        Optional ByVal datIni As Date = Nothing, Optional ByVal datFin As Date = Nothing,
                                        Optional ByVal bolP01 As Boolean = False) As DataTable
         Dim lst As DataTable = Nothing, strT As String = "", strV As String = ""
         BasePromotores()
-        Abrir(Of frmAnv_RepProVta)(Function(m) Choose(intRep - 87, m.ReporteAnualToolStripMenuItem, Nothing, Nothing, Nothing, m.ReporteDetalleToolStripMenuItem, m.ReporteResúmenToolStripMenuItem), Sub(f)
+        Opcion(Of frmAnv_RepProVta)(strItem, Sub(f)
                                                If datIni <> Nothing Then f.dtpFechaIni.Value = datIni
                                                If datFin <> Nothing Then f.dtpFechaFin.Value = datFin
                                                If bolP01 Then
-                                                   ConsultasTests.AlAbrir(Of frmAnv_ConsultarRps)(Sub(c)
-                                                                                                     c.grdPlu.CurrentRowIndex = 0
-                                                                                                     c.InsertarToolStripButton.PerformClick()
-                                                                                                 End Sub)
+                                                   AlAbrir(Of frmAnv_ConsultarRps)(Sub(c)
+                                                                                       c.grdPlu.CurrentRowIndex = 0
+                                                                                       c.InsertarToolStripButton.PerformClick()
+                                                                                   End Sub)
                                                    f.MenuItem1.PerformClick()
                                                End If
                                                strV = f.lblReg.Text & " " & f.lblCta.Text & " " & f.lblPer.Text & " " & f.lblVta.Text
@@ -197,7 +171,7 @@ Public Class CierreTests
     <Fact>
     Public Sub PromotoresDetalle_LasCuentasDelPromotorEnElRango()
         Dim strTxt As String = "", strTot As String = ""
-        Dim lst = Promotores(92, strTxt, strTot, #1/1/2024#, #1/31/2024#, True)
+        Dim lst = Promotores("ReporteDetalle", strTxt, strTot, #1/1/2024#, #1/31/2024#, True)
         Assert.StartsWith("cyrPromVtaDet", strTxt)
         Assert.Contains("RangoFechas: Ventas Del " & #1/1/2024#.ToShortDateString & " al " & #1/31/2024#.ToShortDateString, strTxt)
         Assert.Equal({"000001", "000002"}, lst.Rows.Cast(Of DataRow)().Select(Function(r) r("aFol").ToString.Trim))
@@ -207,7 +181,7 @@ Public Class CierreTests
     <Fact>
     Public Sub PromotoresResumen_SumaLasCuentasDeCadaPromotor()
         Dim strTxt As String = "", strTot As String = ""
-        Dim lst = Promotores(93, strTxt, strTot, #1/1/2024#, #2/29/2024#)
+        Dim lst = Promotores("ReporteResúmen", strTxt, strTot, #1/1/2024#, #2/29/2024#)
         Assert.StartsWith("cyrPromRes", strTxt)
         Assert.Equal({"P01 3 9 350.50", "P02 1 1 30.00"},
                      lst.Rows.Cast(Of DataRow)().Select(Function(r) r("aCve").ToString.Trim & " " & r("aCtas").ToString & " " &
@@ -218,7 +192,7 @@ Public Class CierreTests
     <Fact>
     Public Sub PromotoresAnual_LaVentaDeCadaMesPorPromotor()
         Dim strTxt As String = "", strTot As String = ""
-        Dim lst = Promotores(88, strTxt, strTot)
+        Dim lst = Promotores("ReporteAnual", strTxt, strTot)
         Assert.StartsWith("cyrPromotVta", strTxt)
         Dim Mes = Function(r As DataRow) String.Join(" ", {"aCve", "aEne", "aFeb", "aMar", "aTot"}.Select(Function(c) r(c).ToString.Trim))
         Assert.Equal({"P01 150.50 200.00 0.00 350.50", "P02 30.00 0.00 70.00 100.00", "P03 0.00 0.00 0.00 0.00"}, lst.Rows.Cast(Of DataRow)().Select(Mes))

@@ -1,39 +1,15 @@
 ''' <summary>Búsquedas y reporte personalizado diario, abiertos como los abren sus llamadores.</summary>
 Public Class ConsultasTests
 
-    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
-    Friend Shared exDialogo As Exception
-
-    ''' <summary>Cuando se vea una forma T (la abre un ShowDialog), corre accion, que debe cerrarla; un
-    ''' error la cierra y queda en exDialogo.</summary>
-    Friend Shared Sub AlAbrir(Of T As Form)(accion As Action(Of T))
-        exDialogo = Nothing
-        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
-                                        tm.Stop()
-                                        Try
-                                            accion(DirectCast(f, T))
-                                        Catch ex As Exception
-                                            exDialogo = ex
-                                            f.Close()
-                                        End Try
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
+    Private Shared bolBase As Boolean
 
     ''' <summary>BDAnv del año 2024 con ventas de marzo y febrero y el reporte personalizado 001.</summary>
     Private Shared Sub BaseVentas()
-        modstrcnnBDANV = EsquemaTests.Crear_BD("BDAnv_000999_2024", "BDAnv.sql")
-        Dim strBD = "BDAnv_000999_2024"
-        For Each strInicio In {"CREATE TABLE AnvCatPlu", "CREATE VIEW vwCatPlu", "CREATE TABLE AnvGpo", "CREATE TABLE AnvRef", "CREATE VIEW vwRef",
-                               "CREATE TABLE AnvRpe", "CREATE VIEW vwRpe", "CREATE TABLE AnvRpx", "CREATE VIEW vwRpx"}
-            Ejecutar(strBD, SqlDelPrograma(strMenu, strInicio))
-        Next
+        modVecRep = StrDup(13, " ") & "1"      'nombres del catálogo de plus, no del archivo del punto de venta
+        Dim strBD = "BDAnv_000902_2024"
+        modstrcnnBDANV = Conexion(strBD)
+        If bolBase Then Exit Sub
+        BDAnvAlDia(strBD)
         Dim strVenta = "INSERT INTO AnvVtaPlu VALUES ('{0}{1}', '{1}', '{0}', '{2}', '{3}', '{4}', '{5}', '{5}', {6}, 0, {7}, 0, 0, 0, '{8}', '{9}', '{10}', '', '', '', '0')"
         Ejecutar(strBD, String.Format(strVenta, "10101", "20240305", "1", "10", "101", "TACOS", 100, 4, "ALIMENTOS", "ANTOJITOS", "TACOS"))
         Ejecutar(strBD, String.Format(strVenta, "10101", "20240310", "1", "10", "101", "TACOS", 50, 2, "ALIMENTOS", "ANTOJITOS", "TACOS"))
@@ -46,7 +22,7 @@ Public Class ConsultasTests
         Ejecutar(strBD, "INSERT INTO AnvRpx VALUES ('001', '001', '0', '10101', 'TACOS', '001')")
         Ejecutar(strBD, "INSERT INTO AnvRpx VALUES ('001', '002', '0', '2', 'BEBIDAS', '001')")
         Ejecutar(strBD, "INSERT INTO AnvRpx VALUES ('001', '003', '1', '', 'TOTAL', '001')")
-        modVecRep = StrDup(13, " ") & "1"      'nombres del catálogo de plus, no del archivo del punto de venta
+        bolBase = True
     End Sub
 
     <Fact>

@@ -10,9 +10,9 @@ Public Class DiariasTests
     Private Const dat3 As Date = #3/3/2016#
     Private Shared ReadOnly strCnn As String = Preparar_BD()
 
-    ''' <summary>BDAnv con el esquema base y las ventas de dos días en AnvVtaTot, AnvVtaLoc y AnvVtaHorLoc.</summary>
+    ''' <summary>BDAnv al día y las ventas de dos días en AnvVtaTot, AnvVtaLoc y AnvVtaHorLoc.</summary>
     Private Shared Function Preparar_BD() As String
-        Dim strC = EsquemaTests.Crear_BD("BDAnv_000901_2016", "BDAnv.sql")
+        Dim strC = BDAnvAlDia("BDAnv_000901_2016")
         Using cnn As New SqlConnection(strC)
             cnn.Open()
             Dim intD = 0
@@ -62,29 +62,6 @@ Public Class DiariasTests
             Dim obj = cmd.ExecuteScalar()
             Return If(IsDBNull(obj), 0D, CDec(obj))
         End Using
-    End Function
-
-    ''' <summary>Oprime el botón y, con frmAnv_ImpReportes abierta, copia el encabezado y los renglones del visor y la cierra.</summary>
-    Private Shared Function Imprime(ByVal btn As ToolStripButton, ByRef strEnc As String) As DataTable
-        Dim dt As New DataTable, strTxt As String = Nothing
-        Dim h As EventHandler = Sub(s, e)
-                                    For Each f In Application.OpenForms.OfType(Of frmAnv_ImpReportes)().ToList()
-                                        strTxt = f.CrystalReportViewer1.Controls.OfType(Of TextBox)().Single().Text
-                                        Dim grd = f.CrystalReportViewer1.Controls.OfType(Of DataGridView)().Single()
-                                        For Each c As DataGridViewColumn In grd.Columns
-                                            dt.Columns.Add(c.Name)
-                                        Next
-                                        For Each r As DataGridViewRow In grd.Rows
-                                            dt.Rows.Add(r.Cells.Cast(Of DataGridViewCell)().Select(Function(x) x.Value).ToArray())
-                                        Next
-                                        f.Close()
-                                    Next
-                                End Sub
-        AddHandler Application.Idle, h
-        btn.PerformClick()
-        RemoveHandler Application.Idle, h
-        strEnc = strTxt
-        Return dt
     End Function
 
     Private Shared Function SumaGrid(ByVal dt As DataTable, ByVal strCol As String) As Decimal
@@ -159,11 +136,6 @@ Public Class DiariasTests
     <Fact>
     Public Sub CortYcanc_CancelacionesPorGerenteDelRango()
         Globales()
-        ' AnvVod y vwVod las crea el paso 15 de Verifica_Version: se corren esas sentencias del programa
-        Dim strBD = New SqlConnectionStringBuilder(strCnn).InitialCatalog
-        For Each strIni In {"CREATE TABLE AnvMoc", "CREATE TABLE AnvVod", "CREATE VIEW vwVod"}
-            Ejecutar(strBD, SqlDelPrograma("002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb", strIni))
-        Next
         Using cnn As New SqlConnection(strCnn)
             cnn.Open()
             For Each strGer In {"0002", "0001"}

@@ -5,36 +5,37 @@
 ''' </summary>
 Public Class FecPluTests
 
-    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
     Private Const strBD As String = "BDAnv_000915_2016"
+    Private Shared bolBase As Boolean
 
     Private Shared Sub Globales()
-        modstrcnnBDANV = EsquemaTests.Crear_BD(strBD, "BDAnv.sql")
-        ' AnvCatPlu, vwCatPlu y AnvLocPos las crean los pasos 5 y 14 de Verifica_Version
-        For Each strIni In {"CREATE TABLE AnvCatPlu", "CREATE VIEW vwCatPlu", "CREATE TABLE AnvLocPos"}
-            Ejecutar(strBD, SqlDelPrograma(strMenu, strIni))
-        Next
-        For Each strF In {"20160301", "20160303"}
-            Ejecutar(strBD, "INSERT INTO AnvVtaTot (AnvVtaTot_Fecha) VALUES ('" & strF & "')")
-        Next
-        Dim strVta = "'{0}{1}', '{1}', '{0}', '{2}', '{3}', '{4}', '{5}', '{5}', {6}, {7}, {8}, {9}, 1, 1, '{10}', '{11}', '{5}', '', '', '', '{12}'"
-        For Each v In {({"10101", "20160301", "1", "10", "101", "TACOS", "100", "16", "4", "10", "ALIMENTOS", "ANTOJITOS", "A", "1"}),
-                       ({"10101", "20160303", "1", "10", "101", "TACOS", "50", "8", "2", "0", "ALIMENTOS", "ANTOJITOS", "A", "2"}),
-                       ({"20101", "20160303", "2", "20", "201", "COLA", "30", "4.8", "3", "0", "BEBIDAS", "REFRESCOS", "B", "1"})}
-            Dim strV = String.Format(strVta, v)
-            Ejecutar(strBD, "INSERT INTO AnvVtaPlu VALUES (" & strV & ")")
-            Ejecutar(strBD, "INSERT INTO AnvVtaPluLoc VALUES (" & strV & ", '" & v(13) & "', '')")
-        Next
-        For Each c In {"1 ALIMENTOS", "10 ANTOJITOS", "101 TACOS", "2 BEBIDAS", "20 REFRESCOS", "201 COLAS", "10101 TACOS", "20101 COLA"}
-            Ejecutar(strBD, "INSERT INTO AnvCatPlu VALUES ('" & c.Replace(" ", "', '") & "', '')")
-        Next
-        Ejecutar(strBD, "INSERT INTO AnvLocPos VALUES ('1', 'CENTRO')")
-        Ejecutar(strBD, "INSERT INTO AnvLocPos VALUES ('2', 'NORTE')")
-        ' Receta 510101: 2 de un insumo de 5.00 = 10.00; precio 30, costo ideal 25 %
-        modstrcnnBDOpe = EsquemaTests.Crear_BD("BDOpe_000915_2016", "BDOpe.sql")
-        Ejecutar("BDOpe_000915_2016", "INSERT INTO OpeRec (OpeRec_Cve, OpeRec_Pre, OpeRec_Ide) VALUES ('510101', 30, 25)")
-        Ejecutar("BDOpe_000915_2016", "INSERT INTO OpeCdx VALUES ('510101', '100001', 2, 0)")
-        Ejecutar("BDOpe_000915_2016", "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_CtoUni) VALUES ('100001', 5)")
+        modstrcnnBDANV = Conexion(strBD)
+        modstrcnnBDOpe = Conexion("BDOpe_000915_2016")
+        If Not bolBase Then
+            BDAnvAlDia(strBD)
+            For Each strF In {"20160301", "20160303"}
+                Ejecutar(strBD, "INSERT INTO AnvVtaTot (AnvVtaTot_Fecha) VALUES ('" & strF & "')")
+            Next
+            Dim strVta = "'{0}{1}', '{1}', '{0}', '{2}', '{3}', '{4}', '{5}', '{5}', {6}, {7}, {8}, {9}, 1, 1, '{10}', '{11}', '{5}', '', '', '', '{12}'"
+            For Each v In {({"10101", "20160301", "1", "10", "101", "TACOS", "100", "16", "4", "10", "ALIMENTOS", "ANTOJITOS", "A", "1"}),
+                           ({"10101", "20160303", "1", "10", "101", "TACOS", "50", "8", "2", "0", "ALIMENTOS", "ANTOJITOS", "A", "2"}),
+                           ({"20101", "20160303", "2", "20", "201", "COLA", "30", "4.8", "3", "0", "BEBIDAS", "REFRESCOS", "B", "1"})}
+                Dim strV = String.Format(strVta, v)
+                Ejecutar(strBD, "INSERT INTO AnvVtaPlu VALUES (" & strV & ")")
+                Ejecutar(strBD, "INSERT INTO AnvVtaPluLoc VALUES (" & strV & ", '" & v(13) & "', '')")
+            Next
+            For Each c In {"1 ALIMENTOS", "10 ANTOJITOS", "101 TACOS", "2 BEBIDAS", "20 REFRESCOS", "201 COLAS", "10101 TACOS", "20101 COLA"}
+                Ejecutar(strBD, "INSERT INTO AnvCatPlu VALUES ('" & c.Replace(" ", "', '") & "', '')")
+            Next
+            Ejecutar(strBD, "INSERT INTO AnvLocPos VALUES ('1', 'CENTRO')")
+            Ejecutar(strBD, "INSERT INTO AnvLocPos VALUES ('2', 'NORTE')")
+            ' Receta 510101: 2 de un insumo de 5.00 = 10.00; precio 30, costo ideal 25 %
+            EsquemaTests.Crear_BD("BDOpe_000915_2016", "BDOpe.sql")
+            Ejecutar("BDOpe_000915_2016", "INSERT INTO OpeRec (OpeRec_Cve, OpeRec_Pre, OpeRec_Ide) VALUES ('510101', 30, 25)")
+            Ejecutar("BDOpe_000915_2016", "INSERT INTO OpeCdx VALUES ('510101', '100001', 2, 0)")
+            Ejecutar("BDOpe_000915_2016", "INSERT INTO OpeIns (OpeIns_Cve, OpeIns_CtoUni) VALUES ('100001', 5)")
+            bolBase = True
+        End If
         modVecRep = StrDup(13, " ") & "1"          'nombres del catálogo de plus
         modVecPrm = "01" & StrDup(28, "0")         'plus 1xxxx alimentos, 2xxxx bebidas
         modNombreEmpresa = "Restaurante Prueba"
@@ -46,12 +47,7 @@ Public Class FecPluTests
     ''' <summary>Oprime el botón y cierra el visor que abre; devuelve su encabezado.</summary>
     Private Shared Function Imprime(ByVal btn As ToolStripButton) As String
         Dim strEnc As String = Nothing
-        ConsultasTests.AlAbrir(Of frmAnv_ImpReportes)(Sub(f)
-                                                          strEnc = f.CrystalReportViewer1.Controls.OfType(Of TextBox)().Single().Text
-                                                          f.Close()
-                                                      End Sub)
-        btn.PerformClick()
-        Assert.Null(ConsultasTests.exDialogo)
+        BasePrueba.Imprime(btn, strEnc)
         Return strEnc
     End Function
 

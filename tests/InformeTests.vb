@@ -1,19 +1,14 @@
 ''' <summary>
-''' Informe de ventas, su formato y los plus de los grupos, abiertos como los abren sus opciones del
-''' menú (mTipRep y ShowDialog).
+''' Informe de ventas, su formato y los plus de los grupos, abiertos con sus opciones del menú
+''' principal.
 ''' </summary>
 Public Class InformeTests
 
-    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
     Private Const strBD As String = "BDAnv_000999_2024"
 
     ''' <summary>BDAnv con las tablas de los pasos 5 y 6, ventas de enero a marzo de 2024, el grupo 001 y dos salones.</summary>
     Private Shared Sub BaseInforme()
-        modstrcnnBDANV = EsquemaTests.Crear_BD(strBD, "BDAnv.sql")
-        For Each strInicio In {"CREATE TABLE AnvPer", "CREATE VIEW vwPer", "CREATE TABLE AnvPei", "CREATE VIEW vwPei", "CREATE TABLE AnvCatPlu", "CREATE VIEW vwCatPlu",
-                               "CREATE TABLE AnvSalon", "CREATE VIEW vwSalon", "CREATE TABLE AnvVtaSalon", "CREATE TABLE AnvGpo", "CREATE VIEW vwGpo", "CREATE TABLE AnvRef", "CREATE VIEW vwRef"}
-            Ejecutar(strBD, SqlDelPrograma(strMenu, strInicio))
-        Next
+        BDAnvAlDia(strBD)
         For Each v In {"'10101', '20240305', '1', 4, 100", "'10101', '20240310', '1', 2, 50", "'10101', '20240210', '1', 1, 25",
                        "'20101', '20240310', '2', 3, 30", "'20202', '20240115', '2', 5, 40", "'20202', '20240310', '2', 9, 0"}
             Ejecutar(strBD, "INSERT INTO AnvVtaPlu (AnvVtaPlu_Plu, AnvVtaPlu_Fecha, AnvVtaPlu_Sup, AnvVtaPlu_VtaUnidades, AnvVtaPlu_VtaImporte) VALUES (" & v & ")")
@@ -46,12 +41,7 @@ Public Class InformeTests
 
     Private Shared Function Informe(ByVal intTipRep As Integer) As Dictionary(Of String, DataTable)
         Dim reportes As Dictionary(Of String, DataTable) = Nothing
-        ConsultasTests.AlAbrir(Of frmAnv_InformeVtas)(Sub(f) reportes = Imprimir(f))
-        modRep = 95 : mTipRep = intTipRep
-        Using frm As New frmAnv_InformeVtas
-            frm.ShowDialog()
-        End Using
-        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        Opcion(Of frmAnv_InformeVtas)(If(intTipRep = 0, "ConcInfEnUnidades", "ConcInfEnImporte"), Sub(f) reportes = Imprimir(f))
         Return reportes
     End Function
 
@@ -62,40 +52,31 @@ Public Class InformeTests
     <Fact>
     Public Sub Unidades_PlusDelGrupoYFormatoGuardadoDanDiaMesYAno()
         BaseInforme()
-        ConsultasTests.AlAbrir(Of frmAnv_ManAsignaPluGrupo)(Sub(f)
-                                                                f.txtGpo.Text = "001"
-                                                                For Each strPlu In {"20101", "20202"}
-                                                                    f.txtPlu.Text = strPlu
-                                                                    f.GuardarToolStripButton.PerformClick()
-                                                                Next
-                                                                Assert.Equal("BEBIDAS", f.lblNomGpo.Text)
-                                                                Assert.Equal("2", f.lblReg.Text)
-                                                                f.Close()
-                                                            End Sub)
-        Using frm As New frmAnv_ManAsignaPluGrupo
-            frm.ShowDialog()
-        End Using
-        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        Opcion(Of frmAnv_ManAsignaPluGrupo)("AsignarPlusAGrupos", Sub(f)
+                                                                      f.txtGpo.Text = "001"
+                                                                      For Each strPlu In {"20101", "20202"}
+                                                                          f.txtPlu.Text = strPlu
+                                                                          f.GuardarToolStripButton.PerformClick()
+                                                                      Next
+                                                                      Assert.Equal("BEBIDAS", f.lblNomGpo.Text)
+                                                                      Assert.Equal("2", f.lblReg.Text)
+                                                                      f.Close()
+                                                                  End Sub)
 
-        ConsultasTests.AlAbrir(Of frmAnv_ManInformeVtas)(Sub(f)
-                                                             f.txtPos.Text = "001"
-                                                             f.txtPlu1.Text = "10101"
-                                                             f.txtDes1.Text = "TACOS"
-                                                             f.cmbTip2.SelectedIndex = 1
-                                                             f.txtPlu2.Text = "001"
-                                                             f.GuardarToolStripButton.PerformClick()
-                                                             f.txtPos.Text = "001"      'ya existe: se modifica
-                                                             Assert.Equal("10101", f.txtPlu1.Text)
-                                                             f.txtDes2.Text = "BEBIDAS"
-                                                             f.GuardarToolStripButton.PerformClick()
-                                                             Assert.Equal("1", f.lblReg.Text)
-                                                             f.Close()
-                                                         End Sub)
-        mTipRep = 0
-        Using frm As New frmAnv_ManInformeVtas
-            frm.ShowDialog()
-        End Using
-        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        Opcion(Of frmAnv_ManInformeVtas)("EnUnidadesToolStripMenuItem1", Sub(f)
+                                                                             f.txtPos.Text = "001"
+                                                                             f.txtPlu1.Text = "10101"
+                                                                             f.txtDes1.Text = "TACOS"
+                                                                             f.cmbTip2.SelectedIndex = 1
+                                                                             f.txtPlu2.Text = "001"
+                                                                             f.GuardarToolStripButton.PerformClick()
+                                                                             f.txtPos.Text = "001"      'ya existe: se modifica
+                                                                             Assert.Equal("10101", f.txtPlu1.Text)
+                                                                             f.txtDes2.Text = "BEBIDAS"
+                                                                             f.GuardarToolStripButton.PerformClick()
+                                                                             Assert.Equal("1", f.lblReg.Text)
+                                                                             f.Close()
+                                                                         End Sub)
 
         Dim reportes = Informe(0)
         Dim dr = reportes("cyrInformeVtas").Rows.Cast(Of DataRow).Single()
@@ -112,20 +93,15 @@ Public Class InformeTests
     Public Sub Importe_FormatoGuardadoDaDiaMesAnoYPorcentajes()
         BaseInforme()
         Ejecutar(strBD, "INSERT INTO AnvRef (AnvRef_Cve, AnvRef_Plu, AnvRef_Des) VALUES ('001', '20101', 'COLA'), ('001', '20202', 'AGUA')")
-        ConsultasTests.AlAbrir(Of frmAnv_ManInformeVtas)(Sub(f)
-                                                             Assert.False(f.txtPlu3.Visible)
-                                                             f.txtPos.Text = "001"
-                                                             f.txtPlu1.Text = "1"       'supercategoría
-                                                             f.cmbTip2.SelectedIndex = 1
-                                                             f.txtPlu2.Text = "001"
-                                                             f.GuardarToolStripButton.PerformClick()
-                                                             f.Close()
-                                                         End Sub)
-        mTipRep = 1
-        Using frm As New frmAnv_ManInformeVtas
-            frm.ShowDialog()
-        End Using
-        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        Opcion(Of frmAnv_ManInformeVtas)("EnImporteToolStripMenuItem1", Sub(f)
+                                                                            Assert.False(f.txtPlu3.Visible)
+                                                                            f.txtPos.Text = "001"
+                                                                            f.txtPlu1.Text = "1"       'supercategoría
+                                                                            f.cmbTip2.SelectedIndex = 1
+                                                                            f.txtPlu2.Text = "001"
+                                                                            f.GuardarToolStripButton.PerformClick()
+                                                                            f.Close()
+                                                                        End Sub)
 
         Dim reportes = Informe(1)
         Dim dr = reportes("cyrInformeVtasImp").Rows.Cast(Of DataRow).Single()

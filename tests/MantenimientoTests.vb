@@ -1,14 +1,9 @@
 ''' <summary>Acceso, año de operación, parámetros y correo, como los abre el menú principal.</summary>
 Public Class MantenimientoTests
 
-    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
-
     ''' <summary>BDAnv con AnvPrm como la dejan los pasos 1, 4 y 19 de la actualización.</summary>
     Private Shared Sub BaseParametros()
-        modstrcnnBDANV = EsquemaTests.Crear_BD("BDAnv_000999_2024", "BDAnv.sql")
-        For Each strCol In {"Tab", "Tip", "RpPlu", "Id", "SvrSmtp", "CveSmtp", "SegSmtp", "PtoSmtp", "DeEmi", "PswEmi", "AsuEmi", "MsgEmi"}
-            Ejecutar("BDAnv_000999_2024", SqlDelPrograma(strMenu, "ALTER TABLE AnvPrm ADD AnvPrm_" & strCol & " "))
-        Next
+        BDAnvAlDia("BDAnv_000999_2024")
     End Sub
 
     <Fact>
@@ -84,19 +79,19 @@ Public Class MantenimientoTests
         Ejecutar("BDSeg", "INSERT INTO SegUsuarios VALUES ('0007', '1', 'ANA LOPEZ', 'ANA', 'secreta')")
         modClaveUsuarioAcceso = ""
         Dim strError As String = "", strClaveTrasError As String = "x"
-        ConsultasTests.AlAbrir(Of frmAnv_Acceso)(Sub(f)
-                                                     f.txtUsuario.Text = "0007"
-                                                     f.txtPassword.Text = "otra"
-                                                     f.btnAceptar.PerformClick()
-                                                     strError = f.ErrorProv.GetError(f.txtPassword)
-                                                     strClaveTrasError = modClaveUsuarioAcceso
-                                                     f.txtPassword.Text = "secreta"
-                                                     f.btnAceptar.PerformClick()
-                                                 End Sub)
+        AlAbrir(Of frmAnv_Acceso)(Sub(f)
+                                      f.txtUsuario.Text = "0007"
+                                      f.txtPassword.Text = "otra"
+                                      f.btnAceptar.PerformClick()
+                                      strError = f.ErrorProv.GetError(f.txtPassword)
+                                      strClaveTrasError = modClaveUsuarioAcceso
+                                      f.txtPassword.Text = "secreta"
+                                      f.btnAceptar.PerformClick()
+                                  End Sub)
         Using frm As New frmAnv_Acceso
             Assert.Equal(DialogResult.OK, frm.ShowDialog())
         End Using
-        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        If exDialogo IsNot Nothing Then Throw exDialogo
         Assert.NotEqual("", strError)
         Assert.Equal("", strClaveTrasError)
         Assert.Equal("0007", modClaveUsuarioAcceso)
@@ -115,18 +110,18 @@ Public Class MantenimientoTests
         modClaveLicencia = "000999"
         modAno = "2016"
         Dim strPrimero As String = "", strAnoTrasError As String = ""
-        ConsultasTests.AlAbrir(Of frmAnv_AnoOperacion)(Sub(f)
-                                                           strPrimero = f.cmbAno.Items(0).ToString
-                                                           f.cmbAno.SelectedItem = "2023"
-                                                           f.btnAceptar.PerformClick()
-                                                           strAnoTrasError = modAno
-                                                           f.cmbAno.SelectedItem = "2024"
-                                                           f.btnAceptar.PerformClick()
-                                                       End Sub)
+        AlAbrir(Of frmAnv_AnoOperacion)(Sub(f)
+                                            strPrimero = f.cmbAno.Items(0).ToString
+                                            f.cmbAno.SelectedItem = "2023"
+                                            f.btnAceptar.PerformClick()
+                                            strAnoTrasError = modAno
+                                            f.cmbAno.SelectedItem = "2024"
+                                            f.btnAceptar.PerformClick()
+                                        End Sub)
         Using frm As New frmAnv_AnoOperacion
             Assert.Equal(DialogResult.OK, frm.ShowDialog())
         End Using
-        If ConsultasTests.exDialogo IsNot Nothing Then Throw ConsultasTests.exDialogo
+        If exDialogo IsNot Nothing Then Throw exDialogo
         Assert.Equal("2024", strPrimero)
         Assert.Equal("2016", strAnoTrasError)
         Assert.Equal("2024", modAno)

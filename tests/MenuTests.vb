@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Arranque del programa de análisis (002) y las opciones de su menú.</summary>
 Public Class MenuTests
 
@@ -192,10 +190,13 @@ ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
         Ejecutar(frm, "Verifica_Version")
         Ejecutar(frm, "Validar_CarpetaTrf")
         Dim errores As New List(Of String)
+        'el contexto modal del hilo en Mono, que una forma que falla al mostrarse deja apuntando a ella
+        Dim tHilo = GetType(Application).GetNestedType("MWFThread", BindingFlags.NonPublic)
+        Dim hilo = tHilo.GetProperty("Current").GetValue(Nothing)
+        Dim ctx = tHilo.GetProperty("Context").GetValue(hilo)
         For Each strRenglon In esperado.Trim.Split(ChrW(10))
             Dim partes = (strRenglon & " ").Split({" "c}, 3)
-            Dim strCampo = If(partes(0).Contains("ToolStripMenuItem"), partes(0), partes(0) & "ToolStripMenuItem")
-            Dim item = CType(GetType(frmAnv_MenuPrincipal).GetProperty(strCampo, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), ToolStripMenuItem)
+            Dim item = BasePrueba.Item(frm, partes(0))
             modRep = -1 : mTipRep = -1 : modRepP = ""
             Dim abiertas As New List(Of String)
             Using tmr = Cerrar_Ventanas(frm, abiertas)
@@ -208,6 +209,7 @@ ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
                         f.Dispose()
                     Next
                     abiertas.Add("falla " & ex.GetType.Name)
+                    tHilo.GetProperty("Context").SetValue(hilo, ctx)     'si no, cada menú nuevo la toca ya desechada
                     Application.DoEvents()
                 End Try
             End Using

@@ -1,11 +1,11 @@
 ''' <summary>
-''' Pantallas de hora y de resumen por periodo (frmAnv_HorPlu, FecCat, FecMro, FecHor, FecLoc,
-''' FecTip) sobre dos días de venta: la rejilla y el reporte llevan las sumas del rango.
+''' Pantallas de hora y de resumen por periodo (frmAnv_HorPlu, FecCat, FecMro, FecHor, FecLoc, FecTip),
+''' cada una abierta con su opción del menú sobre dos días de venta: la rejilla y el reporte llevan las
+''' sumas del rango.
 ''' </summary>
 Public Class ResumenTests
 
     Private Const strBD As String = "BDAnv_000998_2024"
-    Private Const strMenu As String = "002_RalsaLor/src/frmAnv_MenuPrincipal.7.vb"
     Private Shared bolBase As Boolean
 
     ''' <summary>Lo que una pantalla mostró y lo que recibió el visor al imprimir.</summary>
@@ -13,19 +13,16 @@ Public Class ResumenTests
         Public Pantalla As Form
         Public Rejilla As DataView
         Public Reporte As String = ""
-        Public Renglones As New List(Of Dictionary(Of String, String))
+        Public Renglones As DataTable
     End Class
 
     Public Sub New()
+        modstrcnnBDANV = Conexion(strBD)
+        modstrCnnBDSEG = ""
+        mWidht = 0 : mHeight = 0 : mPre = 0 : modNombreLoc = ""
         If bolBase Then Exit Sub
-        modstrcnnBDANV = EsquemaTests.Crear_BD(strBD, "BDAnv.sql")
+        BDAnvAlDia(strBD)     'AnvClaTot, sp_AnvFecTipVta, AnvPosCat, AnvEmpCat, AnvVtaMroPos, AnvLoc y sus vistas
         Dim lotes As New List(Of String)
-        ' Lo que crean los pasos de Verifica_Version y leen estas pantallas
-        For Each strInicio In {"CREATE TABLE AnvClaTot", "CREATE PROCEDURE [dbo].[sp_AnvFecTipVta]", "CREATE TABLE AnvPosCat", "CREATE VIEW vwAnvPosCat",
-                               "CREATE TABLE AnvEmpCat", "CREATE VIEW vwAnvEmpCat", "CREATE TABLE AnvVtaMroPos", "CREATE VIEW vwAnvVtaMroPos",
-                               "CREATE TABLE AnvLoc (", "CREATE VIEW vwLoc AS"}
-            lotes.Add(SqlDelPrograma(strMenu, strInicio))
-        Next
         'El segundo día vende el doble; el tercero queda fuera del rango de las fechas (AnvVtaTot)
         For Each d In {"20240301", "20240302", "20240303"}
             Dim n = CInt(Choose(CInt(d.Substring(7)), 1, 2, 9))
@@ -58,60 +55,33 @@ Public Class ResumenTests
         For Each l In lotes
             Ejecutar(strBD, l)
         Next
-        modstrCnnBDSEG = ""
-        mWidht = 0 : mHeight = 0 : mPre = 0 : modNombreLoc = ""
         bolBase = True
     End Sub
 
     ''' <summary>
-    ''' Abre la pantalla con abrir (como su opción del menú), pulsa strBoton, guarda lo que muestra
-    ''' el visor de frmAnv_ImpReportes y cierra las dos ventanas.
+    ''' Oprime la opción strItem; en la pantalla T que abre corre preparar, toma su rejilla, la imprime
+    ''' con strBoton, guarda lo que recibió el visor y la cierra.
     ''' </summary>
-    Private Shared Function Imprimir(abrir As Action, strBoton As String, Optional preparar As Action(Of Form) = Nothing) As Vista
+    Private Shared Function Imprimir(Of T As Form)(strItem As String, strBoton As String, Optional preparar As Action(Of Form) = Nothing) As Vista
         Dim v As New Vista
-        Dim intTicks As Integer
-        Using tmr As New System.Windows.Forms.Timer With {.Interval = 50}
-            AddHandler tmr.Tick,
-                Sub()
-                    Dim frmRep = Application.OpenForms.OfType(Of frmAnv_ImpReportes)().FirstOrDefault()
-                    If frmRep IsNot Nothing Then
-                        Dim vis = frmRep.CrystalReportViewer1
-                        v.Reporte = vis.Controls.OfType(Of TextBox)().Single().Text
-                        Dim grd = vis.Controls.OfType(Of DataGridView)().Single()
-                        For Each r As DataGridViewRow In grd.Rows
-                            v.Renglones.Add(grd.Columns.Cast(Of DataGridViewColumn).ToDictionary(Function(c) c.Name, Function(c) Convert.ToString(r.Cells(c.Index).Value)))
-                        Next
-                        frmRep.Close()
-                    ElseIf v.Pantalla Is Nothing Then
-                        v.Pantalla = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible)
-                        If v.Pantalla Is Nothing Then Exit Sub
-                        preparar?.Invoke(v.Pantalla)
-                        v.Rejilla = CType(v.Pantalla.Controls.Find("grdVenta", True)(0), DataGrid).DataSource
-                        Dim btn = CType(v.Pantalla.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items(strBoton)
-                        v.Pantalla.BeginInvoke(New Action(AddressOf btn.PerformClick))  'fuera del Tick: el reporte es modal
-                    ElseIf v.Reporte <> "" OrElse intTicks > 100 Then
-                        v.Pantalla.Close()
-                    End If
-                    intTicks += 1
-                End Sub
-            tmr.Start()
-            abrir()
-        End Using
+        Opcion(Of T)(strItem, Sub(f)
+                                  preparar?.Invoke(f)
+                                  v.Pantalla = f
+                                  v.Rejilla = CType(f.Controls.Find("grdVenta", True)(0), DataGrid).DataSource
+                                  v.Renglones = Imprime(CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items(strBoton), v.Reporte)
+                                  f.Close()
+                              End Sub)
         Return v
     End Function
 
     ''' <summary>Los renglones como "v1 v2|v1 v2"; una columna "#col" es un número (sin ceros de más).</summary>
-    Private Shared Function Texto(renglones As IEnumerable(Of Func(Of String, Object)), ParamArray cols As String()) As String
-        Return String.Join("|", renglones.Select(Function(r) String.Join(" ", cols.Select(
+    Private Shared Function Texto(dv As DataView, ParamArray cols As String()) As String
+        Return String.Join("|", dv.Cast(Of DataRowView).Select(Function(r) String.Join(" ", cols.Select(
             Function(c) If(c.StartsWith("#"), CDec(r(c.Substring(1))).ToString("0.##", CultureInfo.InvariantCulture), r(c).ToString.Trim)))))
     End Function
 
-    Private Shared Function Texto(dv As DataView, ParamArray cols As String()) As String
-        Return Texto(dv.Cast(Of DataRowView).Select(Function(r) New Func(Of String, Object)(Function(c) r(c))), cols)
-    End Function
-
     Private Shared Function Texto(v As Vista, ParamArray cols As String()) As String
-        Return Texto(v.Renglones.Select(Function(r) New Func(Of String, Object)(Function(c) r(c))), cols)
+        Return Texto(v.Renglones.DefaultView, cols)
     End Function
 
     Private Shared Function Etiqueta(frm As Form, strNombre As String) As String
@@ -120,10 +90,7 @@ Public Class ResumenTests
 
     <Fact>
     Public Sub PorHora_SumaLosDosDias()
-        Dim v = Imprimir(Sub()
-                             modRep = 57 : mTipRep = 0
-                             Call New frmAnv_FecHor().ShowDialog()
-                         End Sub, "ImprimirToolStripButton1")
+        Dim v = Imprimir(Of frmAnv_FecHor)("ResumenPorHora", "ImprimirToolStripButton1")
         Assert.Equal("13 300 48|14 100 16", Texto(v.Rejilla, "aHor", "#aImp", "#aIva"))
         Assert.Equal("400.00 8", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblCta"))
         Assert.StartsWith("cyrFecHor" & Environment.NewLine, v.Reporte)
@@ -132,15 +99,12 @@ Public Class ResumenTests
     End Sub
 
     <Theory>
-    <InlineData(27, "cyrHorSup", "13 1 ALIMENTOS 90|14 2 BEBIDAS 90")>
-    <InlineData(28, "cyrHorCat", "13 10 ENTRADAS 90|14 20 REFRESCOS 90")>
-    <InlineData(29, "cyrHorSub", "13 101 SOPAS 30|13 102 ENSALADAS 60|14 201 COLAS 90")>
-    <InlineData(30, "cyrHorPlu", "13 10101 PLU 10101 30|13 10201 PLU 10201 60|14 20101 PLU 20101 90")>
-    Public Sub HoraPorNivel_SumaLosDosDias(intRep As Integer, strReporte As String, strEsperado As String)
-        Dim v = Imprimir(Sub()
-                             modRep = intRep
-                             Call New frmAnv_HorPlu().ShowDialog()
-                         End Sub, "ImprimirToolStripButton1")
+    <InlineData("PorDiaHorPorSupercategoria", "cyrHorSup", "13 1 ALIMENTOS 90|14 2 BEBIDAS 90")>
+    <InlineData("PorDiaHorPorCategoria", "cyrHorCat", "13 10 ENTRADAS 90|14 20 REFRESCOS 90")>
+    <InlineData("PorDiaHorPorSubcategoria", "cyrHorSub", "13 101 SOPAS 30|13 102 ENSALADAS 60|14 201 COLAS 90")>
+    <InlineData("PorDiaHorPorPlu", "cyrHorPlu", "13 10101 PLU 10101 30|13 10201 PLU 10201 60|14 20101 PLU 20101 90")>
+    Public Sub HoraPorNivel_SumaLosDosDias(strItem As String, strReporte As String, strEsperado As String)
+        Dim v = Imprimir(Of frmAnv_HorPlu)(strItem, "ImprimirToolStripButton1")
         Assert.Equal(strEsperado, Texto(v.Rejilla, "aHor", "aPlu", "aNol", "#aImp"))
         Assert.Equal("180.00 9", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblPlus"))
         Assert.StartsWith(strReporte & Environment.NewLine, v.Reporte)
@@ -149,10 +113,7 @@ Public Class ResumenTests
 
     <Fact>
     Public Sub ResumenPorCategoria_SumaLosDosDias()
-        Dim v = Imprimir(Sub()
-                             modRep = 34
-                             Call New frmAnv_FecCat().ShowDialog()
-                         End Sub, "ImprimirToolStripButton")
+        Dim v = Imprimir(Of frmAnv_FecCat)("ResumenPorCategoria", "ImprimirToolStripButton")
         Assert.Equal("10 ENTRADAS 90 6 4|20 REFRESCOS 90 3 2", Texto(v.Rejilla, "aPlu", "aNol", "#aImp", "#aCan", "#aCar"))
         Assert.Equal("180.00 6", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblCancRegs"))
         Assert.StartsWith("cyrFecCat" & Environment.NewLine, v.Reporte)
@@ -164,10 +125,7 @@ Public Class ResumenTests
     <InlineData(1, "cyrVtaMroPos", "aPos aMro #aImp #aPor", "01 0001 300 75|01 0002 100 25|02 0001 60 100")>
     <InlineData(2, "cyrVtaMroLoc", "aPos aNomPos aMro #aImp", "1 CENTRO 0001 300|1 CENTRO 0002 100|2 TERRAZA 0001 60")>
     Public Sub ResumenPorEmpleado_SumaLosDosDias(intTipo As Integer, strReporte As String, strCols As String, strEsperado As String)
-        Dim v = Imprimir(Sub()
-                             modRep = 54
-                             Call New frmAnv_FecMro().ShowDialog()
-                         End Sub, "ImprimirToolStripButton1", Sub(frm) CType(frm.Controls.Find("cmbTipo", True)(0), ComboBox).SelectedIndex = intTipo)
+        Dim v = Imprimir(Of frmAnv_FecMro)("ResumenPorEmpleado", "ImprimirToolStripButton1", Sub(frm) CType(frm.Controls.Find("cmbTipo", True)(0), ComboBox).SelectedIndex = intTipo)
         Assert.Equal(strEsperado, Texto(v.Rejilla, strCols.Split(" "c)))
         Assert.StartsWith(strReporte & Environment.NewLine, v.Reporte)
         Assert.Equal(strEsperado, Texto(v, strCols.Split(" "c)))
@@ -175,10 +133,7 @@ Public Class ResumenTests
 
     <Fact>
     Public Sub ResumenPorLocalizacion_SumaLosDosDias()
-        Dim v = Imprimir(Sub()
-                             modRep = 60
-                             Call New frmAnv_FecLoc().ShowDialog()
-                         End Sub, "ImprimirToolStripButton1")
+        Dim v = Imprimir(Of frmAnv_FecLoc)("ResumenPorLocali", "ImprimirToolStripButton1")
         Assert.Equal("1 300 48 4|2 100 16 2", Texto(v.Rejilla, "aLoc", "#aImp", "#aIva", "#aCta"))
         Assert.Equal("400.00 464.00", Etiqueta(v.Pantalla, "lblVtaNeta") & " " & Etiqueta(v.Pantalla, "lblVtaBruta"))
         Assert.StartsWith("cyrFecLoc" & Environment.NewLine, v.Reporte)
@@ -187,10 +142,7 @@ Public Class ResumenTests
 
     <Fact>
     Public Sub ResumenPorTipo_SumaLosDosDias()
-        Dim v = Imprimir(Sub()
-                             modRep = 63
-                             Call New frmAnv_FecTip().ShowDialog()
-                         End Sub, "ImprimirToolStripButton1")
+        Dim v = Imprimir(Of frmAnv_FecTip)("ResumenPorTipo", "ImprimirToolStripButton1")
         Const strEsperado As String = "COMEDOR 300 348 30 11.6 75|LLEVAR 100 116 10 11.6 25"
         Assert.Equal(strEsperado, Texto(v.Rejilla, "aDes", "#aVta", "#aTot", "#aPlus", "#aPrm", "#aPorc"))
         Assert.Equal("464.00", Etiqueta(v.Pantalla, "lblVtaBruta"))
