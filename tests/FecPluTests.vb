@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' Resumen › Por Plu (frmAnv_FecPlu) y Por día › Plus › Plu-Empleado (frmAnv_FecPluMro), abiertas como
 ''' las abre el menú, sobre ventas de 2 plus en 2 días (1 y 3 de marzo) y 2 localizaciones, con la
 ''' receta del plu 10101 en BDOpe.
@@ -29,6 +29,8 @@ Public Class FecPluTests
             Next
             Ejecutar(strBD, "INSERT INTO AnvLocPos VALUES ('1', 'CENTRO')")
             Ejecutar(strBD, "INSERT INTO AnvLocPos VALUES ('2', 'NORTE')")
+            Ejecutar(strBD, "INSERT INTO AnvLoc VALUES ('1', '01', 'CENTRO')")
+            Ejecutar(strBD, "INSERT INTO AnvLoc VALUES ('2', '02', 'NORTE')")
             ' Receta 510101: 2 de un insumo de 5.00 = 10.00; precio 30, costo ideal 25 %
             EsquemaTests.Crear_BD("BDOpe_000915_2016", "BDOpe.sql")
             Ejecutar("BDOpe_000915_2016", "INSERT INTO OpeRec (OpeRec_Cve, OpeRec_Pre, OpeRec_Ide) VALUES ('510101', 30, 25)")
@@ -74,7 +76,13 @@ Public Class FecPluTests
             Assert.Equal("10101", Plus(frm))
             Assert.Equal("150.00", frm.lblVtaNeta.Text)
             frm.cmbTipo.SelectedIndex = 3
-            frm.txtLoc.Text = "2"
+            AlAbrir(Of frmAnv_ConsultaLoc)(Sub(c)                'Consultar localizaciones: la segunda
+                                               c.grdLoc.CurrentRowIndex = 1
+                                               c.InsertarToolStripButton.PerformClick()
+                                           End Sub)
+            frm.ConsultarLocalizacionesToolStripMenuItem.PerformClick()
+            If exDialogo IsNot Nothing Then Throw exDialogo
+            Assert.Equal("2", frm.txtLoc.Text)
             Assert.Equal("10101", Plus(frm))
             Assert.Equal("50.00", frm.lblVtaNeta.Text)
             frm.txtLoc.Text = ""
