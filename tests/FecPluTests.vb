@@ -1,4 +1,4 @@
-﻿''' <summary>
+''' <summary>
 ''' Resumen › Por Plu (frmAnv_FecPlu) y Por día › Plus › Plu-Empleado (frmAnv_FecPluMro), abiertas como
 ''' las abre el menú, sobre ventas de 2 plus en 2 días (1 y 3 de marzo) y 2 localizaciones, con la
 ''' receta del plu 10101 en BDOpe.

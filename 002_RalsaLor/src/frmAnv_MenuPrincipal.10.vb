@@ -109,16 +109,7 @@ Partial Public Class frmAnv_MenuPrincipal
             Exit Sub
         End If
         modCnx = strCnx
-        Select Case modAccBD
-            Case "010010"
-                modCnx = 0
-            Case "010110"
-                modCnx = 1
-            Case "011010"
-                modCnx = 2
-            Case Else
-                modCnx = 0
-        End Select
+        Asigna_modCnx()
         claLeerLicmacAdr.Leer_LicenciaMac()
 
         If mLicPc <> mLicAutPc Then
