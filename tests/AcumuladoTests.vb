@@ -5,77 +5,11 @@
 Public Class AcumuladoTests
 
     Private Shared ReadOnly datDia1 As New Date(Today.Year - 1, 3, 7)
-    Private strRaiz As String
 
     Public Sub New()
-        ChDir(Path.GetTempPath())
-        strRaiz = Mid(CurDir(), 1, 2)
-        For Each strDir In {"TrfAnv", "Pos", "BDrive", "SierraDocs"}
-            If Directory.Exists(strRaiz & "/" & strDir) Then Directory.Delete(strRaiz & "/" & strDir, True)
-        Next
-        Directory.CreateDirectory(strRaiz & "/Pos")
-        Directory.CreateDirectory(strRaiz & "/BDrive/ZBack")
-        Directory.CreateDirectory(strRaiz & "/SierraDocs/Bitacoras")
-        Directory.CreateDirectory(strRaiz & "/TrfAnv")
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SNC_Export.exe"), strRaiz & "/TrfAnv/SNC_Export.exe")
-        ' Como los deja el arranque: año de operación, parámetros de AnvPrm y BDAnv al día
-        modAno = (Today.Year - 1).ToString
-        modIva = "16"
-        modIvaInc = "0"
-        modVecPrm = "AB"
-        modVecRep = ""
-        mPluProVta = ""
-        modClaveLoc = ""
+        Preparar_Carpetas()
+        Globales_Acumulacion((Today.Year - 1).ToString)
         BDAnvAlDia("BDAnv_000999_" & modAno)
-    End Sub
-
-    ' ---- Respaldo del día: ORDER1 (renglones de ancho fijo), POS-B (registros de 64) y POS-B.XXX ----
-
-    Private Shared Function Renglon(ByVal ParamArray objCampo() As Object) As String
-        Dim chrRen() As Char = Space(126).ToCharArray()
-        For intI As Integer = 0 To objCampo.Length - 1 Step 2
-            CStr(objCampo(intI + 1)).CopyTo(0, chrRen, CInt(objCampo(intI)) - 1, CStr(objCampo(intI + 1)).Length)
-        Next
-        Return New String(chrRen)
-    End Function
-
-    Private Shared Function Monto(ByVal decImp As Decimal) As String
-        Return decImp.ToString("0.00", CultureInfo.InvariantCulture).PadLeft(8)
-    End Function
-
-    ''' <summary>Cuenta (renglón tipo 0): hora, terminal, número, personas, subtotal, iva, mesero, puntero.</summary>
-    Private Shared Function Cuenta(ByVal strHora As String, ByVal strTer As String, ByVal strCta As String, ByVal strPer As String,
-                                   ByVal decSub As Decimal, ByVal decIva As Decimal, ByVal strMro As String, ByVal strPtr As String) As String
-        Return Renglon(1, strPtr.Substring(1), 5, strHora & "00", 9, "0", 16, strPtr.Substring(0, 1), 17, strTer, 21, strCta, 27, "1",
-                       28, strPer, 46, Monto(decSub), 54, Monto(decIva), 70, Monto(0), 91, strMro, 111, "1")
-    End Function
-
-    ''' <summary>Plu o pago (renglón tipo 1); "V" en la columna 30 y "1" en la 79 es una cancelación.</summary>
-    Private Shared Function Articulo(ByVal strHora As String, ByVal strPlu As String, ByVal strCan As String, ByVal decImp As Decimal,
-                                     ByVal strMro As String, ByVal strPtr As String, Optional ByVal bolCancela As Boolean = False) As String
-        Return Renglon(5, strHora & "00", 9, "1", 17, "01", 27, "1", 29, strCan, 30, If(bolCancela, "V", " "), 31, strPlu,
-                       70, Monto(decImp), 79, If(bolCancela, "1", " "), 91, strMro, 111, "1", 117, strPtr)
-    End Function
-
-    Private Shared Function RegistroPosB(ByVal strCve As String, ByVal strRcd As String, ByVal strLar As String, ByVal strCor As String) As String
-        Return "19" & strCve.PadRight(5) & Space(11) & strRcd & strLar.PadRight(24) & strCor.PadRight(12) & Space(6)
-    End Function
-
-    Private Sub Escribir_Respaldo(ByVal datFec As Date, ByVal ParamArray strOrder1() As String)
-        Dim strPosB As String = RegistroPosB("1", "0001", "COMIDA", "Comida") & RegistroPosB("11", "0001", "PLATOS", "Platos") &
-            RegistroPosB("111", "0001", "TACOS", "Tacos") & RegistroPosB("2", "0001", "BEBIDA", "Bebida") &
-            RegistroPosB("21", "0001", "REFRESCOS", "Refrescos") & RegistroPosB("212", "0001", "SODAS", "Sodas") &
-            RegistroPosB("11101", "0001", "TACOS AL PASTOR", "Tacos") & RegistroPosB("21201", "0001", "REFRESCO DE COLA", "Cola") &
-            RegistroPosB("0101", "0002", "JUAN PEREZ", "Juan") & RegistroPosB("0202", "0002", "ANA LOPEZ", "Ana")
-        Dim strZip As String = strRaiz & "/BDrive/ZBack/BK" & datFec.ToString("MMdd") & datFec.Year & ".zip"
-        Dim strArch() As String = {"ORDER1", "ENCABEZADO" & vbCrLf & String.Join(vbCrLf, strOrder1) & vbCrLf, "POS-B", strPosB, "POS-B.XXX", "X"}
-        Using zip As ZipArchive = ZipFile.Open(strZip, ZipArchiveMode.Create)
-            For intI As Integer = 0 To 4 Step 2
-                Using sw As New StreamWriter(zip.CreateEntry(strArch(intI)).Open())
-                    sw.Write(strArch(intI + 1))
-                End Using
-            Next
-        End Using
     End Sub
 
     ''' <summary>Día 1: dos cuentas, dos meseros, dos horas, una cancelación, efectivo y tarjeta.</summary>
@@ -108,7 +42,7 @@ Public Class AcumuladoTests
         Return dt
     End Function
 
-    Private Function Bitacora() As String
+    Private Shared Function Bitacora() As String
         Return File.ReadAllText(strRaiz & "/SierraDocs/Bitacoras/Bitacora_Anv.log")
     End Function
 
@@ -194,6 +128,79 @@ Public Class AcumuladoTests
         mMet = 0
         Assert.Equal(0, Tabla("SELECT * FROM AnvVtaTot").Rows.Count)
         Assert.Contains("No existe la venta del " & Mid(modDatVenta.Date.ToString, 1, 10), Bitacora())
+        Assert.DoesNotContain("Fue acumulado", Bitacora())
+    End Sub
+
+    ' ---- Cuatro días (Respaldos.CuatroDias) acumulados desde el menú en dos corridas ----
+
+    Private Const strBD4 As String = "BDAnv_000997_2024"
+
+    ''' <summary>Los renglones de la consulta como "v1 v2|v1 v2": números sin ceros de más, fechas yyyyMMdd.</summary>
+    Private Shared Function Texto(ByVal strSql As String) As String
+        Return String.Join("|", Tabla(strSql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(
+            Function(o) If(TypeOf o Is Decimal, CDec(o).ToString("0.###", CultureInfo.InvariantCulture), If(TypeOf o Is Date, CDate(o).ToString("yyyyMMdd"), o.ToString.Trim))))))
+    End Function
+
+    <Fact>
+    Public Sub CuatroDias_SinErroresDeSql()
+        CuatroDias(strBD4)
+        Assert.Equal("", strErroresSql)
+    End Sub
+
+    <Fact>
+    Public Sub CuatroDias_ResumenPorTipoDeCliente()
+        CuatroDias(strBD4)
+        Dim strRen As String = ""
+        Opcion(Of frmAnv_FecTip)("ResumenPorTipo", Sub(f)
+                                                       strRen = String.Join("|", CType(f.grdVenta.DataSource, DataView).Cast(Of DataRowView).Select(
+                                                           Function(r) r!aDes.ToString.Trim & " " & CDec(r!aVta).ToString("0.##") & " " & CDec(r!aPlus).ToString("0.##")))
+                                                       f.Close()
+                                                   End Sub)
+        'COMEDOR: las cuentas con tacos (el plu 11101 en AnvTve); LLEVAR: la del 4 de marzo, sólo refrescos
+        Assert.Equal("COMEDOR 650 9|LLEVAR 50 2", strRen)
+    End Sub
+
+    <Fact>
+    Public Sub CuatroDias_CadaLocalidadConSusHorasYPlus()
+        CuatroDias(strBD4)
+        Assert.Equal("131 200 0|141 150 0|151 50 0|152 0 100|201 100 0|212 50 0",
+                     Texto("SELECT AnvHorC_RepLoc, AnvHorC_03, AnvHorC_04 FROM AnvHorC WHERE AnvHorC_03 + AnvHorC_04 <> 0 ORDER BY AnvHorC_RepLoc"))
+        Assert.Equal("120240302 2|120240303 2|120240304 1|220240302 1|220240406 1",
+                     Texto("SELECT AnvVtaLoc_LocFecha, AnvVtaLoc_PlusDif FROM AnvVtaLoc ORDER BY AnvVtaLoc_LocFecha"))
+    End Sub
+
+    <Fact>
+    Public Sub CuatroDias_PlusDiferentesDeCadaDia()
+        CuatroDias(strBD4)
+        Assert.Equal("2|2|1|1", Texto("SELECT AnvVtaTot_PlusDif FROM AnvVtaTot ORDER BY AnvVtaTot_Fecha"))
+    End Sub
+
+    <Fact>
+    Public Sub CuatroDias_VentaPorTipoDePlu()
+        CuatroDias(strBD4)
+        'el 2 de marzo: alimentos 325 y bebidas 75, menos la cortesía (58 de 400) repartida
+        Assert.Equal("A 277.875 44.46|B 64.125 10.26",
+                     Texto("SELECT AnvTipTot_Tipo, AnvTipTot_Venta, AnvTipTot_Iva FROM AnvTipTot WHERE AnvTipTot_Fecha = '20240302' ORDER BY AnvTipTot_Tipo"))
+    End Sub
+
+    <Fact>
+    Public Sub CuatroDias_CancelacionJustoAntesDelPagoConTarjeta()
+        CuatroDias(strBD4)
+        Assert.Equal("25 1 116 1", Texto("SELECT AnvVtaMro_CancImporte, AnvVtaMro_CancRegistros, AnvVtaMro_TarImp, AnvVtaMro_TarNum FROM AnvVtaMro WHERE AnvVtaMro_NumFecha = '020220240302'"))
+    End Sub
+
+    <Fact>
+    Public Sub CuatroDias_CancelacionYCorreccion()
+        CuatroDias(strBD4)
+        Assert.Equal("21201 2000 1 0202 25", Texto("SELECT AnvVod_Plu, AnvVod_Hor, AnvVod_Loc, AnvVod_Mea, AnvVod_Imp FROM AnvVod"))
+        Assert.Equal("21201 2100 2 0101 25", Texto("SELECT AnvVcr_Plu, AnvVcr_Hor, AnvVcr_Loc, AnvVcr_Mea, AnvVcr_Imp FROM AnvVcr"))
+    End Sub
+
+    <Fact>
+    Public Sub CuatroDias_LaCortesiaDescuentaLosPlusDeSuCuenta()
+        CuatroDias(strBD4)
+        'el taco de 100 de la cuenta 3, pagada la mitad en cortesía, vende 50
+        Assert.Equal("275", Texto("SELECT AnvVtaPlu_VtaImporte FROM AnvVtaPlu WHERE AnvVtaPlu_PluFecha = '1110120240302'"))
     End Sub
 
 End Class

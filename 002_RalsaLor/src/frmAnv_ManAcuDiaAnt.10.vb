@@ -108,28 +108,6 @@ Partial Class frmAnv_ManAcuDiaAnt
         decPluTipo = decPluTip(intTip)
         intDifTipo = intPluTip(intTip)
         intMenTipo = intMenTip(intTip)
-        If modIvaInc = "1" Then
-            decImpTipo = (decVtaLocTip(intLoc, intTip) - decDscLoc(intLoc)) / (1 + modIva / 100)
-            decImpTipo = Round(decImpTipo, 4)
-            decIvaTipo = (decVtaLocTip(intLoc, intTip) - decDscLoc(intLoc)) - decImpTipo
-        Else
-            decTem = decVtaLocTip(intLoc, intTip)
-            decTem = decDscLoc(intLoc)
-            decTem = decIvaLocTip(intLoc, intTip)
-            decImpTipo = decVtaLocTip(intLoc, intTip) - decDscLoc(intLoc)
-            decImpTipo = Round(decImpTipo, 4)
-            If Mid(modVecRep, 11, 1) <> "1" Then
-                decIvaTipo = decIvaLocTip(intLoc, intTip) * (1 - decPorDsc)
-            Else
-                decIvaTipo = decIvaLocTip(intLoc, intTip)
-            End If
-        End If
-
-        decImpTipo = Round(decImpTipo, 4)
-        decIvaTipo = Round(decIvaTipo, 4)
-        decPluTipo = decPluLocTip(intLoc, intTip)
-        intDifTipo = intPluTip(intTip)
-        intMenTipo = intMenTip(intTip)
     End Sub
 
     Private Sub RedondearTipo()

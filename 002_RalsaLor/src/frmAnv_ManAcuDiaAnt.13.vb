@@ -454,6 +454,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
         For intJ = 1 To 15
             strLoc = intJ.ToString
+            intLoc = intJ
             Call Reasignar_strLoc()
             strAnv = "SELECT COUNT(AnvPluLoc_Plu) FROM AnvPluLoc " &
                      "WHERE AnvPluLoc_Loc = " & PreparaStr(strLoc)

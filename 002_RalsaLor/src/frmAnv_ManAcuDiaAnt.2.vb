@@ -61,23 +61,23 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         cnnBDAnvPlu.ConnectionString = modstrcnnBDANV
         cnnBDAnvPlu.Open()
 
-        Try
-            ' AnvPlu is emptied once before the day loop. If this fails, a message is shown but
-            ' the loop still runs.
-            strPlu = "DELETE FROM AnvPlu"
-
-            dapPlu.DeleteCommand = New System.Data.SqlClient.SqlCommand(strPlu, cnnBDAnv)
-            strDatos = strPlu
-            Actualiza_datos()
-
-        Catch excGen As Exception
-            MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            dapPlu.Dispose()
-        End Try
-
         'ago08
         For intFecha = 1 To intMaxFecha
+            Try
+                ' AnvPlu is emptied before each day, whose distinct PLUs it counts. If this fails, a
+                ' message is shown but the day still runs.
+                strPlu = "DELETE FROM AnvPlu"
+
+                dapPlu.DeleteCommand = New System.Data.SqlClient.SqlCommand(strPlu, cnnBDAnv)
+                strDatos = strPlu
+                Actualiza_datos()
+
+            Catch excGen As Exception
+                MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                dapPlu.Dispose()
+            End Try
+
             strFecha = datFecha.ToString
             PBar2.PerformStep()
             lblFecMsg.Text = Mid(strFecha, 1, 10)
@@ -161,7 +161,8 @@ Partial Public Class frmAnv_ManAcuDiaAnt
                 strMsgLog = "Fueron borrados " & intVtaZro.ToString & " días sin Venta"
             End If
         Else
-            If dtpFecha1.Value <> dtpFecha2.Value Then
+            ' A single day is reported as accumulated only when it was; otherwise the counts say 0.
+            If dtpFecha1.Value <> dtpFecha2.Value Or intDiasAcum = 0 Then
                 strMsgLog = "Fueron acumulados " & intDiasAcum.ToString & " días, de " & intMaxFecha.ToString & " solicitados" & Chr(13)
             Else
                 strMsgLog = "Fue acumulado el día " & dtpFecha2.Value.ToShortDateString & ""
@@ -249,6 +250,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         strOrd = ""
         StrSel = ""
         For intLoc = 1 To 15
+            strLoc = intLoc.ToString
             Reasignar_strLoc()
             Grabar_Concentrados()
         Next intLoc
@@ -259,6 +261,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             strRep = Format(intRep, "00").ToString
             Leer_AnvTit()
             For intLoc = 1 To 15
+                strLoc = intLoc.ToString
                 Reasignar_strLoc()
                 ' For example, report 7 gives "07" followed by strLoc.
                 strRepLoc = strRep & strLoc
@@ -277,6 +280,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         intMax = 216
         Parametros_ProgressBar()
         For intLoc = 1 To 15
+            strLoc = intLoc.ToString
             Reasignar_strLoc()
             Grabar_ConcentradosHora()
         Next intLoc

@@ -110,7 +110,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 		' Starts as False, so a failed lookup is treated as a missing row and leads to an insert.
 		bolExisteRegistro = False
 		Try
-			strAnv = "SELECT * FROM AnvHorC WHERE AnvHorConc_HorLoc = " & PreparaStr(strHorLoc)
+			strAnv = "SELECT * FROM AnvHorC WHERE AnvHorC_RepLoc = " & PreparaStr(strHorLoc)
 			cmdDatos = New SqlCommand(strAnv, cnnBDAnv)
 			darDatos = cmdDatos.ExecuteReader()
 			If darDatos.HasRows Then

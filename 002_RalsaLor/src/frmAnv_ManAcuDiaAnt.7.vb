@@ -40,6 +40,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
             cnnBDAnvPos.ConnectionString = modstrcnnBDANV
             cnnBDAnvPos.Open()
+            Ejecutar("DELETE FROM AnvOr1") 'los plus de las cuentas del día, como AnvCtas (Borrar_plus)
 
             Do While Not EOF(1)
                 strLinea = LineInput(1)
@@ -236,6 +237,11 @@ Partial Public Class frmAnv_ManAcuDiaAnt
                             Call Grabar_VentaHora()
                             Call Grabar_VentaHoraLoc()
                             bolBanReg0 = False
+                            ' La cuenta en AnvCtas, con el iva en la venta si el precio lo incluye
+                            ' (Grabar_AnvClaTot lo separa entonces)
+                            Ejecutar("INSERT INTO AnvCtas (AnvCta_Ptr, AnvCta_Fec, AnvCta_Cta, AnvCta_Per, AnvCta_Vta, AnvCta_Iva, AnvCta_Mro, AnvCta_Not) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
+                                     Mid$(strLinea, 16, 1) & Mid$(strLinea, 1, 4), datFecha, Mid$(strLinea, 21, 6), CInt(Val(Mid$(strLinea, 28, 2))),
+                                     CDec(Val(Mid$(strLinea, 46, 8)) + If(modIvaInc = "1", Val(Mid$(strLinea, 54, 8)), 0)), CDec(Val(Mid$(strLinea, 54, 8))), strNumMro, intNotas)
                             Continue Do
                         Catch ex
                             Continue Do
@@ -339,6 +345,7 @@ m1:
                             ' also indexes decPagImp and intPagNum, so those arrays need room for
                             ' 0-9.
                             If Mid$(strLinea, 31, 1) = "9" Then
+                                bolCanc = False
                                 If Mid$(strLinea, 30, 1) = "V" Then
                                     Exit Try
                                 End If
@@ -469,6 +476,9 @@ m1:
                                         strMroFecha = strNumMro & strAaaammdd
                                         Call Alta_Mro()
                                         Call Grabar_VentaMro()
+                                    End If
+                                        ' Every void is recorded: a cancellation in AnvVod, one
+                                        ' without the "1" in column 79 (a correction) in AnvVcr.
                                         strPlu = Mid$(strLinea, 31, 5)
                                         strTPos = Mid$(strLinea, 17, 2)
                                         strNot = Mid$(strLinea, 27, 1)
@@ -522,7 +532,6 @@ m1:
                                             Call Grabar_VoidsCorr()
                                         End If
 
-                                    End If
                                 End If
                             Else
                                 bolCanc = False
@@ -604,6 +613,8 @@ m1:
                                 strPluFechaLoc = strNumPlu & strAaaammdd & strLoc
                                 Call Grabar_VentaPlu()
                                 Call Grabar_VentaPluLoc()
+                                ' El plu en la cuenta de su puntero (AnvOr1), para Grabar_AnvClaTot
+                                Ejecutar("INSERT INTO AnvOr1 VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", Mid$(strLinea, 117, 5), strNumPlu, strLoc, decCanPlu, decImpPlu, decIvaMroPluFec)
                                 ' modVecPrm position 10 chooses whether the mro number comes from
                                 ' columns 95-98 or columns 91-94.
                                 If Mid$(modVecPrm, 10, 1) = "1" Then

@@ -218,6 +218,14 @@ Public Module Traductor
                 End If
             ElseIf t.Es("select") Then
                 TraducirSelect(lst, i)
+            ElseIf t.Es("like") AndAlso i + 1 < lst.Count Then
+                ' PostgreSQL no admite LIKE con la intercalación ci: ILIKE (sin distinguir mayúsculas, como
+                ' SQL Server) con la intercalación de la base puesta al patrón, que manda sobre la columna
+                Dim f = i + 1
+                If f + 1 < lst.Count AndAlso lst(f + 1).EsSimbolo("(") Then f += 1
+                If lst(f).EsSimbolo("(") Then f = Cierre(lst, f)
+                lst(i) = New Tok("ILIKE", "P"c)
+                lst.InsertRange(f + 1, {New Tok("COLLATE", "P"c), New Tok("""default""", "P"c)})
             End If
             i += 1
         End While
