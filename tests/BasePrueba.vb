@@ -71,6 +71,27 @@ Public Module BasePrueba
         If exDialogo IsNot Nothing Then Throw exDialogo
     End Sub
 
+    ''' <summary>Pone en la rejilla el renglón cuya columna strCol vale strValor y le da clic, como el usuario.</summary>
+    Public Sub Elegir(grd As DataGrid, strCol As String, strValor As String)
+        Dim dv As DataView = grd.DataSource
+        grd.CurrentRowIndex = Enumerable.Range(0, dv.Count).First(Function(i) dv(i)(strCol).ToString.Trim = strValor)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Mientras dura, contesta cada mensaje (MessageBox) con su botón strBoton, o el primero si no lo
+    ''' tiene, y guarda su texto en lstTextos.</summary>
+    Public Function Contestar(strBoton As String, lstTextos As List(Of String)) As System.Windows.Forms.Timer
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
+                                If f Is Nothing Then Exit Sub
+                                lstTextos.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                                f.Controls.OfType(Of Button)().OrderBy(Function(b) If(b.Text = strBoton, 0, 1)).First().PerformClick()
+                            End Sub
+        tm.Start()
+        Return tm
+    End Function
+
     ''' <summary>Oprime btn y, con frmAnv_ImpReportes abierta, devuelve en strTxt el texto del visor (el
     ''' reporte y sus parámetros) y sus renglones, y la cierra.</summary>
     Public Function Imprime(btn As ToolStripItem, Optional ByRef strTxt As String = Nothing) As DataTable

@@ -60,22 +60,22 @@ GO
 CREATE TABLE AnvVtaAnu (AnvVtaAnu_RepDiaMes char(6), AnvVtaAnu_Rep char(2), AnvVtaAnu_Dia char(2), AnvVtaAnu_Mes char(2), AnvVtaAnu_Fec datetime, AnvVtaAnu_01 decimal(18,4), AnvVtaAnu_02 decimal(18,4), AnvVtaAnu_03 decimal(18,4), AnvVtaAnu_04 decimal(18,4), AnvVtaAnu_05 decimal(18,4), AnvVtaAnu_06 decimal(18,4), AnvVtaAnu_07 decimal(18,4), AnvVtaAnu_08 decimal(18,4), AnvVtaAnu_09 decimal(18,4), AnvVtaAnu_10 decimal(18,4), AnvVtaAnu_11 decimal(18,4), AnvVtaAnu_12 decimal(18,4))
 GO
 
--- Títulos del concentrado anual: 3 orden y 4 selección se leen con GetString; AnvTit_SinDec es
--- entero porque sp_AcuTot lo compara con 1 y frmAnv_AnualConc lo pasa a un Integer.
-CREATE TABLE AnvTit (AnvTit_Rep char(2), AnvTit_Nom char(30), AnvTit_NomL char(80), AnvTit_Ord char(2), AnvTit_Sel char(1), AnvTit_01 decimal(18,4), AnvTit_02 decimal(18,4), AnvTit_03 decimal(18,4), AnvTit_04 decimal(18,4), AnvTit_05 decimal(18,4), AnvTit_06 decimal(18,4), AnvTit_07 decimal(18,4), AnvTit_08 decimal(18,4), AnvTit_09 decimal(18,4), AnvTit_10 decimal(18,4), AnvTit_11 decimal(18,4), AnvTit_12 decimal(18,4), AnvTit_SinDec int)
+-- Títulos del concentrado anual: 3 orden (tres dígitos, Grabar_Original de frmAnv_PerTit) y 4 selección
+-- se leen con GetString; AnvTit_SinDec es entero porque sp_AcuTot lo compara con 1 y frmAnv_AnualConc
+-- lo pasa a un Integer.
+CREATE TABLE AnvTit (AnvTit_Rep char(2), AnvTit_Nom char(30), AnvTit_NomL char(80), AnvTit_Ord char(3), AnvTit_Sel char(1), AnvTit_01 decimal(18,4), AnvTit_02 decimal(18,4), AnvTit_03 decimal(18,4), AnvTit_04 decimal(18,4), AnvTit_05 decimal(18,4), AnvTit_06 decimal(18,4), AnvTit_07 decimal(18,4), AnvTit_08 decimal(18,4), AnvTit_09 decimal(18,4), AnvTit_10 decimal(18,4), AnvTit_11 decimal(18,4), AnvTit_12 decimal(18,4), AnvTit_SinDec int)
 GO
 
 -- Títulos del concentrado anual por localidad; llave RepLoc = reporte + localidad.
-CREATE TABLE AnvTitConc (AnvTitConc_RepLoc char(3), AnvTitConc_Rep char(2), AnvTitConc_Loc char(1), AnvTitConc_Ord char(2), AnvTitConc_Sel char(1), AnvTitConc_01 decimal(18,4), AnvTitConc_02 decimal(18,4), AnvTitConc_03 decimal(18,4), AnvTitConc_04 decimal(18,4), AnvTitConc_05 decimal(18,4), AnvTitConc_06 decimal(18,4), AnvTitConc_07 decimal(18,4), AnvTitConc_08 decimal(18,4), AnvTitConc_09 decimal(18,4), AnvTitConc_10 decimal(18,4), AnvTitConc_11 decimal(18,4), AnvTitConc_12 decimal(18,4))
+CREATE TABLE AnvTitConc (AnvTitConc_RepLoc char(3), AnvTitConc_Rep char(2), AnvTitConc_Loc char(1), AnvTitConc_Ord char(3), AnvTitConc_Sel char(1), AnvTitConc_01 decimal(18,4), AnvTitConc_02 decimal(18,4), AnvTitConc_03 decimal(18,4), AnvTitConc_04 decimal(18,4), AnvTitConc_05 decimal(18,4), AnvTitConc_06 decimal(18,4), AnvTitConc_07 decimal(18,4), AnvTitConc_08 decimal(18,4), AnvTitConc_09 decimal(18,4), AnvTitConc_10 decimal(18,4), AnvTitConc_11 decimal(18,4), AnvTitConc_12 decimal(18,4))
 GO
 
 -- Horas del concentrado anual (frmAnv_AnualConcHor, frmAnv_PerHor).
-CREATE TABLE AnvHor (AnvHor_Hor char(2), AnvHor_Ord char(2), AnvHor_Sel char(1), AnvHor_01 decimal(18,4), AnvHor_02 decimal(18,4), AnvHor_03 decimal(18,4), AnvHor_04 decimal(18,4), AnvHor_05 decimal(18,4), AnvHor_06 decimal(18,4), AnvHor_07 decimal(18,4), AnvHor_08 decimal(18,4), AnvHor_09 decimal(18,4), AnvHor_10 decimal(18,4), AnvHor_11 decimal(18,4), AnvHor_12 decimal(18,4))
+CREATE TABLE AnvHor (AnvHor_Hor char(2), AnvHor_Ord char(3), AnvHor_Sel char(1), AnvHor_01 decimal(18,4), AnvHor_02 decimal(18,4), AnvHor_03 decimal(18,4), AnvHor_04 decimal(18,4), AnvHor_05 decimal(18,4), AnvHor_06 decimal(18,4), AnvHor_07 decimal(18,4), AnvHor_08 decimal(18,4), AnvHor_09 decimal(18,4), AnvHor_10 decimal(18,4), AnvHor_11 decimal(18,4), AnvHor_12 decimal(18,4))
 GO
 
--- Concentrado anual por hora y localidad. La llave se llama AnvHorC_RepLoc, como en el UPDATE de
--- Graba_RegistroHora; el SELECT de Leer_TitConcHora la nombra AnvHorConc_HorLoc y falla (sin
--- mensaje), con lo que se inserta el renglón: la tabla se vacía antes de cada reconstrucción.
+-- Concentrado anual por hora y localidad, llave AnvHorC_RepLoc (hora y localidad): Graba_RegistroHora
+-- inserta el renglón que Leer_TitConcHora no encuentra y actualiza el que sí.
 CREATE TABLE AnvHorC (AnvHorC_RepLoc char(3), AnvHorC_Hor char(2), AnvHorC_Loc char(1), AnvHorC_01 decimal(18,4), AnvHorC_02 decimal(18,4), AnvHorC_03 decimal(18,4), AnvHorC_04 decimal(18,4), AnvHorC_05 decimal(18,4), AnvHorC_06 decimal(18,4), AnvHorC_07 decimal(18,4), AnvHorC_08 decimal(18,4), AnvHorC_09 decimal(18,4), AnvHorC_10 decimal(18,4), AnvHorC_11 decimal(18,4), AnvHorC_12 decimal(18,4))
 GO
 
@@ -276,6 +276,75 @@ CREATE PROCEDURE [dbo].[sp_AnvFecPluMro] @FechaInicio as varchar(8), @FechaFinal
 GO
 
 CREATE PROCEDURE [dbo].[sp_FecPluMro] @FechaInicio as varchar(8), @FechaFinal as varchar(8), @Plu as char(5), @lPlu as int AS SELECT AnvMroPluFec_Mro AS aMro, AnvMroPluFec_NolMro AS aNol, AnvMroPluFec_NocMro AS aNoc, SUM(AnvMroPluFec_Imp) AS aImp, SUM(AnvMroPluFec_Iva) AS aIva, SUM(AnvMroPluFec_Imp + AnvMroPluFec_Iva) AS aTot, SUM(AnvMroPluFec_Can) AS aCan, AVG((AnvMroPluFec_Imp + AnvMroPluFec_Iva) / (AnvMroPluFec_Can + .0001)) AS aPrp FROM dbo.AnvMroPluFec WHERE (AnvMroPluFec_Fec >= @FechaInicio) AND (AnvMroPluFec_Fec <= @FechaFinal) AND LEFT(AnvMroPluFec_Plu, @lPlu) = LEFT(@Plu, @lPlu) GROUP BY AnvMroPluFec_Mro, AnvMroPluFec_NolMro, AnvMroPluFec_NocMro
+GO
+
+-- Un renglón por concepto que escribe la acumulación (frmAnv_ManAcuDiaAnt.3.vb, Graba_Registro sólo
+-- actualiza): nombres de sus comentarios y de Actualizar_AnvTit2, orden y selección del reporte
+-- original de frmAnv_PerTit (Grabar_Original); AnvTit_SinDec 1 en los conteos, sin decimales.
+INSERT INTO AnvTit (AnvTit_Rep, AnvTit_Nom, AnvTit_NomL, AnvTit_Ord, AnvTit_Sel, AnvTit_SinDec) VALUES
+('01', '# Días de venta', 'Días de venta registrados', '014', '1', 1),
+('02', '$ Ventas netas', 'Importe de ventas netas (incluye cortesías)', '010', '1', 0),
+('03', '$ Iva', 'Importe del iva', '011', '1', 0),
+('04', '$ Vta Neta c/iva', 'Importe de ventas netas con iva', '012', '1', 0),
+('05', '$ Promedio de venta', 'Promedio de venta por día', '013', '1', 0),
+('06', '$ Descuentos', 'Descuentos en venta', '025', '1', 0),
+('07', '% Descuentos', 'Porcentaje de descuentos en venta', '027', '1', 0),
+('08', '# Descuentos', 'Número de descuentos en venta', '026', '1', 1),
+('09', '$ Cancelaciones', 'Importe de cancelaciones', '030', '1', 0),
+('10', '# Facturas canceladas', 'Número de facturas canceladas', '031', '1', 1),
+('11', '$ Cancelación promedio', 'Cancelaciones promedio', '032', '0', 0),
+('12', '% Cancelaciones', 'Porcentaje de facturas canceladas', '033', '1', 0),
+('13', '# Cuentas canceladas', 'Número de cuentas canceladas', '034', '1', 1),
+('14', '# Platillos', 'Venta de platillos totales', '040', '1', 1),
+('15', '$ Promedio por platillo', 'Promedio de venta de platillos por cuenta', '041', '1', 0),
+('16', '# Plus x día', 'Número de plus vendidos por día', '042', '1', 0),
+('17', '# Rotación de mesas', 'Rotación de mesas', '050', '1', 1),
+('18', '$ Promedio por mesa', 'Promedio de venta de mesas por cuenta', '051', '1', 0),
+('19', '# Cuentas x día', 'Número de cuentas atendidas por día', '052', '1', 0),
+('20', '# Notas', 'Número de notas', '055', '0', 1),
+('21', '$ Ingreso por nota', 'Ingreso promedio por nota', '056', '0', 0),
+('22', '# Notas x día', 'Número de notas atendidas por día', '057', '0', 0),
+('23', '# Personas', 'Número de personas', '060', '1', 1),
+('24', '$ Gasto por persona', 'Gasto promedio por persona', '061', '1', 0),
+('25', '# Clientes x día', 'Número de clientes por día', '062', '1', 0),
+('26', '$ Pagos con tarjeta', 'Pagos con tarjeta de crédito', '070', '1', 0),
+('27', '% Pagos con tarjeta', 'Porcentaje de pagos con tarjeta de crédito', '071', '1', 0),
+('28', '$ Pagos en efectivo', 'Pagos en efectivo', '073', '1', 0),
+('29', '% Pagos en efectivo', 'Porcentaje de pagos en efectivo', '074', '1', 0),
+('30', '$ Otros pagos', 'Pagos en otros conceptos', '076', '0', 0),
+('31', '% Otros pagos', 'Porcentaje de pagos en cualquier otro concepto', '077', '0', 0),
+('32', '$ Propinas', 'Propinas, montos', '079', '1', 0),
+('33', '% Propinas', 'Porcentaje de propinas', '080', '1', 0),
+('34', '$ Ventas tipo A', 'Ventas en pesos, tipo A', '015', '1', 0),
+('35', '$ Ventas tipo B', 'Ventas en pesos, tipo B', '017', '1', 0),
+('36', '$ Ventas otros tipos', 'Ventas en pesos, otros tipos', '019', '0', 0),
+('37', '# Platillos tipo A', 'Venta de platillos en el tipo A', '037', '1', 1),
+('38', '# Platillos tipo B', 'Venta de platillos en el tipo B', '038', '1', 1),
+('39', '# Platillos otros tipos', 'Venta de platillos en otros tipos', '039', '0', 1),
+('40', '$ Dinero abierto', 'Dinero abierto', '078', '0', 0),
+('41', '# Pagos con tarjeta', 'Total de número de pagos con tarjeta de crédito', '072', '1', 1),
+('42', '# Pagos en efectivo', 'Total de número de pagos en efectivo', '075', '1', 1),
+('43', '# Pagos con tarjeta no.', 'Total de número de pagos con tarjeta de crédito no.', '078', '0', 1),
+('44', '# Empleados propinas', 'Número de empleados propinas', '081', '0', 1),
+('45', '% Ventas tipo A', 'Porcentaje de ventas en pesos, tipo A', '016', '1', 0),
+('46', '% Ventas tipo B', 'Porcentaje de ventas en pesos, tipo B', '018', '1', 0),
+('47', '% Ventas otros tipos', 'Porcentaje de ventas en pesos, otros tipos', '020', '0', 0),
+('48', '% Promedio empleados propinas', 'Promedio individual de empleados propinas', '082', '0', 0),
+('52', 'Efectivo Neto', 'Efectivo sin propina', '999', '0', 0)
+GO
+
+-- Cada concepto en cada localidad que actualiza la acumulación (1 a 9 y A a F), con su orden y selección.
+INSERT INTO AnvTitConc (AnvTitConc_RepLoc, AnvTitConc_Rep, AnvTitConc_Loc, AnvTitConc_Ord, AnvTitConc_Sel)
+SELECT CONCAT(AnvTit_Rep, aLoc), AnvTit_Rep, aLoc, AnvTit_Ord, AnvTit_Sel FROM AnvTit CROSS JOIN (SELECT '1' AS aLoc UNION ALL SELECT '2' UNION ALL
+SELECT '3' UNION ALL SELECT '4' UNION ALL SELECT '5' UNION ALL SELECT '6' UNION ALL SELECT '7' UNION ALL SELECT '8' UNION ALL SELECT '9' UNION ALL
+SELECT 'A' UNION ALL SELECT 'B' UNION ALL SELECT 'C' UNION ALL SELECT 'D' UNION ALL SELECT 'E' UNION ALL SELECT 'F') AS Loc
+GO
+
+-- Las 24 horas, como las deja el reporte original de frmAnv_PerHor (Grabar_Original).
+INSERT INTO AnvHor (AnvHor_Hor, AnvHor_Ord, AnvHor_Sel) VALUES ('00', '00', '1'), ('01', '01', '1'), ('02', '02', '1'), ('03', '03', '1'),
+('04', '04', '1'), ('05', '05', '1'), ('06', '06', '1'), ('07', '07', '1'), ('08', '08', '1'), ('09', '09', '1'), ('10', '10', '1'), ('11', '11', '1'),
+('12', '12', '1'), ('13', '13', '1'), ('14', '14', '1'), ('15', '15', '1'), ('16', '16', '1'), ('17', '17', '1'), ('18', '18', '1'), ('19', '19', '1'),
+('20', '20', '1'), ('21', '21', '1'), ('22', '22', '1'), ('23', '23', '1')
 GO
 
 -- El vector en ceros deja pendientes todos los pasos de Verifica_Version.

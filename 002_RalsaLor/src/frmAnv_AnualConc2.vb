@@ -153,6 +153,7 @@ Public Class frmAnv_AnualConc2
                     davVenta = dasVenta.Tables("grdVenta").DefaultView
                     grdVenta.DataSource = davVenta
                     Calcular_Anual()
+                    davVenta2 = davVenta 'los valores numéricos, para las gráficas
                 End If
             Catch ex As Exception
                 System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -193,6 +194,7 @@ Public Class frmAnv_AnualConc2
                     davVenta = dasVenta.Tables("grdVenta").DefaultView
                     grdVenta.DataSource = davVenta
                     Calcular_Anual()
+                    davVenta2 = davVenta 'los valores numéricos, para las gráficas
                 End If
                 ' Must run inside the Try, before Finally closes cnnBDANV, because Exhibe_Grid2
                 ' reuses this connection.
@@ -284,7 +286,7 @@ Public Class frmAnv_AnualConc2
                 Asignar_Prom()
             Case "11" 'Remanufacturas 10/09
                 dec1 = decTotVec(09)
-                dec2 = decTotVec(11)
+                dec2 = decTotVec(10)
                 Asignar_Prom()
             Case "15" 'Promedio por oper. facturadas de Ventas(Incluye RMfas)2/5
                 dec1 = decTotVec(04)

@@ -888,10 +888,11 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         For intI = 1 To 12
             ' Row 52 is cash minus tips for each month. For example, 80000 in cash and 5000 in
             ' tips gives 75000. It depends on decVecEfe from row 28 and decVPro from row 32. It
-            ' does not advance PBar1, and strRepLoc is not reassigned here.
+            ' does not advance PBar1.
             decVecVta(intI) = decVecEfe(intI) - decVPro(intI)
         Next
         strRep = "52"
+        strRepLoc = strRep & strLoc
         Graba_Registro()
 
         '*** PORCENTAJE DE PROPINAS 
