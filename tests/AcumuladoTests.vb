@@ -135,12 +135,6 @@ Public Class AcumuladoTests
 
     Private Const strBD4 As String = "BDAnv_000997_2024"
 
-    ''' <summary>Los renglones de la consulta como "v1 v2|v1 v2": números sin ceros de más, fechas yyyyMMdd.</summary>
-    Private Shared Function Texto(ByVal strSql As String) As String
-        Return String.Join("|", Tabla(strSql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(
-            Function(o) If(TypeOf o Is Decimal, CDec(o).ToString("0.###", CultureInfo.InvariantCulture), If(TypeOf o Is Date, CDate(o).ToString("yyyyMMdd"), o.ToString.Trim))))))
-    End Function
-
     <Fact>
     Public Sub CuatroDias_SinErroresDeSql()
         CuatroDias(strBD4)
@@ -164,15 +158,15 @@ Public Class AcumuladoTests
     Public Sub CuatroDias_CadaLocalidadConSusHorasYPlus()
         CuatroDias(strBD4)
         Assert.Equal("131 200 0|141 150 0|151 50 0|152 0 100|201 100 0|212 50 0",
-                     Texto("SELECT AnvHorC_RepLoc, AnvHorC_03, AnvHorC_04 FROM AnvHorC WHERE AnvHorC_03 + AnvHorC_04 <> 0 ORDER BY AnvHorC_RepLoc"))
+                     Consulta("SELECT AnvHorC_RepLoc, AnvHorC_03, AnvHorC_04 FROM AnvHorC WHERE AnvHorC_03 + AnvHorC_04 <> 0 ORDER BY AnvHorC_RepLoc"))
         Assert.Equal("120240302 2|120240303 2|120240304 1|220240302 1|220240406 1",
-                     Texto("SELECT AnvVtaLoc_LocFecha, AnvVtaLoc_PlusDif FROM AnvVtaLoc ORDER BY AnvVtaLoc_LocFecha"))
+                     Consulta("SELECT AnvVtaLoc_LocFecha, AnvVtaLoc_PlusDif FROM AnvVtaLoc ORDER BY AnvVtaLoc_LocFecha"))
     End Sub
 
     <Fact>
     Public Sub CuatroDias_PlusDiferentesDeCadaDia()
         CuatroDias(strBD4)
-        Assert.Equal("2|2|1|1", Texto("SELECT AnvVtaTot_PlusDif FROM AnvVtaTot ORDER BY AnvVtaTot_Fecha"))
+        Assert.Equal("2|2|1|1", Consulta("SELECT AnvVtaTot_PlusDif FROM AnvVtaTot ORDER BY AnvVtaTot_Fecha"))
     End Sub
 
     <Fact>
@@ -180,27 +174,27 @@ Public Class AcumuladoTests
         CuatroDias(strBD4)
         'el 2 de marzo: alimentos 325 y bebidas 75, menos la cortesía (58 de 400) repartida
         Assert.Equal("A 277.875 44.46|B 64.125 10.26",
-                     Texto("SELECT AnvTipTot_Tipo, AnvTipTot_Venta, AnvTipTot_Iva FROM AnvTipTot WHERE AnvTipTot_Fecha = '20240302' ORDER BY AnvTipTot_Tipo"))
+                     Consulta("SELECT AnvTipTot_Tipo, AnvTipTot_Venta, AnvTipTot_Iva FROM AnvTipTot WHERE AnvTipTot_Fecha = '20240302' ORDER BY AnvTipTot_Tipo"))
     End Sub
 
     <Fact>
     Public Sub CuatroDias_CancelacionJustoAntesDelPagoConTarjeta()
         CuatroDias(strBD4)
-        Assert.Equal("25 1 116 1", Texto("SELECT AnvVtaMro_CancImporte, AnvVtaMro_CancRegistros, AnvVtaMro_TarImp, AnvVtaMro_TarNum FROM AnvVtaMro WHERE AnvVtaMro_NumFecha = '020220240302'"))
+        Assert.Equal("25 1 116 1", Consulta("SELECT AnvVtaMro_CancImporte, AnvVtaMro_CancRegistros, AnvVtaMro_TarImp, AnvVtaMro_TarNum FROM AnvVtaMro WHERE AnvVtaMro_NumFecha = '020220240302'"))
     End Sub
 
     <Fact>
     Public Sub CuatroDias_CancelacionYCorreccion()
         CuatroDias(strBD4)
-        Assert.Equal("21201 2000 1 0202 25", Texto("SELECT AnvVod_Plu, AnvVod_Hor, AnvVod_Loc, AnvVod_Mea, AnvVod_Imp FROM AnvVod"))
-        Assert.Equal("21201 2100 2 0101 25", Texto("SELECT AnvVcr_Plu, AnvVcr_Hor, AnvVcr_Loc, AnvVcr_Mea, AnvVcr_Imp FROM AnvVcr"))
+        Assert.Equal("21201 2000 1 0202 25", Consulta("SELECT AnvVod_Plu, AnvVod_Hor, AnvVod_Loc, AnvVod_Mea, AnvVod_Imp FROM AnvVod"))
+        Assert.Equal("21201 2100 2 0101 25", Consulta("SELECT AnvVcr_Plu, AnvVcr_Hor, AnvVcr_Loc, AnvVcr_Mea, AnvVcr_Imp FROM AnvVcr"))
     End Sub
 
     <Fact>
     Public Sub CuatroDias_LaCortesiaDescuentaLosPlusDeSuCuenta()
         CuatroDias(strBD4)
         'el taco de 100 de la cuenta 3, pagada la mitad en cortesía, vende 50
-        Assert.Equal("275", Texto("SELECT AnvVtaPlu_VtaImporte FROM AnvVtaPlu WHERE AnvVtaPlu_PluFecha = '1110120240302'"))
+        Assert.Equal("275", Consulta("SELECT AnvVtaPlu_VtaImporte FROM AnvVtaPlu WHERE AnvVtaPlu_PluFecha = '1110120240302'"))
     End Sub
 
 End Class

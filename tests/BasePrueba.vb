@@ -24,6 +24,16 @@ Public Module BasePrueba
         End Using
     End Sub
 
+    ''' <summary>Los renglones de la consulta en modstrcnnBDANV como "v1 v2|v1 v2": números sin ceros de más, fechas yyyyMMdd.</summary>
+    Public Function Consulta(strSql As String) As String
+        Dim dt As New DataTable
+        Using cnn As New SqlConnection(modstrcnnBDANV)
+            Call New SqlDataAdapter(strSql, cnn).Fill(dt)
+        End Using
+        Return String.Join("|", dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(
+            Function(o) If(TypeOf o Is Decimal, CDec(o).ToString("0.###", CultureInfo.InvariantCulture), If(TypeOf o Is Date, CDate(o).ToString("yyyyMMdd"), o.ToString.Trim))))))
+    End Function
+
     ''' <summary>Crea strBD con 002_RalsaLor/sql/BDAnv.sql y la pone al día con Verifica_Version del
     ''' programa, como al arrancar; deja su conexión en modstrcnnBDANV y la devuelve.</summary>
     Public Function BDAnvAlDia(strBD As String) As String
@@ -76,6 +86,11 @@ Public Module BasePrueba
         Dim dv As DataView = grd.DataSource
         grd.CurrentRowIndex = Enumerable.Range(0, dv.Count).First(Function(i) dv(i)(strCol).ToString.Trim = strValor)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Oprime Enter en el control, como el usuario.</summary>
+    Public Sub Enter(ctl As Control)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {New KeyEventArgs(Keys.Enter)})
     End Sub
 
     ''' <summary>Mientras dura, contesta cada mensaje (MessageBox) con su botón strBoton, o el primero si no lo

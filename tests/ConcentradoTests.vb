@@ -12,12 +12,21 @@ Public Class ConcentradoTests
         mWidht = 0 : mHeight = 0 : mPre = 0 : modNombreLoc = ""
     End Sub
 
-    ''' <summary>Los renglones de la rejilla (DataView o DataTable) como "v1 v2|v1 v2"; números sin ceros de más.</summary>
-    Private Shared Function Renglones(ByVal grd As DataGrid, ByVal strFiltro As String, ByVal ParamArray cols As String()) As String
-        Dim dv As DataView = If(TypeOf grd.DataSource Is DataView, CType(grd.DataSource, DataView).ToTable(), CType(grd.DataSource, DataTable)).DefaultView
+    ''' <summary>Los renglones de la rejilla (o de la tabla que recibió el visor) que pasan strFiltro, como
+    ''' "v1 v2|v1 v2"; los números con punto decimal, sin ceros de más.</summary>
+    Private Shared Function Renglones(ByVal objDatos As Object, ByVal strFiltro As String, ByVal ParamArray cols As String()) As String
+        If TypeOf objDatos Is DataGrid Then objDatos = CType(objDatos, DataGrid).DataSource
+        Dim dv As DataView = If(TypeOf objDatos Is DataView, CType(objDatos, DataView).ToTable(), CType(objDatos, DataTable)).DefaultView
         dv.RowFilter = strFiltro
-        Return String.Join("|", dv.Cast(Of DataRowView).Select(Function(r) String.Join(" ", cols.Select(
-            Function(c) If(TypeOf r(c) Is Decimal, CDec(r(c)).ToString("0.##", CultureInfo.InvariantCulture), r(c).ToString.Trim)))))
+        Return String.Join("|", dv.Cast(Of DataRowView).Select(Function(r) String.Join(" ", cols.Select(Function(c) Valor(r(c))))))
+    End Function
+
+    Private Shared Function Valor(ByVal objValor As Object) As String
+        Dim decValor As Decimal
+        If TypeOf objValor Is Decimal OrElse (objValor.ToString.Contains(".") AndAlso Decimal.TryParse(objValor.ToString, NumberStyles.Number, CultureInfo.InvariantCulture, decValor)) Then
+            Return CDec(If(TypeOf objValor Is Decimal, objValor, decValor)).ToString("0.##", CultureInfo.InvariantCulture)
+        End If
+        Return objValor.ToString.Trim
     End Function
 
     <Fact>
@@ -37,7 +46,7 @@ Public Class ConcentradoTests
         Assert.Contains("Titulo: $ Ventas netas", strBarras)
         Assert.Equal("542", CDec(Assert.Single(dtBarras.Rows.Cast(Of DataRow))!Mar).ToString("0.##"))
         'la localidad 1 no tiene la cuenta 3 del 2 de marzo ni el 6 de abril
-        Assert.Equal("$ Ventas netas 500.00 0.00 500.00|# Días de venta 3 0 3", strLoc1)
+        Assert.Equal("$ Ventas netas 500 0 500|# Días de venta 3 0 3", strLoc1)
     End Sub
 
     <Fact>
@@ -57,6 +66,110 @@ Public Class ConcentradoTests
         Assert.Equal("200", CDec(Assert.Single(dtBarras.Rows.Cast(Of DataRow))!Mar).ToString("0.##"))
         'la localidad 2: la cuenta cobrada a medias en cortesía (21 h) y la del 6 de abril (15 h)
         Assert.Equal("15 0 100|21 50 0", strLoc2)
+    End Sub
+
+    Private Shared bolReporte As Boolean
+
+    ''' <summary>
+    ''' Los grupos 001 COMIDA y 002 BEBIDAS, el refresco en los plus del 002 (AnvRef) y el reporte
+    ''' personalizado 001: un título, los tacos y su total (grupo 001), el refresco, la lista de plus del
+    ''' grupo 002 (tipo 4) y el total del 002; el reporte 002, vacío.
+    ''' </summary>
+    Private Shared Sub ReportePersonalizado()
+        If bolReporte Then Exit Sub
+        For Each strSql In {"INSERT INTO AnvGpo VALUES ('001', 'COMIDA'), ('002', 'BEBIDAS')",
+                            "INSERT INTO AnvRef (AnvRef_Cve, AnvRef_Plu, AnvRef_Des) VALUES ('002', '21201', 'COLA')",
+                            "INSERT INTO AnvRpe VALUES ('001', 'VENTAS POR PLATILLO'), ('002', 'BEBIDAS')",
+                            "INSERT INTO AnvRpx (AnvRpx_Rpe, AnvRpx_Pos, AnvRpx_Tip, AnvRpx_Plu, AnvRpx_Des, AnvRpx_Gpo) VALUES " &
+                            "('001', '001', '2', NULL, 'PLATILLOS', '000'), ('001', '002', '0', '11101', 'TACOS AL PASTOR', '001'), " &
+                            "('001', '003', '1', NULL, 'TOTAL COMIDA', '001'), ('001', '004', '0', '21201', 'REFRESCO DE COLA', '002'), " &
+                            "('001', '005', '4', '002', 'REFRESCOS', '002'), ('001', '006', '1', NULL, 'TOTAL GRUPO 002', '002')"}
+            Ejecutar(strBD, strSql)
+        Next
+        bolReporte = True
+    End Sub
+
+    ''' <summary>Anual: unidades de marzo y abril por renglón, el total del grupo 002 con su lista de plus; dos veces.</summary>
+    <Fact>
+    Public Sub PersonalizadoAnual_CalculaLosMesesEImprime()
+        ReportePersonalizado()
+        Dim strPantalla = "", strOtraVez = "", strReporte = ""
+        Dim dtImp As DataTable = Nothing
+        Opcion(Of frmAnv_ConsultarVtasPer3)("ConcRepAnual", Sub(f)
+                                                               f.txtRep.Text = "001"
+                                                               f.cmbMes.SelectedIndex = 3
+                                                               f.CalcularToolStripButton1.PerformClick()
+                                                               strPantalla = Renglones(f.grdCdx, "aTip <> '2'", "aPos", "a03", "a04", "a13")
+                                                               dtImp = Imprime(f.ImprimirToolStripButton, strReporte)
+                                                               f.txtRep.Text = ""
+                                                               f.txtRep.Text = "001"
+                                                               f.CalcularToolStripButton1.PerformClick()
+                                                               strOtraVez = Renglones(f.grdCdx, "aTip <> '2'", "aPos", "a03", "a04", "a13")
+                                                               f.Close()
+                                                           End Sub)
+        Const strEsperado As String = "002 5 1 6|003 5 1 6|004 5 0 5|005 5 0 5|006 10 0 10"
+        Assert.Equal(strEsperado, strPantalla)
+        Assert.Equal(strEsperado, strOtraVez)
+        Assert.StartsWith("cyrRepPerAnual", strReporte)
+        Assert.Equal(strEsperado, Renglones(dtImp, "aTip <> '2'", "aPos", "a03", "a04", "a13"))
+    End Sub
+
+    ''' <summary>
+    ''' Comparativo anual de 2024 (los cuatro años anteriores no tienen base: se contesta que sí se
+    ''' continúa): unidades del año por renglón; el total del grupo 002 incluye su lista de plus.
+    ''' </summary>
+    <Fact>
+    Public Sub PersonalizadoComparativoAnual_CalculaElAnoEImprime()
+        ReportePersonalizado()
+        modClaveLicencia = "000997" : modSvrSql = strServidor : modPswSql = strClave
+        Dim strPantalla = "", strReporte = ""
+        Dim dtImp As DataTable = Nothing
+        Dim lstMensajes As New List(Of String)
+        Using tm = Contestar("Yes", lstMensajes)
+            Opcion(Of frmAnv_ConsultarRepPerCompAnual)("ConcRepComparativoAnua", Sub(f)
+                                                                                    f.txtRep.Text = "001"
+                                                                                    f.cmbAno.SelectedItem = "2024"
+                                                                                    f.CalcularToolStripButton1.PerformClick()
+                                                                                    Dim datLimite As Date = Now.AddMinutes(2)
+                                                                                    Do Until f.ImprimirToolStripButton.Enabled Or Now > datLimite
+                                                                                        Application.DoEvents()
+                                                                                        Thread.Sleep(50)
+                                                                                    Loop
+                                                                                    strPantalla = Renglones(f.grdCdx, "aTip <> '2'", "aPos", "a05")
+                                                                                    dtImp = Imprime(f.ImprimirToolStripButton, strReporte)
+                                                                                    f.Close()
+                                                                                End Sub)
+        End Using
+        Const strEsperado As String = "002 6|003 6|004 5|005 5|006 10"
+        Assert.Equal(strEsperado, strPantalla)
+        Assert.Contains("2020, 2021, 2022, 2023", Assert.Single(lstMensajes))
+        Assert.Equal(strEsperado, Renglones(dtImp, "aTip <> '2'", "aPos", "a05"))
+    End Sub
+
+    ''' <summary>
+    ''' Crear reporte personalizado: la posición 001, ocupada en el reporte 001, se puede usar en el 002;
+    ''' repetida dentro del 002 se rechaza.
+    ''' </summary>
+    <Fact>
+    Public Sub CrearReportePersonalizado_LaPosicionSeRevisaSoloEnElReporte()
+        ReportePersonalizado()
+        Dim lstMensajes As New List(Of String)
+        Dim strRenglones = ""
+        Using tm = Contestar("OK", lstMensajes)
+            Opcion(Of frmAnv_ManCrearRepPer)("CrearreportePersonalizado", Sub(f)
+                                                                              f.txtRep.Text = "002"
+                                                                              For intVez = 1 To 2
+                                                                                  f.cmbPos.SelectedIndex = 1
+                                                                                  f.cmbTip.SelectedIndex = 2
+                                                                                  f.txtDes1.Text = "BEBIDAS"
+                                                                                  f.GuardarToolStripButton.PerformClick()
+                                                                              Next
+                                                                              strRenglones = Renglones(f.grdCdx, "", "aRpe", "aPos", "aTip", "aDes")
+                                                                              f.Close()
+                                                                          End Sub)
+        End Using
+        Assert.Equal("002 001 2 BEBIDAS", strRenglones)
+        Assert.Equal({"Esta posición ya está asignada..."}, lstMensajes)
     End Sub
 
     ''' <summary>

@@ -112,4 +112,52 @@ Public Class InformeTests
         Assert.True(reportes.ContainsKey("cyrInformeVtasSalon"))
     End Sub
 
+    ''' <summary>Alta de salones: sin nombre no se guarda y se señala la descripción; con nombre, sí.</summary>
+    <Fact>
+    Public Sub AltaDeSalones_SinNombreNoSeGuarda()
+        BaseInforme()
+        Dim strError = ""
+        Dim lstMensajes As New List(Of String)
+        Using tm = Contestar("OK", lstMensajes)
+            Opcion(Of frmAnv_ManAltaSalones)("AltaDeSalones", Sub(f)
+                                                                  f.txtClave.Text = "03"
+                                                                  f.txtCt1.Text = "001000"
+                                                                  f.txtCt2.Text = "001500"
+                                                                  f.GuardarToolStripButton.PerformClick()
+                                                                  strError = f.ErrorProv.GetError(f.txtDes)
+                                                                  f.txtDes.Text = "JARDIN"
+                                                                  f.GuardarToolStripButton.PerformClick()
+                                                                  f.Close()
+                                                              End Sub)
+        End Using
+        Assert.Equal("Este campo requiere información", strError)
+        Assert.Empty(lstMensajes)
+        Assert.Equal("01 TERRAZA|02 BARRA|03 JARDIN", Consulta("SELECT AnvSal_Cve, AnvSal_Des FROM AnvSalon ORDER BY AnvSal_Cve"))
+    End Sub
+
+    ''' <summary>
+    ''' Asignar plus a grupos y el formato del informe toman con Enter el nombre del plu como las
+    ''' pantallas de plus: del catálogo PLUtoCSV.csv que deja la acumulación en \TrfAnv.
+    ''' </summary>
+    <Fact>
+    Public Sub NombreDelPlu_DelCatalogoDelPuntoDeVenta()
+        CuatroDias("BDAnv_000997_2024")
+        Dim strGrupo = "", strInforme = ""
+        Opcion(Of frmAnv_ManAsignaPluGrupo)("AsignarPlusAGrupos", Sub(f)
+                                                                      f.txtGpo.Text = "009"
+                                                                      f.txtPlu.Text = "21201"
+                                                                      Enter(f.txtPlu)
+                                                                      strGrupo = f.txtDes.Text
+                                                                      f.Close()
+                                                                  End Sub)
+        Opcion(Of frmAnv_ManInformeVtas)("EnUnidadesToolStripMenuItem1", Sub(f)
+                                                                             f.txtPos.Text = "009"
+                                                                             f.txtPlu1.Text = "11101"
+                                                                             Enter(f.txtPlu1)
+                                                                             strInforme = f.txtDes1.Text
+                                                                             f.Close()
+                                                                         End Sub)
+        Assert.Equal({"REFRESCO DE COLA", "TACOS AL PASTOR"}, {strGrupo, strInforme})
+    End Sub
+
 End Class

@@ -9,6 +9,7 @@ Public Module Respaldos
     ''' <summary>Los errores que anotó el sustituto de SQL Server mientras CuatroDias acumulaba.</summary>
     Public strErroresSql As String = ""
     Private ReadOnly lstBases As New HashSet(Of String)
+    Private strCatalogo As String
 
     ''' <summary>Las carpetas vacías, con SNC_Export.exe en \TrfAnv, como las deja la instalación.</summary>
     Public Sub Preparar_Carpetas()
@@ -121,7 +122,12 @@ Public Module Respaldos
     Public Function CuatroDias(ByVal strBD As String) As String
         Globales_Acumulacion("2024")
         modstrcnnBDANV = Conexion(strBD)
-        If lstBases.Contains(strBD) Then Return modstrcnnBDANV
+        If lstBases.Contains(strBD) Then
+            'otra prueba pudo vaciar las carpetas: vuelve el catálogo de plus que dejó la acumulación
+            Directory.CreateDirectory(strRaiz & "/TrfAnv")
+            If Not File.Exists(strRaiz & "/TrfAnv/PLUtoCSV.csv") Then File.WriteAllText(strRaiz & "/TrfAnv/PLUtoCSV.csv", strCatalogo)
+            Return modstrcnnBDANV
+        End If
         Preparar_Carpetas()
         BDAnvAlDia(strBD)
         Ejecutar(strBD, "INSERT INTO AnvTve VALUES ('0001', '001', '1', 'COMEDOR', '11101')")
@@ -164,6 +170,7 @@ Public Module Respaldos
                 strErroresSql = String.Join(vbLf, sr.ReadToEnd.Split(ChrW(10)).Where(Function(l) l.Contains(" error ")))
             End Using
         End If
+        strCatalogo = File.ReadAllText(strRaiz & "/TrfAnv/PLUtoCSV.csv")
         lstBases.Add(strBD)
         Return modstrcnnBDANV
     End Function

@@ -525,8 +525,8 @@ Public Class frmAnv_ConsultarRepPerCompAnual
                 Me.davCdx(Me.grdCdx.CurrentRowIndex).Item("a04") = 0
                 Me.davCdx(Me.grdCdx.CurrentRowIndex).Item("a05") = 0
 
-            ' Sums the sales of every code listed for this key in vwRef. These rows add to GpoD,
-            ' not Gpo, so group total rows do not include them.
+            ' Sums the sales of every code listed for this key in vwRef. Like detail rows, they add
+            ' to their group's total (Gpo).
             Case 4
                 ' Platillo
                 strPlu = strPlu
@@ -534,15 +534,14 @@ Public Class frmAnv_ConsultarRepPerCompAnual
                 If davCdx3.Count > 0 Then
                     decVta = 0
                     For intRef = 0 To davCdx3.Count - 1
-                        Me.grdcdx3.CurrentRowIndex = intRef
-                        strPlu = davCdx3(grdcdx3.CurrentRowIndex).Item("aPlu").Trim
+                        strPlu = davCdx3(intRef).Item("aPlu").Trim
 
                         Calcular_Venta()
                         decVta = decVta + decSum
                     Next
                 End If
 
-                GpoD(intGpo) = GpoD(intGpo) + decVta
+                Gpo(intGpo) = Gpo(intGpo) + decVta
                 decTotG = decTotG + decSum
 
                 Select Case intK
@@ -563,8 +562,8 @@ Public Class frmAnv_ConsultarRepPerCompAnual
     End Sub
 
     ''' <summary>
-    ''' Loads the codes linked to strPlu into the hidden grdcdx3 so the caller can walk them by row
-    ''' index.
+    ''' Loads the codes linked to strPlu into davCdx3 (shown in the hidden grdcdx3) so the caller can walk
+    ''' them by row index.
     ''' </summary>
     Private Sub Cargar_Ref()
 
@@ -832,7 +831,7 @@ Public Class frmAnv_ConsultarRepPerCompAnual
 
         Try
 
-            dasCdx.Clear()
+            dasCdx = New DataSet
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             cnnBDAnv.Open()
 

@@ -338,8 +338,7 @@ Public Class frmAnv_ConsultarVtasPer3
                 If davCdx3.Count > 0 Then
                     decDiaR = 0
                     For intRef = 0 To davCdx3.Count - 1
-                        grdcdx3.CurrentRowIndex = intRef
-                        strPlu = davCdx3(grdcdx3.CurrentRowIndex)("aPlu").Trim
+                        strPlu = davCdx3(intRef)("aPlu").Trim
                         Select Case cmbOpc.SelectedIndex
                             Case 0
                                 Calcular_Unidades()
@@ -566,15 +565,15 @@ Public Class frmAnv_ConsultarVtasPer3
     Private Sub Exhibe_Grid()
         Try
             '/* para ver si existe 
-            dasCdx.Clear()
+            dasCdx = New DataSet
             '/* inicializa la conexion
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             '/* abre la conexion
             cnnBDAnv.Open()
             '/*  a procesar
             dapCdx.SelectCommand = New SqlCommand(strCdx, cnnBDAnv)
-            ' dasCdx was cleared above, so the rows of the new report replace those of the
-            ' previous one in tabCdx instead of being added to them.
+            ' dasCdx is new, so the rows of the new report replace those of the previous one
+            ' instead of being added to them, and the grid binds to a table with its rows.
             dapCdx.Fill(dasCdx, "tabCdx")
             datCdx = dasCdx.Tables("tabCdx")
             davCdx = New DataView

@@ -217,6 +217,9 @@ Public Class frmAnv_ManAltaSalones
     Private Sub Proceso_grabar()
         Dim oExc As Exception
         Dim oExc1 As Exception
+        If Not ValidaCampos() Then
+            Exit Sub
+        End If
         strDes = Me.txtDes.Text.Trim
         ' Pads to six digits, so "42" is stored as "000042". An empty box becomes "000000", which
         ' is not blank, so the account columns never reach PreparaStr as NULL.

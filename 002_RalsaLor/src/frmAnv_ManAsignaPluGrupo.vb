@@ -65,14 +65,14 @@ Public Class frmAnv_ManAsignaPluGrupo
         End If
     End Sub
 
-    ''' <summary>Con Enter en el plu, la descripción vacía toma la del grupo o la del catálogo de plus.</summary>
+    ''' <summary>Con Enter en el plu, la descripción vacía toma la del grupo o el nombre del plu (Nombre_Plu).</summary>
     Private Sub txtPlu_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtPlu.KeyDown
         If e.KeyCode = Keys.Enter And txtDes.Text.Trim = "" Then
             Dim drv As DataRowView = Buscar_Plu()
             If drv IsNot Nothing Then
                 txtDes.Text = drv("aDesPlu").ToString.Trim
             Else
-                txtDes.Text = Leer_Nombre("SELECT aNol FROM vwCatPlu WHERE aPlu = @Cve", txtPlu.Text.Trim)
+                txtDes.Text = Nombre_Plu(txtPlu.Text)
             End If
             txtDes.Focus()
         End If
@@ -228,3 +228,27 @@ Public Class frmAnv_ManAsignaPluGrupo
         End If
     End Sub
 End Class
+
+''' <summary>
+''' Nombre largo de un plu como lo toman las pantallas de plus (Asignar_nombreCompleto): con la posición 14
+''' de modVecRep en "1", del catálogo vwCatPlu; si no, del PLUtoCSV.csv de \TrfAnv (columnas 1-5 la clave,
+''' 20-43 el nombre largo). Vacío si no está.
+''' </summary>
+Friend Module modNombrePlu
+    Friend Function Nombre_Plu(ByVal strPlu As String) As String
+        Try
+            If Mid(modVecRep, 14, 1) = "1" Then
+                Using cnnCat As New SqlConnection(modstrcnnBDANV), cmdCat As New SqlCommand("SELECT aNol FROM vwCatPlu WHERE aPlu = @Cve", cnnCat)
+                    cmdCat.Parameters.AddWithValue("@Cve", strPlu.Trim)
+                    cnnCat.Open()
+                    Return If(cmdCat.ExecuteScalar(), "").ToString.Trim
+                End Using
+            End If
+            For Each strLinea As String In IO.File.ReadLines(Mid(CurDir(), 1, 2) & "\TrfAnv\PLUtoCSV.csv")
+                If Mid(strLinea, 1, 5).Trim = strPlu.Trim And Mid(strLinea, 20, 24).Trim <> "" Then Return Mid(strLinea, 20, 24).Trim
+            Next
+        Catch exc As Exception
+        End Try
+        Return ""
+    End Function
+End Module

@@ -468,11 +468,12 @@ Public Class frmAnv_ManCrearRepPer
             bolExiste = False
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             cnnBDAnv.Open()
-            ' The match is on AnvRpx_Pos alone; the WHERE clause has no report key.
+            ' The match is on the position within the report being edited.
             strAnv = "SELECT * FROM AnvRpx" _
-                        & " WHERE AnvRpx_Pos = @Pos"
+                        & " WHERE AnvRpx_Pos = @Pos AND AnvRpx_Rpe = @Rpe"
             cmdAnv = New SqlClient.SqlCommand(strAnv, cnnBDAnv)
             cmdAnv.Parameters.Add(PreparaPrm("@Pos", cmbPos.SelectedItem))
+            cmdAnv.Parameters.Add(PreparaPrm("@Rpe", txtRep.Text))
             dapAnv.SelectCommand = New SqlClient.SqlCommand(strAnv, cnnBDAnv)
             darAnv = cmdAnv.ExecuteReader
 

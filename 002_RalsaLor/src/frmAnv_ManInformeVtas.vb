@@ -77,7 +77,7 @@ Public Class frmAnv_ManInformeVtas
         End If
     End Sub
 
-    ''' <summary>Con Enter en el plu o grupo, una descripción vacía toma el nombre del catálogo.</summary>
+    ''' <summary>Con Enter en el plu o grupo, una descripción vacía toma su nombre (del grupo o Nombre_Plu).</summary>
     Private Sub txtPlu_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtPlu1.KeyDown, txtPlu2.KeyDown, txtPlu3.KeyDown
         Dim intC As Integer = Array.IndexOf(txtPlu, sender)
         If e.KeyCode = Keys.Enter And txtDes(intC).Text.Trim = "" Then
@@ -124,10 +124,11 @@ Public Class frmAnv_ManInformeVtas
     End Sub
 
     Private Function Leer_Nombre(ByVal intTip As Integer, ByVal strClave As String) As String
+        If intTip <> 1 Then Return Nombre_Plu(strClave)
         Try
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             cnnBDAnv.Open()
-            Dim cmdNom As New SqlCommand(If(intTip = 1, "SELECT aDes FROM vwGpo WHERE aCve = @Cve", "SELECT aNol FROM vwCatPlu WHERE aPlu = @Cve"), cnnBDAnv)
+            Dim cmdNom As New SqlCommand("SELECT aDes FROM vwGpo WHERE aCve = @Cve", cnnBDAnv)
             cmdNom.Parameters.AddWithValue("@Cve", strClave)
             Return If(cmdNom.ExecuteScalar(), "").ToString.Trim
         Catch exc As Exception
