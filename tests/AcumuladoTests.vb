@@ -197,4 +197,32 @@ Public Class AcumuladoTests
         Assert.Equal("275", Consulta("SELECT AnvVtaPlu_VtaImporte FROM AnvVtaPlu WHERE AnvVtaPlu_PluFecha = '1110120240302'"))
     End Sub
 
+    ''' <summary>Borrar días anteriores desde el menú: el primero de dos días acumulados sale de las tablas del día.</summary>
+    <Fact>
+    Public Sub BorrarDiasAnteriores_QuitaElDiaDeLasTablas()
+        Respaldo_Dia1()
+        Respaldo_UnaCuenta(datDia1.AddDays(1))
+        Acumular(datDia1, datDia1.AddDays(1))
+        Dim lstMensajes As New List(Of String)
+        Using tm = Contestar("OK", lstMensajes)
+            Opcion(Of frmAnv_ManBorDiaAnt)("BorrarDíasAnteriores", Sub(f)
+                                                                      f.dtpFecha1.Value = datDia1
+                                                                      f.dtpFecha2.Value = datDia1
+                                                                      f.IniciarToolStripButton.PerformClick()
+                                                                      Dim datLimite As Date = Now.AddMinutes(5)
+                                                                      Do While lstMensajes.Count = 0 And Now < datLimite
+                                                                          Application.DoEvents()
+                                                                          Thread.Sleep(50)
+                                                                      Loop
+                                                                      f.Close()
+                                                                  End Sub)
+        End Using
+        Assert.Equal({"Fue borrado el día solicitado"}, lstMensajes)
+        Dim strDia2 As String = datDia1.AddDays(1).ToString("yyyyMMdd")
+        For Each strTabla In {"AnvVtaTot", "AnvVtaPlu", "AnvVtaMro", "AnvVtaHor"}
+            Assert.Equal(strDia2, Consulta("SELECT DISTINCT " & strTabla & "_Fecha FROM " & strTabla))
+        Next
+        Assert.Equal("", Consulta("SELECT * FROM AnvVod"))
+    End Sub
+
 End Class

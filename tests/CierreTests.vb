@@ -199,4 +199,29 @@ Public Class CierreTests
         Assert.Equal("450.50", strTot.Split(" "c).Last)
     End Sub
 
+    ''' <summary>
+    ''' Reporte Detalle sobre los días acumulados con el plu de promotores: la cuenta 1 del 2 de marzo
+    ''' (200 + 32 de iva) es del promotor 00042, ya dado de alta; otro promotor sin venta no arrastra
+    ''' el total.
+    ''' </summary>
+    <Fact>
+    Public Sub PromotoresDetalle_LaCuentaAcumuladaEsDeSuPromotor()
+        CuatroDias("BDAnv_000997_2024")
+        Dim strCuentas = "", strVta = "", strSinVenta = ""
+        Opcion(Of frmAnv_RepProVta)("ReporteDetalle", Sub(f)
+                                                          f.dtpFechaIni.Value = datDia1
+                                                          f.dtpFechaFin.Value = datDia4
+                                                          f.txtClave.Text = "00042"
+                                                          strCuentas = String.Join("|", CType(f.grdVenta.DataSource, DataView).Cast(Of DataRowView).Select(
+                                                              Function(r) r!aCve.ToString.Trim & " " & r!aNom.ToString.Trim & " " & r!aCta.ToString.Trim))
+                                                          strVta = f.lblVta.Text
+                                                          f.txtClave.Text = "00099"
+                                                          strSinVenta = f.lblVta.Text
+                                                          f.Close()
+                                                      End Sub)
+        Assert.Equal("00042 PEDRO GOMEZ 000001", strCuentas)
+        Assert.Equal("232.00", strVta)
+        Assert.Equal("", strSinVenta)
+    End Sub
+
 End Class

@@ -234,4 +234,38 @@ Public Class DiariasTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Empleados › Por Supercategoria, Categoria, Subcategoria y Plu, sobre los días acumulados: la venta
+    ''' de la mesera 0202 el 2 de marzo (un taco de 75 y un refresco de 25; el cancelado no cuenta), en la
+    ''' pantalla y en el reporte. Un quinto carácter en la clave del mesero no falla.
+    ''' </summary>
+    <Theory>
+    <InlineData("PorDiaEmpPorSupercategoria", "aSup", "1 75|2 25")>
+    <InlineData("PorDiaEmpPorCategoria", "aCat", "11 75|21 25")>
+    <InlineData("PorDiaEmpPorSubcategoria", "aSub", "111 75|212 25")>
+    <InlineData("PorDiaEmpPorPlu", "aPlu", "11101 75|21201 25")>
+    Public Sub EmpleadoPorNivel_VentaDeLaMeseraEnElDia(ByVal strItem As String, ByVal strCol As String, ByVal strEsperado As String)
+        CuatroDias("BDAnv_000997_2024")
+        modNombreEmpresa = "Restaurante Prueba"
+        Dim strPantalla = "", strReporte = ""
+        Opcion(Of Form)(strItem, Sub(f)
+                                     For Each strDtp In {"dtpFechaIni", "dtpFechaFin"}
+                                         CType(f.Controls.Find(strDtp, True)(0), DateTimePicker).Value = datDia1
+                                     Next
+                                     Dim txtMro = f.Controls.Find("txtMro", True)(0)
+                                     txtMro.Text = "02021"
+                                     txtMro.Text = "0202"
+                                     strPantalla = Renglon_Nivel(CType(CType(f.Controls.Find("grdVenta", True)(0), DataGrid).DataSource, DataView), strCol)
+                                     Dim btnImprimir = CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items.OfType(Of ToolStripButton).First(Function(b) b.Name.StartsWith("Imprimir"))
+                                     strReporte = Renglon_Nivel(Imprime(btnImprimir).DefaultView, strCol)
+                                     f.Close()
+                                 End Sub)
+        Assert.Equal(strEsperado, strPantalla)
+        Assert.Equal(strEsperado, strReporte)
+    End Sub
+
+    Private Shared Function Renglon_Nivel(ByVal dv As DataView, ByVal strCol As String) As String
+        Return String.Join("|", dv.Cast(Of DataRowView).Select(Function(r) r(strCol).ToString.Trim & " " & CDec(r("aImp")).ToString("0.##")).OrderBy(Function(x) x))
+    End Function
+
 End Class

@@ -227,4 +227,15 @@ ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
         frm.Dispose()
     End Sub
 
+    ''' <summary>Acerca De muestra la versión del archivo del programa, la misma que pone el menú en lblVer.</summary>
+    <Fact>
+    Public Sub AcercaDe_MuestraLaVersionDelArchivoComoElMenu()
+        Dim strVersion = ""
+        Opcion(Of frmAnv_AcercaDe)("AcercaDe", Sub(f)
+                                                   strVersion = f.lblVersion.Text
+                                                   f.Close()
+                                               End Sub)
+        Assert.Equal("Versión " & FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileVersion, strVersion)
+    End Sub
+
 End Class

@@ -30,7 +30,7 @@ Public Module Respaldos
         modAno = strAno
         modIva = "16"
         modIvaInc = "0"
-        modVecPrm = "AB"
+        modVecPrm = "01"                   'plus 1xxxx alimentos (0), 2xxxx bebidas (1)
         modVecRep = ""
         mPluProVta = ""
         modClaveLoc = ""
@@ -48,12 +48,13 @@ Public Module Respaldos
         Return decImp.ToString("0.00", CultureInfo.InvariantCulture).PadLeft(8)
     End Function
 
-    ''' <summary>Cuenta (renglón tipo 0): hora, terminal, número, personas, subtotal, iva, mesero, puntero, localidad.</summary>
+    ''' <summary>Cuenta (renglón tipo 0): hora, terminal, número, personas, subtotal, iva, mesero, puntero, localidad;
+    ''' el folio en base 40 (columnas 95-98) son los últimos cuatro dígitos del número.</summary>
     Public Function Cuenta(ByVal strHora As String, ByVal strTer As String, ByVal strCta As String, ByVal strPer As String,
                            ByVal decSub As Decimal, ByVal decIva As Decimal, ByVal strMro As String, ByVal strPtr As String,
                            Optional ByVal strLoc As String = "1") As String
         Return Renglon(1, strPtr.Substring(1), 5, strHora & "00", 9, "0", 16, strPtr.Substring(0, 1), 17, strTer, 21, strCta, 27, "1",
-                       28, strPer, 46, Monto(decSub), 54, Monto(decIva), 70, Monto(0), 91, strMro, 111, strLoc)
+                       28, strPer, 46, Monto(decSub), 54, Monto(decIva), 70, Monto(0), 91, strMro, 95, strCta.Substring(2), 111, strLoc)
     End Function
 
     ''' <summary>Plu o pago (renglón tipo 1); "V" en la columna 30 y "1" en la 79 es una cancelación,
@@ -63,6 +64,11 @@ Public Module Respaldos
                              Optional ByVal strLoc As String = "1", Optional ByVal bolCorrige As Boolean = False) As String
         Return Renglon(5, strHora & "00", 9, "1", 17, "01", 27, "1", 29, strCan, 30, If(bolCancela Or bolCorrige, "V", " "), 31, strPlu,
                        70, Monto(decImp), 79, If(bolCancela, "1", " "), 91, strMro, 111, strLoc, 117, strPtr)
+    End Function
+
+    ''' <summary>Renglón del promotor de venta: el plu de promotores (mPluProVta) sin importe y la clave del promotor en la columna 46.</summary>
+    Public Function Promotor(ByVal strHora As String, ByVal strPlu As String, ByVal strCve As String, ByVal strMro As String, ByVal strPtr As String) As String
+        Return Renglon(5, strHora & "00", 9, "1", 17, "01", 27, "1", 29, "1", 31, strPlu, 46, strCve, 70, Monto(0), 91, strMro, 111, "1", 117, strPtr)
     End Function
 
     Private Function RegistroPosB(ByVal strCve As String, ByVal strRcd As String, ByVal strLar As String, ByVal strCor As String) As String
@@ -108,7 +114,8 @@ Public Module Respaldos
 
     ''' <summary>
     ''' strBD (BDAnv al día, una vez por corrida) con cuatro días acumulados desde el menú en dos corridas:
-    ''' 2 al 4 de marzo y 6 de abril de 2024. Tipos de cliente: con el plu 11101 COMEDOR, si no LLEVAR.
+    ''' 2 al 4 de marzo y 6 de abril de 2024. Tipos de cliente: con el plu 11101 COMEDOR, si no LLEVAR. Plu de
+    ''' promotores 88: la cuenta 1 del 2 de marzo es del promotor 00042 PEDRO GOMEZ.
     ''' <list type="bullet">
     ''' <item>2 de marzo: cuenta 1 (13 h, localidad 1, mesero 0101, 2 personas) 2 tacos 150 y un refresco 50,
     ''' efectivo 232; cuenta 2 (20 h, localidad 1, mesero 0202, 3 personas) un taco 75 y un refresco 25, otro
@@ -130,12 +137,14 @@ Public Module Respaldos
         End If
         Preparar_Carpetas()
         BDAnvAlDia(strBD)
+        Ejecutar(strBD, "INSERT INTO AnvRps VALUES ('00042', 'PEDRO GOMEZ')")
         Ejecutar(strBD, "INSERT INTO AnvTve VALUES ('0001', '001', '1', 'COMEDOR', '11101')")
         Ejecutar(strBD, "INSERT INTO AnvTve VALUES ('0002', '001', '2', 'LLEVAR', '21201')")
         Escribir_Respaldo(datDia1,
             Cuenta("13", "01", "000001", "02", 200D, 32D, "0101", "A0001"),
             Articulo("13", "11101", "2", 150D, "0101", "A0001"),
             Articulo("13", "21201", "1", 50D, "0101", "A0001"),
+            Promotor("13", "88001", "42", "0101", "A0001"),
             Articulo("13", "91000", "1", 232D, "0101", "A0001"),
             Cuenta("20", "02", "000002", "03", 100D, 16D, "0202", "B0002"),
             Articulo("20", "11101", "1", 75D, "0202", "B0002"),
@@ -162,8 +171,10 @@ Public Module Respaldos
             Articulo("15", "92000", "1", 116D, "0202", "B0006", strLoc:="2"))
         Dim strLog As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/SqlServer/.run/sqlserver.log")
         Dim lngLog As Long = If(File.Exists(strLog), New FileInfo(strLog).Length, 0)
+        mPluProVta = "88"
         Acumular(datDia1, datDia1.AddDays(2))
         Acumular(datDia4, datDia4)
+        mPluProVta = ""
         If File.Exists(strLog) Then
             Using fs As New FileStream(strLog, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), sr As New StreamReader(fs)
                 fs.Seek(lngLog, SeekOrigin.Begin)

@@ -114,7 +114,7 @@ Partial Public Class frmAnv_MenuPrincipal
             strVersion = "CREATE VIEW vwCtaRp AS SELECT AnvCtaRp_Ptr AS aPtr, AnvCtaRp_Fec AS aFec, AnvCtaRp_Hor AS aHor, AnvCtaRp_Fol AS aFol, AnvCtaRp_Cta AS aCta, AnvCtaRp_Per AS aPer, AnvCtaRp_Vta AS aVta, AnvCtaRp_Loc AS aLoc FROM AnvCtaRp"
             Actualiza_BDAnv()
 
-            strVersion = "CREATE VIEW vwPluRp AS SELECT AnvPluRp_Ptr AS aPtr, AnvPluRp_Plu AS aPlu, AnvPluRp_Plu AS aCveRp FROM AnvPluRp"
+            strVersion = "CREATE VIEW vwPluRp AS SELECT AnvPluRp_Ptr AS aPtr, AnvPluRp_Plu AS aPlu, AnvPluRp_CveRp AS aCveRp FROM AnvPluRp"
             Actualiza_BDAnv()
 
             Mid(strVector, 4, 1) = "1"

@@ -4,7 +4,7 @@
 Public Class frmAnv_AcercaDe
 
     Private Sub frmAnv_AcercaDe_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblVersion.Text = "Versión " & My.Application.Info.Version.ToString
+        lblVersion.Text = "Versión " & FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileVersion
         lblLicencia.Text = "Licencia: " & modClaveLicencia & "     Año de operación: " & modAno
         lblEmpresa.Text = modNombreEmpresa
         Dim claLogo As New claseLogoSierra

@@ -127,14 +127,15 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     End Sub
 
     Private Sub Define_intTip()
-        ' Tipo de la supercategoría en modVecPrm: A, B u otros
+        ' Tipo de la supercategoría en modVecPrm, como lo lee frmAnv_FecPag: 0 A, 1 B, 2 otros; cualquier
+        ' otro valor cuenta como A
         Select Case strTip
-            Case "A"
-                intTip = 1
-            Case "B"
+            Case "1"
                 intTip = 2
-            Case Else
+            Case "2"
                 intTip = 3
+            Case Else
+                intTip = 1
         End Select
     End Sub
 

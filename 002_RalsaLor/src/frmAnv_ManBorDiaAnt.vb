@@ -1828,10 +1828,10 @@ Public Class frmAnv_ManBorDiaAnt
         strActividad = "Proceso automático: Fueron borrados los días del " & Me.dtpFecha1.Value.ToShortDateString &
         " al " & Me.dtpFecha2.Value.ToShortDateString
         Call Registra_seguridad()
-        ' The work runs off the UI thread and updates the labels and bar directly. That relies on
-        ' CheckForIllegalCrossThreadCalls being switched off in Load. Click returns at once.
-        Dim theproc3 As New Threading.Thread(AddressOf Borra_Fechas)
-        theproc3.Start()
+        ' El borrado se encola en el hilo de la forma, como la acumulación: el clic vuelve en seguida
+        ' y sólo ese hilo toca las etiquetas y la barra (bajo Mono, otro hilo que las pinta choca
+        ' con el de la forma).
+        BeginInvoke(New MethodInvoker(AddressOf Borra_Fechas))
     End Sub
 #End Region
 End Class

@@ -130,7 +130,7 @@ Partial Public Class frmAnv_MenuPrincipal
                          "AnvCtaRp_Vta AS aVta, AnvCtaRp_Loc AS aLoc " & _
                          "FROM AnvCtaRp" : Actualiza_BDAnv()
             strVersion = "CREATE VIEW vwPluRp AS SELECT AnvPluRp_Ptr AS aPtr, AnvPluRp_Plu AS aPlu, " & _
-                         "AnvPluRp_Plu AS aCveRp " & _
+                         "AnvPluRp_CveRp AS aCveRp " & _
                          "FROM AnvPluRp" : Actualiza_BDAnv()
 
             Mid(strVector, 4, 1) = "1"

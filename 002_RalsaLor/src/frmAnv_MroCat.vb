@@ -156,7 +156,7 @@ Public Class frmAnv_MroCat
 
     Private Sub txtMro_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMro.TextChanged
 
-        strNumMro = (txtMro.Text.Trim) & Strings.StrDup(4 - Len(txtMro.Text), " ")
+        strNumMro = (txtMro.Text.Trim) & Strings.StrDup(Math.Max(0, 4 - Len(txtMro.Text)), " ")
         Asignar_nombreCompletoMro()
         Procesa_grid()
         lblNombre.Text = strNomMro

@@ -112,7 +112,7 @@ Public Class frmAnv_MroPlu
     Private Sub txtMro_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMro.TextChanged
         ' Pads the number to 4 characters, so "7" becomes "7   ". The lookup trims it again before
         ' querying.
-        strNumMro = txtMro.Text.Trim & StrDup(4 - Len(txtMro.Text), " ")
+        strNumMro = txtMro.Text.Trim & StrDup(Math.Max(0, 4 - Len(txtMro.Text)), " ")
         Asignar_nombreCompletoMro()
         Procesa_grid()
         lblNombre.Text = strNomMro

@@ -136,7 +136,7 @@ Public Class frmAnv_MroSub
 
     Private Sub txtMro_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMro.TextChanged
         ' The query below trims this value, so the padding never reaches the SQL parameter.
-        strNumMro = Trim(Me.txtMro.Text) & StrDup(4 - Len(Me.txtMro.Text), " ")
+        strNumMro = Trim(Me.txtMro.Text) & StrDup(Math.Max(0, 4 - Len(Me.txtMro.Text)), " ")
         Asignar_nombreCompletoMro()
         Procesa_grid()
         lblNombre.Text = strNomMro

@@ -156,6 +156,7 @@ Public Class frmAnv_RepProVta
         lblReg.Text = davVenta.Count.ToString
         lblCta.Text = ""
         lblPer.Text = ""
+        lblVta.Text = ""
         Try
             Select Case intRep
                 Case 92
