@@ -129,6 +129,48 @@ Public Module BasePrueba
         Return dt
     End Function
 
+    ''' <summary>Lo que una pantalla mostró y lo que recibió el visor al imprimir.</summary>
+    Public Class Vista
+        Public Pantalla As Form
+        Public Rejilla As DataView
+        Public Reporte As String = ""
+        Public Renglones As DataTable
+    End Class
+
+    ''' <summary>
+    ''' Oprime la opción strItem; en la pantalla T que abre corre preparar, toma su rejilla, la imprime
+    ''' con strBoton, guarda lo que recibió el visor y la cierra.
+    ''' </summary>
+    Public Function Imprimir(Of T As Form)(strItem As String, strBoton As String, Optional preparar As Action(Of Form) = Nothing) As Vista
+        Dim v As New Vista
+        Opcion(Of T)(strItem, Sub(f)
+                                  preparar?.Invoke(f)
+                                  v.Pantalla = f
+                                  v.Rejilla = CType(f.Controls.Find("grdVenta", True)(0), DataGrid).DataSource
+                                  v.Renglones = Imprime(CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items(strBoton), v.Reporte)
+                                  f.Close()
+                              End Sub)
+        Return v
+    End Function
+
+    ''' <summary>Los renglones como "v1 v2|v1 v2"; una columna "#col" es un número (sin ceros de más).</summary>
+    Public Function Texto(dv As DataView, ParamArray cols As String()) As String
+        Return String.Join("|", dv.Cast(Of DataRowView).Select(Function(r) String.Join(" ", cols.Select(
+            Function(c) If(c.StartsWith("#"), CDec(r(c.Substring(1))).ToString("0.##", CultureInfo.InvariantCulture), r(c).ToString.Trim)))))
+    End Function
+
+    Public Function Texto(v As Vista, ParamArray cols As String()) As String
+        Return Texto(v.Renglones.DefaultView, cols)
+    End Function
+
+    ''' <summary>Pone las fechas de la pantalla (dtpFechaIni y dtpFechaFin, o dtpFecha1 y dtpFecha2).</summary>
+    Public Sub Fechas(frm As Form, datIni As Date, datFin As Date)
+        Dim dtp = frm.Controls.Find("dtpFechaIni", True).Concat(frm.Controls.Find("dtpFecha1", True)).Cast(Of DateTimePicker).First()
+        dtp.Value = datIni
+        dtp = frm.Controls.Find("dtpFechaFin", True).Concat(frm.Controls.Find("dtpFecha2", True)).Cast(Of DateTimePicker).First()
+        dtp.Value = datFin
+    End Sub
+
     ''' <summary>Texto de una sentencia que arma el código del programa: las cadenas desde la línea que
     ''' contiene strInicio hasta la que llama a Actualiza_BDAnv.</summary>
     Public Function SqlDelPrograma(strArchivo As String, strInicio As String) As String

@@ -224,4 +224,17 @@ Public Class CierreTests
         Assert.Equal("", strSinVenta)
     End Sub
 
+    ''' <summary>Promotores de venta › Alta: un promotor nuevo se guarda con su nombre.</summary>
+    <Fact>
+    Public Sub AltaDePromotores_GuardaElPromotor()
+        CuatroDias("BDAnv_000997_2024")
+        Opcion(Of frmAnv_AltaRps)("ALtaDePromotores", Sub(f)
+                                                          f.txtClave.Text = "00077"
+                                                          f.cstrLoc1.Text = "MARIA LOPEZ"
+                                                          f.GuardarToolStripButton.PerformClick()
+                                                          f.Close()
+                                                      End Sub)
+        Assert.Equal("00077 MARIA LOPEZ", Consulta("SELECT * FROM AnvRps WHERE AnvRps_Cve = '00077'"))
+    End Sub
+
 End Class

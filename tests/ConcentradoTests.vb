@@ -29,6 +29,56 @@ Public Class ConcentradoTests
         Return objValor.ToString.Trim
     End Function
 
+    ''' <summary>
+    ''' Ventas › ANUAL: Ventas netas (frmAnv_Anual2, sumas) y Promedio por cuenta (frmAnv_Anual3, promedio de
+    ''' los días con venta) por día y mes, con sus totales del mes y del año.
+    ''' </summary>
+    <Fact>
+    Public Sub Anual_SumasYPromediosPorDiaYMes()
+        Dim strNetas = "", strPromedios = "", strTotNetas = "", strTotPromedios = "", strRep2 = "", strRep3 = ""
+        Dim dtNetas As DataTable = Nothing
+        Opcion(Of frmAnv_Anual2)("AnualVentasNetas", Sub(f)
+                                                         strNetas = Renglones(f.grdVenta, "aTot <> 0", "aDia", "a03", "a04")
+                                                         strTotNetas = String.Join(" ", f.lbl03.Text, f.lbl04.Text, f.lblAnual.Text)
+                                                         dtNetas = Imprime(f.ImprimirToolStripButton, strRep2)
+                                                         f.Close()
+                                                     End Sub)
+        Opcion(Of frmAnv_Anual3)("AnualPromedioPorCuenta", Sub(f)
+                                                               strPromedios = Renglones(f.grdVenta, "aTot <> 0", "aDia", "a03", "a04")
+                                                               strTotPromedios = String.Join(" ", f.lbl03.Text, f.lbl04.Text, f.lblAnual.Text)
+                                                               Imprime(f.ImprimirToolStripButton, strRep3)
+                                                               f.Close()
+                                                           End Sub)
+        'venta neta: la del día menos la cortesía (342 el 2 de marzo)
+        Assert.Equal("02 342 0|03 150 0|04 50 0|06 0 100", strNetas)
+        Assert.Equal("542 100 642", strTotNetas)
+        Assert.StartsWith("cyrAnual2" & Environment.NewLine, strRep2)
+        Assert.Equal("02 342 0|03 150 0|04 50 0|06 0 100", Renglones(dtNetas, "aDia IN ('02', '03', '04', '06')", "aDia", "a03", "a04"))
+        'venta con iva entre cuentas: (342 + 64) / 3, 174, 58 y 116
+        Assert.Equal("02 135.33 0|03 174 0|04 58 0|06 0 116", strPromedios)
+        Assert.Equal("122.44 116.00 120.83", strTotPromedios)
+        Assert.StartsWith("cyrAnual3" & Environment.NewLine, strRep3)
+        Assert.Contains("T03: 122.44", strRep3)
+    End Sub
+
+    ''' <summary>ANUAL CONCENTRADO › Por plu: importe de cada plu por mes, de todas las localidades y de la 1.</summary>
+    <Fact>
+    Public Sub ConcentradoPorPlu_TodasLasLocalidadesYUna()
+        Dim strTodas = "", strLoc1 = "", strReporte = ""
+        Dim dtImp As DataTable = Nothing
+        Opcion(Of frmAnv_AnualConcPlu)("ConcVentasAnalPorPlu", Sub(f)
+                                                                  strTodas = Renglones(f.grdVenta, "", "aPlu", "Mar", "Abr", "aTot")
+                                                                  f.cmbLoc.SelectedIndex = 1
+                                                                  strLoc1 = Renglones(f.grdVenta, "", "aPlu", "Mar", "Abr", "aTot")
+                                                                  dtImp = Imprime(f.ImprimirToolStripButton, strReporte)
+                                                                  f.Close()
+                                                              End Sub)
+        Assert.Equal("11101 375 100 475|21201 175 0 175", strTodas)
+        Assert.Equal("11101 325 0 325|21201 175 0 175", strLoc1)
+        Assert.StartsWith("cyrAnualPlu" & Environment.NewLine, strReporte)
+        Assert.Equal(strLoc1, Renglones(dtImp, "", "aPlu", "Mar", "Abr", "aTot"))
+    End Sub
+
     <Fact>
     Public Sub AnaliticoConcentrado_MesesDeTodasLasLocalidadesYDeUnaYSusBarras()
         Dim strTodas = "", strLoc1 = "", strBarras = ""

@@ -234,6 +234,143 @@ Public Class DiariasTests
         End Using
     End Sub
 
+    ' ---- Sobre los cuatro días acumulados desde el menú (Respaldos.CuatroDias) ----
+
+    Private Shared Sub Acumulados()
+        CuatroDias("BDAnv_000997_2024")
+        modNombreEmpresa = "Restaurante Prueba"
+        mMet = 0 : mPre = 0 : modVecRep = "" : modNombreLoc = "" : modstrCnnBDSEG = ""
+    End Sub
+
+    Private Shared Function Ordenado(ByVal dv As DataView, ByVal strCol As String) As DataView
+        dv.Sort = strCol
+        Return dv
+    End Function
+
+    ''' <summary>
+    ''' Totales › Por tipo, el 2 de marzo: alimentos y bebidas menos la cortesía repartida; impreso por
+    ''' tipo de venta, el comedor (las tres cuentas tienen tacos).
+    ''' </summary>
+    <Fact>
+    Public Sub PorTipo_VentaDelDiaYTipoDeVenta()
+        Acumulados()
+        Dim v = Imprimir(Of frmAnv_Tipo)("PorDiaTotPorTipo", "ImprimirToolStripButton1", Sub(f) Fechas(f, datDia1, datDia1))
+        Assert.Equal("A 277.88|B 64.13", Texto(v.Rejilla, "atiTip", "#atiVen"))
+        Assert.StartsWith("cyrTipo" & Environment.NewLine, v.Reporte)
+        Assert.Equal("A 277.88|B 64.13", Texto(v, "atiTip", "#atiVen"))
+        v = Imprimir(Of frmAnv_Tipo)("PorDiaTotPorTipo", "ImprimirToolStripButton1", Sub(f)
+                                                                                    Fechas(f, datDia1, datDia1)
+                                                                                    CType(f, frmAnv_Tipo).cmbTipVta.SelectedIndex = 1
+                                                                                End Sub)
+        Assert.StartsWith("cyrClasif" & Environment.NewLine, v.Reporte)
+        Assert.Equal("COMEDOR 400 6", Texto(v, "aDes", "#aVta", "#aPlus"))
+    End Sub
+
+    ''' <summary>Localización › Por tipo de plu, el 2 de marzo en la localidad 2: el taco de la cuenta cobrada a medias en cortesía.</summary>
+    <Fact>
+    Public Sub PorTipoDePluDeLaLocalidad()
+        Acumulados()
+        Dim v = Imprimir(Of frmAnv_TipoLoc)("PorDiaLocPorTipoDePlu", "ImprimirToolStripButton1", Sub(f)
+                                                                                                  Fechas(f, datDia1, datDia1)
+                                                                                                  CType(f, frmAnv_TipoLoc).cmbLoc.SelectedIndex = 2
+                                                                                              End Sub)
+        Assert.Equal("2 A 85.5", Texto(v.Rejilla, "atlLoc", "atlTip", "#atlVen"))
+        Assert.StartsWith("cyrTipoLoc" & Environment.NewLine, v.Reporte)
+        Assert.Equal("2 A 85.5", Texto(v, "atlLoc", "atlTip", "#atlVen"))
+    End Sub
+
+    ''' <summary>Plus › Por Supercategoria, Categoria, Subcategoria y Plu, el 2 de marzo: los tacos (uno a medias en cortesía) y los refrescos.</summary>
+    <Theory>
+    <InlineData("PorDiaPluPorSupercategoria", "cyrPlusSup", "asSup", "#asVen", "1 275|2 75")>
+    <InlineData("PorDiaPluPorCategoria", "cyrPlusCat", "acCat", "#acVen", "11 275|21 75")>
+    <InlineData("PorDiaPluPorSubcategoria", "cyrPlusSub", "abSub", "#abVen", "111 275|212 75")>
+    <InlineData("PorDiaPluPoePlu", "cyrPlus", "aplPlu", "#aplVen", "11101 275|21201 75")>
+    Public Sub PlusPorNivel_VentaDelDia(ByVal strItem As String, ByVal strReporte As String, ByVal strCol As String, ByVal strVen As String, ByVal strEsperado As String)
+        Acumulados()
+        Dim v = Imprimir(Of Form)(strItem, "ImprimirToolStripButton1", Sub(f) Fechas(f, datDia1, datDia1))
+        Assert.Equal(strEsperado, Texto(Ordenado(v.Rejilla, strCol), strCol, strVen))
+        Assert.StartsWith(strReporte & Environment.NewLine, v.Reporte)
+        Assert.Equal(strEsperado, Texto(Ordenado(v.Renglones.DefaultView, strCol), strCol, strVen))
+    End Sub
+
+    ''' <summary>Empleados › Analítico, el 2 de marzo: venta, cuentas y personas de cada mesero.</summary>
+    <Fact>
+    Public Sub EmpleadosAnalitico_VentaCuentasYPersonas()
+        Acumulados()
+        Dim v = Imprimir(Of frmAnv_Mesero)("PorDiaEmpAnalítico", "ImprimirToolStripButton1", Sub(f) Fechas(f, datDia1, datDia1))
+        Assert.Equal("0101 250 2 3|0202 100 1 3", Texto(Ordenado(v.Rejilla, "aMro"), "aMro", "#aImp", "#aCta", "#aPer"))
+        Assert.StartsWith("cyrMros" & Environment.NewLine, v.Reporte)
+        Assert.Equal("0101 250|0202 100", Texto(Ordenado(v.Renglones.DefaultView, "aMro"), "aMro", "#aImp"))
+    End Sub
+
+    ''' <summary>
+    ''' Empleados › Cancelaciones y propinas, el 2 de marzo: la cancelación y la tarjeta de la mesera 0202;
+    ''' su botón Correcciones muestra e imprime el refresco corregido en la cuenta 3.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelacionesYPropinas_YSusCorrecciones()
+        Acumulados()
+        Dim strCorr = "", strRepCorr = ""
+        Dim dtCorr As DataTable = Nothing
+        Dim v = Imprimir(Of frmAnv_MeseroCancPro)("PorDiaEmpCancelacionesYPropinas", "ImprimirToolStripButton1",
+                                                  Sub(f)
+                                                      Fechas(f, datDia1, datDia1)
+                                                      AlAbrir(Of frmAnv_Correcciones)(Sub(c)
+                                                                                          strCorr = Texto(CType(c.grdVenta.DataSource, DataView), "aPlu", "aMea", "#aImp")
+                                                                                          dtCorr = Imprime(c.ImprimirToolStripButton, strRepCorr)
+                                                                                          c.Close()
+                                                                                      End Sub)
+                                                      CType(f, frmAnv_MeseroCancPro).CorrecionesToolStripButton1.PerformClick()
+                                                  End Sub)
+        Assert.Equal("0101 0 0|0202 25 116", Texto(Ordenado(v.Rejilla, "aMro"), "aMro", "#aCai", "#aTai"))
+        Assert.StartsWith("cyrMrosCancPro" & Environment.NewLine, v.Reporte)
+        Assert.Equal("0101 0 0|0202 25 116", Texto(Ordenado(v.Renglones.DefaultView, "aMro"), "aMro", "#aCai", "#aTai"))
+        Assert.Equal("21201 0101 25", strCorr)
+        Assert.StartsWith("cyrCorrecciones" & Environment.NewLine, strRepCorr)
+        Assert.Equal("21201 0101 25", Texto(dtCorr.DefaultView, "aPlu", "aMea", "#aImp"))
+    End Sub
+
+    ''' <summary>Empleados › Empleado-Plu, del 2 al 4 de marzo: lo que vendió la mesera 0202 de cada plu.</summary>
+    <Fact>
+    Public Sub EmpleadoPlu_VentaDeLaMeseraPorPlu()
+        Acumulados()
+        Dim v = Imprimir(Of frmAnv_FecMroPlu)("PorDiaEmpEmpleadoPlu", "ImprimirToolStripButton", Sub(f)
+                                                                                                  Fechas(f, datDia1, datDia1.AddDays(2))
+                                                                                                  CType(f, frmAnv_FecMroPlu).txtMro.Text = "0202"
+                                                                                              End Sub)
+        Assert.Equal("11101 75 1|21201 75 3", Texto(Ordenado(v.Rejilla, "aPlu"), "aPlu", "#aImp", "#aCan"))
+        Assert.StartsWith("cyrFecMroPlu" & Environment.NewLine, v.Reporte)
+        Assert.Equal("11101 75 1|21201 75 3", Texto(Ordenado(v.Renglones.DefaultView, "aPlu"), "aPlu", "#aImp", "#aCan"))
+    End Sub
+
+    ''' <summary>Hora › Analítico (todas las localidades) y Analítico Localización (la 2), el 2 de marzo.</summary>
+    <Fact>
+    Public Sub Hora_AnaliticoYPorLocalizacion()
+        Acumulados()
+        Dim v = Imprimir(Of frmAnv_VentasHora)("PorDiaHorAnalitico", "ImprimirToolStripButton1", Sub(f) Fechas(f, datDia1, datDia1))
+        Assert.Equal("13 200 1|20 100 1|21 50 1", Texto(Ordenado(v.Rejilla, "aHor"), "aHor", "#aImp", "#aCta"))
+        Assert.StartsWith("cyrHora" & Environment.NewLine, v.Reporte)
+        Assert.Equal("13 200|20 100|21 50", Texto(Ordenado(v.Renglones.DefaultView, "aHor"), "aHor", "#aImp"))
+        v = Imprimir(Of frmAnv_VentasHoraLoc)("PorDiaHorAnaliticolLocalización", "ImprimirToolStripButton1", Sub(f)
+                                                                                                              Fechas(f, datDia1, datDia1)
+                                                                                                              CType(f, frmAnv_VentasHoraLoc).cmbLoc.SelectedIndex = 2
+                                                                                                          End Sub)
+        Assert.Equal("21 2 50", Texto(v.Rejilla, "aHor", "aLoc", "#aImp"))
+        Assert.StartsWith("cyrHoraLoc" & Environment.NewLine, v.Reporte)
+        Assert.Equal("21 2 50", Texto(v, "aHor", "aLoc", "#aImp"))
+    End Sub
+
+    ''' <summary>Hora › Por Plu (las cuatro opciones toman el mismo camino), el 2 de marzo.</summary>
+    <Fact>
+    Public Sub HoraPorPlu_VentaDeCadaPluPorHora()
+        Acumulados()
+        Dim v = Imprimir(Of frmAnv_HorPlu)("PorDiaHorPorPlu", "ImprimirToolStripButton1", Sub(f) Fechas(f, datDia1, datDia1))
+        Const strEsperado As String = "13 11101 150|13 21201 50|20 11101 75|20 21201 25|21 11101 50"
+        Assert.Equal(strEsperado, Texto(Ordenado(v.Rejilla, "aHor, aPlu"), "aHor", "aPlu", "#aImp"))
+        Assert.StartsWith("cyrHorPlu" & Environment.NewLine, v.Reporte)
+        Assert.Equal(strEsperado, Texto(Ordenado(v.Renglones.DefaultView, "aHor, aPlu"), "aHor", "aPlu", "#aImp"))
+    End Sub
+
     ''' <summary>
     ''' Empleados › Por Supercategoria, Categoria, Subcategoria y Plu, sobre los días acumulados: la venta
     ''' de la mesera 0202 el 2 de marzo (un taco de 75 y un refresco de 25; el cancelado no cuenta), en la

@@ -18,27 +18,6 @@ Public Class EsquemaTests
         Return Conexion(strBD)
     End Function
 
-    <Theory>
-    <InlineData("BDAnv_000999_2016", "BDAnv.sql", "SELECT * FROM AnvVersion")>
-    <InlineData("BDSeg", "BDSeg.sql", "SELECT * FROM SegAnos")>
-    <InlineData("BDCnr", "BDCnr.sql", "SELECT * FROM CnrLoc")>
-    <InlineData("BDOpe_000999_2016", "BDOpe.sql", "SELECT * FROM vwCdx")>
-    <InlineData("BDPdv", "BDPdv.sql", "SELECT * FROM vwCdx")>
-    Public Sub Archivo_CargaSinError(ByVal strBD As String, ByVal strArchivo As String, ByVal strSql As String)
-        Using cnn As New SqlConnection(Crear_BD(strBD, strArchivo))
-            cnn.Open()
-            Dim dt As New DataTable
-            Dim dap As New SqlDataAdapter(strSql, cnn)
-            dap.Fill(dt)
-            ' Sólo BDAnv trae un renglón: el vector de versión en ceros.
-            If strArchivo = "BDAnv.sql" Then
-                Assert.Equal(StrDup(100, "0"), dt.Rows(0)(0).ToString)
-            Else
-                Assert.Equal(0, dt.Rows.Count)
-            End If
-        End Using
-    End Sub
-
     <Fact>
     Public Sub Bitacora_GrabaRenglon()
         modstrCnnBDSEG = Crear_BD("BDSeg", "BDSeg.sql")

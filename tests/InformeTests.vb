@@ -160,4 +160,20 @@ Public Class InformeTests
         Assert.Equal({"REFRESCO DE COLA", "TACOS AL PASTOR"}, {strGrupo, strInforme})
     End Sub
 
+    ''' <summary>Informe de ventas › Grupos: un grupo nuevo se guarda y queda en la rejilla.</summary>
+    <Fact>
+    Public Sub Grupos_AltaDeUnGrupo()
+        BaseInforme()
+        Dim strGrupos = ""
+        Opcion(Of frmAnv_ManAltaGrupos)("Grupos", Sub(f)
+                                                     f.txtClave.Text = "003"
+                                                     f.txtDes.Text = "POSTRES"
+                                                     f.GuardarToolStripButton.PerformClick()
+                                                     strGrupos = String.Join("|", CType(f.grdCdx.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r!aCve.ToString.Trim & " " & r!aDes.ToString.Trim))
+                                                     f.Close()
+                                                 End Sub)
+        Assert.Equal("001 BEBIDAS|003 POSTRES", strGrupos)
+        Assert.Equal("001 BEBIDAS|003 POSTRES", Consulta("SELECT * FROM AnvGpo ORDER BY AnvGpo_Cve"))
+    End Sub
+
 End Class

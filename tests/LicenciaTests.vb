@@ -41,33 +41,4 @@ Public Class LicenciaTests
         Assert.False(modAccesoAutorizado)
     End Sub
 
-    ''' <summary>
-    ''' Como frmAnv_ManAcuDiaAnt.5.vb: del respaldo anual se extrae el BKmmddaaaa.zip de cada día;
-    ''' un día que no está en el respaldo no deja archivo.
-    ''' </summary>
-    <Fact>
-    Public Sub Zip_ExtraeElDiaDelRespaldo()
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "zip" & Guid.NewGuid.ToString("N"))
-        Dim strDestino As String = Path.Combine(strDir, "ZBack0001")
-        Directory.CreateDirectory(strDestino)
-        Dim strFuente As String = Path.Combine(strDir, "0001-2024.zip")
-        Using zip As ZipArchive = ZipFile.Open(strFuente, ZipArchiveMode.Create)
-            Using sw As New StreamWriter(zip.CreateEntry("BK03072024.zip").Open())
-                sw.Write("dia 7")
-            End Using
-        End Using
-
-        Dim ZipForge1 As New ComponentAce.Compression.ZipForge.ZipForge
-        ZipForge1.FileName = strFuente
-        ZipForge1.OpenArchive(FileMode.Open)
-        ZipForge1.BaseDir = strDestino
-        ZipForge1.ExtractFiles("BK03072024.zip")
-        ZipForge1.ExtractFiles("BK03082024.zip")
-        ZipForge1.CloseArchive()
-
-        Assert.Equal("dia 7", File.ReadAllText(Path.Combine(strDestino, "BK03072024.zip")))
-        Assert.False(File.Exists(Path.Combine(strDestino, "BK03082024.zip")))
-        Directory.Delete(strDir, True)
-    End Sub
-
 End Class

@@ -128,4 +128,42 @@ Public Class MantenimientoTests
         Assert.Equal(Conexion("BDAnv_000999_2024"), modstrcnnBDANV)
     End Sub
 
+    ''' <summary>Motivos de cancelación › Alta: un motivo nuevo se guarda junto a los nueve de la actualización.</summary>
+    <Fact>
+    Public Sub MotivosDeCancelacion_Alta()
+        BaseParametros()
+        Dim intRenglones = 0
+        Opcion(Of frmAnv_AltaMotCan)("Alta", Sub(f)
+                                                 f.txtClave.Text = "0"
+                                                 f.txtDes.Text = "MESA SUCIA"
+                                                 f.GuardarToolStripButton.PerformClick()
+                                                 intRenglones = CType(f.grdCdx.DataSource, DataTable).Rows.Count
+                                                 f.Close()
+                                             End Sub)
+        Assert.Equal(10, intRenglones)
+        Assert.Equal("0 MESA SUCIA|3 QUEMADO", Consulta("SELECT * FROM AnvMoc WHERE AnvMoc_Cve IN ('0', '3') ORDER BY AnvMoc_Cve"))
+    End Sub
+
+    ''' <summary>
+    ''' Motivos de cancelación › Reporte sobre los días acumulados: el refresco cancelado el 2 de marzo
+    ''' por quemado (motivo 3), en la pantalla y en el reporte.
+    ''' </summary>
+    <Fact>
+    Public Sub MotivosDeCancelacion_Reporte()
+        CuatroDias("BDAnv_000997_2024")
+        Dim strPantalla = "", strReporte = ""
+        Dim dtImp As DataTable = Nothing
+        Opcion(Of frmAnv_ConsultaMotCan)("Reporte", Sub(f)
+                                                        f.CalcularToolStripButton1.PerformClick()
+                                                        strPantalla = String.Join("|", CType(f.grdCdx.DataSource, DataTable).Select("aNum > 0").Select(
+                                                            Function(r) r!aCve.ToString.Trim & " " & r!aDes.ToString.Trim & " " & r!aNum.ToString & " " & CDec(r!aImp).ToString("0.##") & " " & CDec(r!aPor).ToString("0.##")))
+                                                        f.chkZro.Checked = True
+                                                        dtImp = Imprime(f.ImprimirToolStripButton, strReporte)
+                                                        f.Close()
+                                                    End Sub)
+        Assert.Equal("3 QUEMADO 1 25 100", strPantalla)
+        Assert.StartsWith("cyrMotivosCanc" & Environment.NewLine, strReporte)
+        Assert.Equal("3", Assert.Single(dtImp.Rows.Cast(Of DataRow)).Item("aCve").ToString.Trim)
+    End Sub
+
 End Class

@@ -57,13 +57,13 @@ Public Module Respaldos
                        28, strPer, 46, Monto(decSub), 54, Monto(decIva), 70, Monto(0), 91, strMro, 95, strCta.Substring(2), 111, strLoc)
     End Function
 
-    ''' <summary>Plu o pago (renglón tipo 1); "V" en la columna 30 y "1" en la 79 es una cancelación,
-    ''' "V" sin el "1" una corrección.</summary>
+    ''' <summary>Plu o pago (renglón tipo 1) con su nombre corto (columna 37); "V" en la columna 30 y "1" en la 79 es una cancelación (motivo 3,
+    ''' quemado, en la 108), "V" sin el "1" una corrección.</summary>
     Public Function Articulo(ByVal strHora As String, ByVal strPlu As String, ByVal strCan As String, ByVal decImp As Decimal,
                              ByVal strMro As String, ByVal strPtr As String, Optional ByVal bolCancela As Boolean = False,
                              Optional ByVal strLoc As String = "1", Optional ByVal bolCorrige As Boolean = False) As String
         Return Renglon(5, strHora & "00", 9, "1", 17, "01", 27, "1", 29, strCan, 30, If(bolCancela Or bolCorrige, "V", " "), 31, strPlu,
-                       70, Monto(decImp), 79, If(bolCancela, "1", " "), 91, strMro, 111, strLoc, 117, strPtr)
+                       37, If(strPlu = "11101", "Tacos", If(strPlu = "21201", "Cola", "Pago")), 70, Monto(decImp), 79, If(bolCancela, "1", " "), 91, strMro, 108, If(bolCancela, "3", " "), 111, strLoc, 117, strPtr)
     End Function
 
     ''' <summary>Renglón del promotor de venta: el plu de promotores (mPluProVta) sin importe y la clave del promotor en la columna 46.</summary>

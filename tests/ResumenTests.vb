@@ -8,13 +8,10 @@ Public Class ResumenTests
     Private Const strBD As String = "BDAnv_000998_2024"
     Private Shared bolBase As Boolean
 
-    ''' <summary>Lo que una pantalla mostró y lo que recibió el visor al imprimir.</summary>
-    Private Class Vista
-        Public Pantalla As Form
-        Public Rejilla As DataView
-        Public Reporte As String = ""
-        Public Renglones As DataTable
-    End Class
+
+    Private Shared Function Etiqueta(frm As Form, strNombre As String) As String
+        Return frm.Controls.Find(strNombre, True)(0).Text
+    End Function
 
     Public Sub New()
         modstrcnnBDANV = Conexion(strBD)
@@ -57,36 +54,6 @@ Public Class ResumenTests
         Next
         bolBase = True
     End Sub
-
-    ''' <summary>
-    ''' Oprime la opción strItem; en la pantalla T que abre corre preparar, toma su rejilla, la imprime
-    ''' con strBoton, guarda lo que recibió el visor y la cierra.
-    ''' </summary>
-    Private Shared Function Imprimir(Of T As Form)(strItem As String, strBoton As String, Optional preparar As Action(Of Form) = Nothing) As Vista
-        Dim v As New Vista
-        Opcion(Of T)(strItem, Sub(f)
-                                  preparar?.Invoke(f)
-                                  v.Pantalla = f
-                                  v.Rejilla = CType(f.Controls.Find("grdVenta", True)(0), DataGrid).DataSource
-                                  v.Renglones = Imprime(CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items(strBoton), v.Reporte)
-                                  f.Close()
-                              End Sub)
-        Return v
-    End Function
-
-    ''' <summary>Los renglones como "v1 v2|v1 v2"; una columna "#col" es un número (sin ceros de más).</summary>
-    Private Shared Function Texto(dv As DataView, ParamArray cols As String()) As String
-        Return String.Join("|", dv.Cast(Of DataRowView).Select(Function(r) String.Join(" ", cols.Select(
-            Function(c) If(c.StartsWith("#"), CDec(r(c.Substring(1))).ToString("0.##", CultureInfo.InvariantCulture), r(c).ToString.Trim)))))
-    End Function
-
-    Private Shared Function Texto(v As Vista, ParamArray cols As String()) As String
-        Return Texto(v.Renglones.DefaultView, cols)
-    End Function
-
-    Private Shared Function Etiqueta(frm As Form, strNombre As String) As String
-        Return frm.Controls.Find(strNombre, True)(0).Text
-    End Function
 
     <Fact>
     Public Sub PorHora_SumaLosDosDias()
@@ -149,6 +116,24 @@ Public Class ResumenTests
         Assert.StartsWith("cyrFecTip" & Environment.NewLine, v.Reporte)
         Assert.Contains("Venta: 464", v.Reporte)
         Assert.Equal(strEsperado, Texto(v, "aDes", "#aVta", "#aTot", "#aPlus", "#aPrm", "#aPorc"))
+    End Sub
+
+    ''' <summary>
+    ''' Por Supercategoria, Subcategoria y Empleado sobre los cuatro días acumulados (el rango de fechas
+    ''' que abre la pantalla): tacos 475 y refrescos 175; los meseros 0101 y 0202.
+    ''' </summary>
+    <Theory>
+    <InlineData("ResumenPorSupercategoria", "cyrFecSup", "aPlu", "1 475|2 175")>
+    <InlineData("ResumenPorSubcategoria", "cyrFecSub", "aPlu", "111 475|212 175")>
+    <InlineData("ResumenPorEmpleado", "cyrFecMro", "aMro", "0101 400|0202 250")>
+    Public Sub ResumenDeLosDiasAcumulados(strItem As String, strReporte As String, strCol As String, strEsperado As String)
+        CuatroDias("BDAnv_000997_2024")
+        Dim v = Imprimir(Of Form)(strItem, "ImprimirToolStripButton" & If(strCol = "aMro", "1", ""))
+        v.Rejilla.Sort = strCol
+        Assert.Equal(strEsperado, Texto(v.Rejilla, strCol, "#aImp"))
+        Assert.StartsWith(strReporte & Environment.NewLine, v.Reporte)
+        v.Renglones.DefaultView.Sort = strCol
+        Assert.Equal(strEsperado, Texto(v, strCol, "#aImp"))
     End Sub
 
 End Class
