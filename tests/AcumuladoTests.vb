@@ -53,14 +53,7 @@ Public Class AcumuladoTests
         mMet = 2 'ni mensaje ni bitácora
         Using frm As New frmAnv_ManAcuDiaAnt
             frm.Show()
-            frm.dtpFecha1.Value = datDia1
-            frm.dtpFecha2.Value = datDia1.AddDays(1)
-            frm.AcumularToolStripButton.PerformClick()
-            Dim datLimite As Date = Now.AddMinutes(10)
-            Do While frm.PBar2.Visible And Now < datLimite
-                Application.DoEvents()
-                Thread.Sleep(100)
-            Loop
+            Acumular_En(frm, datDia1, datDia1.AddDays(1))
             Assert.False(frm.PBar2.Visible, "la acumulación no terminó")
             Assert.Equal("2", frm.lblDias.Text)
         End Using

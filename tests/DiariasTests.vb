@@ -382,27 +382,15 @@ Public Class DiariasTests
     <InlineData("PorDiaEmpPorSubcategoria", "aSub", "111 75|212 25")>
     <InlineData("PorDiaEmpPorPlu", "aPlu", "11101 75|21201 25")>
     Public Sub EmpleadoPorNivel_VentaDeLaMeseraEnElDia(ByVal strItem As String, ByVal strCol As String, ByVal strEsperado As String)
-        CuatroDias("BDAnv_000997_2024")
-        modNombreEmpresa = "Restaurante Prueba"
-        Dim strPantalla = "", strReporte = ""
-        Opcion(Of Form)(strItem, Sub(f)
-                                     For Each strDtp In {"dtpFechaIni", "dtpFechaFin"}
-                                         CType(f.Controls.Find(strDtp, True)(0), DateTimePicker).Value = datDia1
-                                     Next
-                                     Dim txtMro = f.Controls.Find("txtMro", True)(0)
-                                     txtMro.Text = "02021"
-                                     txtMro.Text = "0202"
-                                     strPantalla = Renglon_Nivel(CType(CType(f.Controls.Find("grdVenta", True)(0), DataGrid).DataSource, DataView), strCol)
-                                     Dim btnImprimir = CType(f.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items.OfType(Of ToolStripButton).First(Function(b) b.Name.StartsWith("Imprimir"))
-                                     strReporte = Renglon_Nivel(Imprime(btnImprimir).DefaultView, strCol)
-                                     f.Close()
-                                 End Sub)
-        Assert.Equal(strEsperado, strPantalla)
-        Assert.Equal(strEsperado, strReporte)
+        Acumulados()
+        Dim v = Imprimir(Of Form)(strItem, "ImprimirToolStripButton1", Sub(f)
+                                                                          Fechas(f, datDia1, datDia1)
+                                                                          Dim txtMro = f.Controls.Find("txtMro", True)(0)
+                                                                          txtMro.Text = "02021"
+                                                                          txtMro.Text = "0202"
+                                                                      End Sub)
+        Assert.Equal(strEsperado, Texto(Ordenado(v.Rejilla, strCol), strCol, "#aImp"))
+        Assert.Equal(strEsperado, Texto(Ordenado(v.Renglones.DefaultView, strCol), strCol, "#aImp"))
     End Sub
-
-    Private Shared Function Renglon_Nivel(ByVal dv As DataView, ByVal strCol As String) As String
-        Return String.Join("|", dv.Cast(Of DataRowView).Select(Function(r) r(strCol).ToString.Trim & " " & CDec(r("aImp")).ToString("0.##")).OrderBy(Function(x) x))
-    End Function
 
 End Class

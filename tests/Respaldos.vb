@@ -92,18 +92,23 @@ Public Module Respaldos
         End Using
     End Sub
 
+    ''' <summary>En la forma de acumular, abierta, acumula del datIni al datFin y espera a que termine.</summary>
+    Public Sub Acumular_En(ByVal f As frmAnv_ManAcuDiaAnt, ByVal datIni As Date, ByVal datFin As Date)
+        f.dtpFecha1.Value = datIni
+        f.dtpFecha2.Value = datFin
+        f.AcumularToolStripButton.PerformClick()
+        Dim datLimite As Date = Now.AddMinutes(10)
+        Do While f.PBar2.Visible And Now < datLimite
+            Application.DoEvents()
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
     ''' <summary>Oprime Mantenimiento › Acumular días anteriores y acumula del datIni al datFin (sin mensaje final).</summary>
     Public Sub Acumular(ByVal datIni As Date, ByVal datFin As Date)
         mMet = 2
         Opcion(Of frmAnv_ManAcuDiaAnt)("AcumularDíasAnteriores", Sub(f)
-                                                                    f.dtpFecha1.Value = datIni
-                                                                    f.dtpFecha2.Value = datFin
-                                                                    f.AcumularToolStripButton.PerformClick()
-                                                                    Dim datLimite As Date = Now.AddMinutes(10)
-                                                                    Do While f.PBar2.Visible And Now < datLimite
-                                                                        Application.DoEvents()
-                                                                        Thread.Sleep(50)
-                                                                    Loop
+                                                                    Acumular_En(f, datIni, datFin)
                                                                     f.Close()
                                                                 End Sub)
         mMet = 0
