@@ -552,9 +552,13 @@ Partial Public Class frmAnv_MenuPrincipal
         ' Draw the result onto the output bitmap.
         ReDim Preserve par_pts(2)
         gr_out.DrawImage(bm_in, par_pts)
+        gr_out.Dispose()
+        bm_in.Dispose()
 
         ' Display the result.
+        Dim img_old As Image = PicLogo.Image
         PicLogo.Image = bm_out
+        If img_old IsNot Nothing Then img_old.Dispose()
         If intIr > 360 Then
             Timer1.Enabled = False
             intIr = 1
@@ -674,11 +678,11 @@ Partial Public Class frmAnv_MenuPrincipal
             cnnBDANV.ConnectionString = strcnnBDANV
             cnnBDANV.Open()
             strParametros = "EXEC sp_password @Anterior, @Nuevo, @Usuario"
-            cmdParametros = New SqlCommand(strParametros, cnnBDSEG)
+            cmdParametros = New SqlCommand(strParametros, cnnBDANV)
             cmdParametros.Parameters.AddWithValue("@Anterior", ValorParametro(modPswSql))
             cmdParametros.Parameters.AddWithValue("@Nuevo", ValorParametro(modPswSqlNew))
             cmdParametros.Parameters.AddWithValue("@Usuario", ValorParametro(modSa))
-            dapParametros.UpdateCommand = New SqlCommand(strParametros, cnnBDSEG)
+            dapParametros.UpdateCommand = New SqlCommand(strParametros, cnnBDANV)
             dapParametros.UpdateCommand.Parameters.AddWithValue("@Anterior", ValorParametro(modPswSql))
             dapParametros.UpdateCommand.Parameters.AddWithValue("@Nuevo", ValorParametro(modPswSqlNew))
             dapParametros.UpdateCommand.Parameters.AddWithValue("@Usuario", ValorParametro(modSa))
