@@ -131,7 +131,7 @@ Public Class frmAnv_ManAltaRepPer
 		'mandar posicionar en la primera columna de row seleccionado.
 		' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
 		If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
-		If Val(davCdx.Count) <= 0 Then
+		If Val(davCdx.Count) <= 0 OrElse Not txtClave.Enabled Then
 		Else
 			'Asignar valores al formulario.
 			Try
@@ -210,7 +210,7 @@ Public Class frmAnv_ManAltaRepPer
                 modClave = txtClave.Text
                 strTipo = "M"
                 strActividad = "Modificación Reporte Personalizado " & txtClave.Text.Trim & " " & txtDes.Text.Trim
-                Registra_seguridad()
+                If Not bolError Then Registra_seguridad()
             Catch excError As Exception
                 MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
@@ -230,7 +230,7 @@ Public Class frmAnv_ManAltaRepPer
                 modClave = txtClave.Text
                 strTipo = "A"
                 strActividad = "Alta Reporte Personalizado " & txtClave.Text.Trim & " " & txtDes.Text.Trim
-                Registra_seguridad()
+                If Not bolError Then Registra_seguridad()
             Catch excError As Exception
                 MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
@@ -257,6 +257,7 @@ Public Class frmAnv_ManAltaRepPer
 
 	Private Sub Buscar_Movs()
 
+		bolError = False
 		Try
 			cnnBDAnv.ConnectionString = modstrcnnBDANV
 			cnnBDAnv.Open()
@@ -271,6 +272,7 @@ Public Class frmAnv_ManAltaRepPer
 			End If
 		Catch myerror As Exception
 			MessageBox.Show(myerror.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			bolError = True
 		Finally
 			dapVenta.Dispose()
 			dasVenta.Dispose()
@@ -282,6 +284,7 @@ Public Class frmAnv_ManAltaRepPer
 
 	Private Sub Proceso_borrar()
 		Buscar_Movs()
+		If bolError Then Exit Sub
 		' Deletion is refused when any vwRpx row has aRpe equal to this key.
 		If davVenta.Count > 0 Then
 			Beep()
@@ -337,7 +340,7 @@ Public Class frmAnv_ManAltaRepPer
 		Finally
 			cmdCdx.Dispose()
 			dapCdx.Dispose()
-			DarCdx.Close()
+			If DarCdx IsNot Nothing Then DarCdx.Close()
 			cnnBDAnv.Close()
 			cnnBDAnv.Dispose()
 		End Try
@@ -348,6 +351,7 @@ Public Class frmAnv_ManAltaRepPer
 
 	Private Sub Actualiza_datos()
 		'Ejecutar la instrucción de actualización
+		bolError = False
 		Try
 			cnnBDAnv.ConnectionString = modstrcnnBDANV
 			cnnBDAnv.Open()
@@ -355,6 +359,7 @@ Public Class frmAnv_ManAltaRepPer
 			cmdDatos.ExecuteNonQuery()
 		Catch excError As Exception
 			'Tiene error
+			bolError = True
 			MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		Finally
 			cmdDatos.Dispose()
