@@ -147,7 +147,7 @@ Public Class frmAnv_AltaMotCan
         intCRI = grdCdx.CurrentRowIndex
         ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
         If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
-        If Val(davCdx.Count) > 0 Then
+        If Val(davCdx.Count) > 0 AndAlso txtClave.Enabled Then
             Try
                 ' Setting the code fires TextChanged, which loads that row for editing. If aCve
                 ' cannot be read, a zero code of the current width is used instead.
@@ -212,6 +212,7 @@ Public Class frmAnv_AltaMotCan
                 dapCdx.UpdateCommand = New SqlClient.SqlCommand(strCdx, cnnBDAnv)
                 strDatos = strCdx
                 Actualiza_datos()
+                If bolError Then Exit Try
                 modClave = txtClave.Text
                 strTipo = "M"
                 strActividad = "Modificación Motivo de cancelación " & txtClave.Text.Trim & " " & txtDes.Text.Trim
@@ -229,6 +230,7 @@ Public Class frmAnv_AltaMotCan
                 dapCdx.InsertCommand = New SqlClient.SqlCommand(strCdx, cnnBDAnv)
                 strDatos = strCdx
                 Actualiza_datos()
+                If bolError Then Exit Try
                 modClave = txtClave.Text
                 strTipo = "A"
                 strActividad = "Alta Grupo " & txtClave.Text.Trim & " " & txtDes.Text.Trim
@@ -301,7 +303,7 @@ Public Class frmAnv_AltaMotCan
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            DarCdx.Close()
+            If DarCdx IsNot Nothing Then DarCdx.Close()
             cnnBDAnv.Close()
             cnnBDAnv.Dispose()
         End Try
@@ -309,7 +311,7 @@ Public Class frmAnv_AltaMotCan
 
     ''' <summary>
     ''' Runs the statement in strDatos on a fresh open of the shared connection. Failures are shown
-    ''' here and not rethrown, so callers go on with their next step, including the security log.
+    ''' here and not rethrown; bolError records whether the statement failed.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -317,7 +319,9 @@ Public Class frmAnv_AltaMotCan
             cnnBDAnv.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDAnv)
             cmdDatos.ExecuteNonQuery()
+            bolError = False
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
