@@ -113,7 +113,7 @@ Public Class frmAnv_AltaRps
     ''' characters raises TextChanged, which starts the lookup.
     ''' </summary>
     Private Sub txtClave_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtClave.KeyDown
-        If Len(Me.txtClave.Text) <> 0 Then
+        If Len(Me.txtClave.Text) <> 0 And (e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab) Then
             txtClave.Text = StrDup((5 - Len(txtClave.Text)), "0") & txtClave.Text
         Else
             txtClave.Focus()
@@ -173,6 +173,7 @@ Public Class frmAnv_AltaRps
                 dapRps.UpdateCommand = New SqlCommand(strRps, cnnBDRps)
                 strDatos = strRps
                 Actualiza_datos()
+                If bolError Then Exit Sub
                 modClave = txtClave.Text
                 strTipo = "M"
                 ' The log entry records the code and the trimmed name under activity type "M".
@@ -195,6 +196,7 @@ Public Class frmAnv_AltaRps
                 dapRps.InsertCommand = New SqlCommand(strRps, cnnBDRps)
                 strDatos = strRps
                 Actualiza_datos()
+                If bolError Then Exit Sub
                 modClave = txtClave.Text
                 strTipo = "A"
                 ' The log entry records the code and the trimmed name under activity type "A".
@@ -209,7 +211,7 @@ Public Class frmAnv_AltaRps
             End Try
         End If
 
-        ' The form is reset after a save whether or not the database write succeeded.
+        ' The form is reset after a successful save.
         Inicializar_camposTxt()
         ActivarInactivar_controles(False)
         txtClave.Enabled = True
@@ -245,6 +247,7 @@ Public Class frmAnv_AltaRps
     Private Sub Buscar_Movs()
         'Verifica si existe en vwCta
         Try
+            bolError = False
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             cnnBDAnv.Open()
             strVenta = "SELECT * FROM vwCta WHERE aCve = @Cve"
@@ -261,6 +264,7 @@ Public Class frmAnv_AltaRps
             End If
 
         Catch ExcepErr As Exception
+            bolError = True
             MessageBox.Show(ExcepErr.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapVenta.Dispose()
@@ -276,6 +280,7 @@ Public Class frmAnv_AltaRps
             dapRps.DeleteCommand = New SqlCommand(strRps, cnnBDRps)
             strDatos = strRps
             Actualiza_datos()
+            If bolError Then Exit Sub
         Catch ExcepErr As Exception
             MessageBox.Show("Error al borrar: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -333,7 +338,7 @@ Public Class frmAnv_AltaRps
         Finally
             cmdRps.Dispose()
             dapRps.Dispose()
-            DarRps.Close()
+            If DarRps IsNot Nothing Then DarRps.Close()
             cnnBDRps.Close()
             cnnBDRps.Dispose()
         End Try
@@ -347,10 +352,11 @@ Public Class frmAnv_AltaRps
     End Sub
 
     ''' <summary>
-    ''' Errors are shown here and not rethrown, so the caller always goes on to its next step.
+    ''' Errors are shown here and not rethrown; bolError tells the caller whether the write failed.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
+            bolError = False
             cnnBDRps.ConnectionString = modstrcnnBDANV
             cnnBDRps.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDRps)
@@ -359,6 +365,7 @@ Public Class frmAnv_AltaRps
             cmdDatos.Parameters.AddWithValue("@Nom", PreparaStr(cstrLoc1.Text))
             cmdDatos.ExecuteNonQuery()
         Catch ExcepErr As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -395,9 +402,9 @@ Public Class frmAnv_AltaRps
     End Function
 
     Private Function ValidaCampos() As Boolean
-        ' Only a fully empty name is rejected. A name of spaces passes this check, and PreparaStr
-        ' then stores it as NULL.
-        If cstrLoc1.Text = "" Then
+        ' A name that is empty or only spaces is rejected, since PreparaStr would store it as
+        ' NULL.
+        If cstrLoc1.Text.Trim = "" Then
             Beep()
             ErrorProv.SetError(CType(cstrLoc1, Control), MsgErr(0))
             ValidaCampos = False
@@ -484,6 +491,7 @@ Public Class frmAnv_AltaRps
         ' check.
         If Respuesta = vbYes Then
             Buscar_Movs()
+            If bolError Then Exit Sub
             ' Any row in vwCta for this code blocks the deletion. A promoter with recorded sales
             ' is never deleted from here.
             If davVenta.Count > 0 Then
