@@ -119,21 +119,20 @@ Public Class frmAnv_Anual2
         ' shows "0".
         If datVenta.Rows.Count <> 0 Then
             Try
-                ' If a month's column holds only nulls, Compute returns DBNull and CDec throws.
-                ' The catch then leaves that month and the later months at zero, and decAnual
-                ' keeps its previous value.
-                decTot(1) = CDec(datVenta.Compute("SUM(a01)", strFiltro))
-                decTot(2) = CDec(datVenta.Compute("SUM(a02)", strFiltro))
-                decTot(3) = CDec(datVenta.Compute("SUM(a03)", strFiltro))
-                decTot(4) = CDec(datVenta.Compute("SUM(a04)", strFiltro))
-                decTot(5) = CDec(datVenta.Compute("SUM(a05)", strFiltro))
-                decTot(6) = CDec(datVenta.Compute("SUM(a06)", strFiltro))
-                decTot(7) = CDec(datVenta.Compute("SUM(a07)", strFiltro))
-                decTot(8) = CDec(datVenta.Compute("SUM(a08)", strFiltro))
-                decTot(9) = CDec(datVenta.Compute("SUM(a09)", strFiltro))
-                decTot(10) = CDec(datVenta.Compute("SUM(a10)", strFiltro))
-                decTot(11) = CDec(datVenta.Compute("SUM(a11)", strFiltro))
-                decTot(12) = CDec(datVenta.Compute("SUM(a12)", strFiltro))
+                ' If a month's column holds only nulls, Compute returns DBNull, which Suma_mes
+                ' counts as zero.
+                decTot(1) = Suma_mes(datVenta.Compute("SUM(a01)", strFiltro))
+                decTot(2) = Suma_mes(datVenta.Compute("SUM(a02)", strFiltro))
+                decTot(3) = Suma_mes(datVenta.Compute("SUM(a03)", strFiltro))
+                decTot(4) = Suma_mes(datVenta.Compute("SUM(a04)", strFiltro))
+                decTot(5) = Suma_mes(datVenta.Compute("SUM(a05)", strFiltro))
+                decTot(6) = Suma_mes(datVenta.Compute("SUM(a06)", strFiltro))
+                decTot(7) = Suma_mes(datVenta.Compute("SUM(a07)", strFiltro))
+                decTot(8) = Suma_mes(datVenta.Compute("SUM(a08)", strFiltro))
+                decTot(9) = Suma_mes(datVenta.Compute("SUM(a09)", strFiltro))
+                decTot(10) = Suma_mes(datVenta.Compute("SUM(a10)", strFiltro))
+                decTot(11) = Suma_mes(datVenta.Compute("SUM(a11)", strFiltro))
+                decTot(12) = Suma_mes(datVenta.Compute("SUM(a12)", strFiltro))
                 decAnual = 0
                 ' The annual total is rebuilt from the twelve monthly sums rather than read from
                 ' the aTot column.
@@ -234,6 +233,11 @@ Public Class frmAnv_Anual2
 #End Region
 
 #Region "Funciones"
+
+    Private Function Suma_mes(ByVal objValor As Object) As Decimal
+        If IsDBNull(objValor) Then Return 0
+        Return CDec(objValor)
+    End Function
 
     Private Sub Inicializa_tot()
         For intI = 1 To intMax
