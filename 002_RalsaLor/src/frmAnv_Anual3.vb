@@ -380,6 +380,7 @@ Public Class frmAnv_Anual3
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
 
