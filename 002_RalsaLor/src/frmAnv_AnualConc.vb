@@ -186,8 +186,8 @@ Public Class frmAnv_AnualConc
                 cnnBDANV.Dispose()
             End Try
         End If
-        ' This is the final binding. If the procedure returned no rows, davVenta still holds the
-        ' view from the previous load, or an empty view on first load.
+        ' This is the final binding. If the procedure returned no rows, davVenta holds its empty
+        ' result.
         grdVenta.DataSource = davVenta
         ' bolSel is False during the first load and the Nuevo reload, so no earlier row is
         ' reselected then.
@@ -242,6 +242,8 @@ Public Class frmAnv_AnualConc
 
                 grdVenta.DataSource = datVenta
                 davVenta = New DataView
+                davVenta = dasVenta.Tables("grdVenta").DefaultView
+            Else
                 davVenta = dasVenta.Tables("grdVenta").DefaultView
             End If
         Catch eOpen As Exception
@@ -316,16 +318,19 @@ Public Class frmAnv_AnualConc
             frmImpReportes.Dispose()
             strTipo = "R"
             ' The log entry is written only after the print dialog closes. Any exception in this
-            ' block skips it without a message.
+            ' block skips it and shows a message.
             strActividad = "Reporte: Anual analítico concentrado. " & modTitRep & ". " & modTitRep2
             Registra_seguridad()
             '
         Catch eOpen As Exception
+            MessageBox.Show(eOpen.Message.ToString, "Status",
+               MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     Private Sub GraficaBarrasToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GraficaBarrasToolStripButton.Click
         modRep = 71
+        If Renglon_Actual(grdVenta) = -1 Then Exit Sub
         intS = grdVenta.CurrentRowIndex
         '##### Preparación de la vista para graficar ******
         '
@@ -362,6 +367,8 @@ Public Class frmAnv_AnualConc
             ' afterwards.
             grdVenta.Select(intS)
         Catch eOpen As Exception
+            MessageBox.Show(eOpen.Message.ToString, "Status",
+               MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -374,7 +381,7 @@ Public Class frmAnv_AnualConc
         modTipRep = 2       ' es un layout de Pastel
         davVenta3 = New DataView          ' crear nueva vista
         datVenta = davVenta2.Table.Clone  ' copiar el DataTable completo
-        For intI = 0 To davVenta.Count - 1
+        For intI = 0 To davVenta2.Count - 1
             '<-- Presentar todos los renglones, incluyendo los que no tienen ventas
             datVenta.ImportRow(davVenta2(intI).Row)
         Next
