@@ -139,21 +139,20 @@ Public Class frmAnv_AnualConcHor
 
         Try
 
-            ' Sums honour strFiltro, which the chart buttons set to a single-hour filter. If a
-            ' month sums only nulls, Compute returns DBNull and the cast throws. The catch then
-            ' leaves that month and later ones at zero and decAnual unchanged.
-            decTot(1) = datVenta.Compute("SUM(Ene)", strFiltro)
-            decTot(2) = datVenta.Compute("SUM(Feb)", strFiltro)
-            decTot(3) = datVenta.Compute("SUM(Mar)", strFiltro)
-            decTot(4) = datVenta.Compute("SUM(Abr)", strFiltro)
-            decTot(5) = datVenta.Compute("SUM(May)", strFiltro)
-            decTot(6) = datVenta.Compute("SUM(Jun)", strFiltro)
-            decTot(7) = datVenta.Compute("SUM(Jul)", strFiltro)
-            decTot(8) = datVenta.Compute("SUM(Ago)", strFiltro)
-            decTot(9) = datVenta.Compute("SUM(Sep)", strFiltro)
-            decTot(10) = datVenta.Compute("SUM(Oct)", strFiltro)
-            decTot(11) = datVenta.Compute("SUM(Nov)", strFiltro)
-            decTot(12) = datVenta.Compute("SUM(Dic)", strFiltro)
+            ' Sums honour strFiltro, which the chart buttons set to a single-hour filter. A
+            ' month that sums only nulls counts as zero.
+            decTot(1) = SumaMes("Ene")
+            decTot(2) = SumaMes("Feb")
+            decTot(3) = SumaMes("Mar")
+            decTot(4) = SumaMes("Abr")
+            decTot(5) = SumaMes("May")
+            decTot(6) = SumaMes("Jun")
+            decTot(7) = SumaMes("Jul")
+            decTot(8) = SumaMes("Ago")
+            decTot(9) = SumaMes("Sep")
+            decTot(10) = SumaMes("Oct")
+            decTot(11) = SumaMes("Nov")
+            decTot(12) = SumaMes("Dic")
 
             'TOTAL ANUAL
             decAnual = 0
@@ -203,8 +202,10 @@ Public Class frmAnv_AnualConcHor
 
     Private Sub Exhibe_grid()
 
-        ' Index 0 is the empty item and means all locations. Only this branch returns aTot, so
-        ' with a location chosen the Anual column has no source column and stays blank.
+        strFiltro = ""
+
+        ' Index 0 is the empty item and means all locations. Both branches return aTot for the
+        ' Anual column.
         If cmbLoc.SelectedIndex = 0 Then
             modTitRep = ""
 
@@ -283,6 +284,9 @@ Public Class frmAnv_AnualConcHor
                                                 "dbo.AnvHorC.ANvHorC_10 AS Oct, " & _
                                                 "dbo.AnvHorC.AnvHorC_11 AS Nov, " & _
                                                 "dbo.AnvHorC.AnvHorC_12 AS Dic, " & _
+                                                "dbo.AnvHorC.AnvHorC_01 + dbo.AnvHorC.AnvHorC_02 + dbo.AnvHorC.AnvHorC_03 + dbo.AnvHorC.AnvHorC_04 + " & _
+                                                "dbo.AnvHorC.AnvHorC_05 + dbo.AnvHorC.AnvHorC_06 + dbo.AnvHorC.AnvHorC_07 + dbo.AnvHorC.AnvHorC_08 + " & _
+                                                "dbo.AnvHorC.AnvHorC_09 + dbo.AnvHorC.AnvHorC_10 + dbo.AnvHorC.AnvHorC_11 + dbo.AnvHorC.AnvHorC_12 AS aTot, " & _
                                                 "dbo.AnvHorC.AnvHorC_Loc AS aLoc " & _
                                                 "FROM  dbo.AnvHor LEFT JOIN " & _
                                                 "dbo.AnvHorC ON dbo.AnvHor.AnvHor_Hor = dbo.AnvHorC.AnvHorC_Hor " & _
@@ -321,6 +325,12 @@ Public Class frmAnv_AnualConcHor
             decTot(intI) = 0
         Next intI
     End Sub
+
+    Private Function SumaMes(ByVal strCol As String) As Decimal
+        Dim objSuma As Object = datVenta.Compute("SUM(" & strCol & ")", strFiltro)
+        If IsDBNull(objSuma) Then Return 0
+        Return CDec(objSuma)
+    End Function
 
     ''' <summary>
     ''' A blank value becomes the unquoted NULL. Otherwise quotes are doubled and the text is
@@ -370,9 +380,8 @@ Public Class frmAnv_AnualConcHor
             frmL1.Dispose()
 
             strTipo = "R"
-            ' modTitRep holds whatever was set last: the location title from Exhibe_grid, or the
-            ' hour after a chart.
-            strActividad = "Reporte: Anual analítico concentrado " & modTitRep
+            ' modTitRep2 holds the current location title set above.
+            strActividad = "Reporte: Anual analítico concentrado " & modTitRep2
             Call Registra_seguridad()
 
         Catch ExceptionErr As Exception
@@ -381,6 +390,7 @@ Public Class frmAnv_AnualConcHor
     End Sub
 
     Private Sub GraficaBarrasToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GraficaBarrasToolStripButton.Click
+        If Renglon_Actual(grdVenta) = -1 Then Exit Sub
         modRep = 74
 
         ' Keeps the current row so it can be reselected after the modal report closes.
@@ -396,8 +406,7 @@ Public Class frmAnv_AnualConcHor
             datVenta.ImportRow(davVenta(intI).Row)
         Next intI
         davVenta2 = datVenta.DefaultView
-        ' This needs a current row. With an empty grid CurrentRowIndex is -1, and the indexing
-        ' throws before the Try.
+        ' This needs a current row, which is checked on entry.
         strFiltro = "(aHor = " & PreparaStr(davVenta(grdVenta.CurrentRowIndex)("aHor").ToString.Trim) & ")"
         davVenta2.RowFilter = strFiltro
 
