@@ -57,6 +57,7 @@ Public Class frmAnv_AnualConcPlu
 
     '********************
     Dim strFiltro As String
+    Dim blnRep41 As Boolean
     Dim intI As Integer
     Dim intJ As Integer
     Dim intRenglon As Integer = -1
@@ -588,6 +589,9 @@ Public Class frmAnv_AnualConcPlu
     ''' </summary>
     Private Sub Cargar_Rep41()
         Leer_Rep41()
+        If Not blnRep41 Then
+            Exit Sub
+        End If
 
         intMax = 7
 
@@ -595,6 +599,7 @@ Public Class frmAnv_AnualConcPlu
 
         cnnBDDia.ConnectionString = modstrcnnBDANV
         cnnBDDia.Open()
+        Try
 
         '****** Cargar la información del reporte concentrado semanal
         For intI = 1 To 7    'Por día de la semana
@@ -610,10 +615,9 @@ Public Class frmAnv_AnualConcPlu
             For intJ = 0 To davDia.Count - 1 'Por renglón del reporte "por día"
                 strNumPlu = davDia(intJ)("aPlu")
                 ' The inner loop does not stop at the first match, so every master row with this
-                ' PLU gets the value. When a PLU has more than one row for the day under different
-                ' names, the last one written wins.
+                ' PLU and name pair gets the value.
                 For intK = 0 To davVenta.Count - 1 'Por renglón del concentrado
-                    If davVenta(intK)("aPlu") = strNumPlu Then
+                    If davVenta(intK)("aPlu") = strNumPlu AndAlso davVenta(intK)("aDes").ToString = davDia(intJ)("aDes").ToString Then
                         Select Case intI
                             Case 1
                                 davVenta(intK)("aCan1") = davDia(intJ)("aCan")
@@ -643,9 +647,10 @@ Public Class frmAnv_AnualConcPlu
             Next intJ
             datFec = datFec.AddDays(1)
         Next intI
-
+        Finally
         cnnBDDia.Close()
         cnnBDDia.Dispose()
+        End Try
 
         'Eliminar los renglones sin movimiento
         For intI = 0 To davVenta.Count - 1
@@ -728,6 +733,7 @@ Public Class frmAnv_AnualConcPlu
     End Sub
 
     Private Sub Leer_Rep41()
+        blnRep41 = False
         Try
             cnnBDANV.ConnectionString = modstrcnnBDANV
             cnnBDANV.Open()
@@ -746,6 +752,7 @@ Public Class frmAnv_AnualConcPlu
                 davVenta = New DataView()
                 davVenta = dasVenta.Tables("tblVenta").DefaultView
             End If
+            blnRep41 = True
 
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -876,6 +883,9 @@ Public Class frmAnv_AnualConcPlu
                 ' dtpFec is already moved to a Monday, as Cargar_Rep41 requires.
                 datFec = dtpFec.Value.Date
                 Cargar_Rep41()
+                If Not blnRep41 Then
+                    Exit Select
+                End If
                 ' Cargar_Rep41 leaves datFec on the next Monday, so the week's end is taken again
                 ' from the picker: Monday plus 6 is Sunday.
                 datFec = dtpFec.Value.Date.AddDays(6)
@@ -891,6 +901,8 @@ Public Class frmAnv_AnualConcPlu
                     Registra_seguridad()
                 Catch exc As Exception
                 End Try
+                Exhibe_grid()
+                Procesa_grid()
         End Select
         Cursor.Current = Cursors.Default
     End Sub
