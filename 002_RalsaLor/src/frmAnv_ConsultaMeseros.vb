@@ -142,6 +142,7 @@ Public Class frmAnv_ConsultaMeseros
             strActividad = "Reporte: Catálogo de Empleados"
             Call Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
