@@ -353,7 +353,7 @@ Public Class frmAnv_ConsultaMotCan
             MessageBox.Show(eErr.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
@@ -389,6 +389,9 @@ Public Class frmAnv_ConsultaMotCan
         If Len(txtMro.Text) = txtMro.MaxLength Then
             Iniciar_grid()
             Leer_Mro()
+        Else
+            strNomMro = ""
+            CalcularToolStripButton1.Enabled = True
         End If
 
     End Sub
@@ -459,9 +462,9 @@ Public Class frmAnv_ConsultaMotCan
             modRep = 1
             mTipRep = 6
             mFecha = "Del  " & dtpFecha1.Value.ToShortDateString & "  al  " & dtpFecha2.Value.ToShortDateString
-            ' The employee or manager line is added only for a complete four-digit number.
+            ' The employee or manager line is added whenever a number is used as a filter.
             ' strNomMro comes from the last Leer_Mro call.
-            If Len(txtMro.Text) = 4 Then
+            If Len(txtMro.Text) <> 0 Then
                 Select Case radGte.Checked
                     Case False
                         mFecha += "  Empleado " & txtMro.Text & " " & strNomMro
@@ -470,7 +473,7 @@ Public Class frmAnv_ConsultaMotCan
                 End Select
             End If
             'Para mostrar sólo motivos con valor
-            If chkZro.Checked = True Then davCdx.RowFilter = "aPlu > 0"
+            If chkZro.Checked = True Then davCdx.RowFilter = "aPlu > 0" Else davCdx.RowFilter = ""
 
             modDataView = davCdx
 
@@ -485,7 +488,7 @@ Public Class frmAnv_ConsultaMotCan
 
 
         Catch eErr As Exception
-
+            MessageBox.Show(eErr.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ErrorProv.SetError(txtMro, "")
