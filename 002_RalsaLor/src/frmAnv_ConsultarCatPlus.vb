@@ -97,6 +97,11 @@ Public Class frmAnv_ConsultarCatPlus
         ' Quotes are doubled because the text goes inside a quoted RowFilter literal, and the
         ' asterisks on both sides match the typed text anywhere in the long name.
         strTextoNombre = Replace(txtNombre.Text, "'", "''")
+        Dim strEsc As String = ""
+        For Each chrC As Char In strTextoNombre
+            If "[]*%".IndexOf(chrC) <> -1 Then strEsc += "[" + chrC + "]" Else strEsc += chrC
+        Next
+        strTextoNombre = strEsc
 
 
         'Filtro
@@ -236,7 +241,7 @@ Public Class frmAnv_ConsultarCatPlus
             strActividad = "Reporte: Catálogo de Plus"
             Registra_seguridad()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
