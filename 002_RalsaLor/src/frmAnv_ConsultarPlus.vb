@@ -225,6 +225,7 @@ Public Class frmAnv_ConsultarPlus
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
 
