@@ -531,8 +531,8 @@ Public Class frmAnv_ConsultarRepPerCompAnual
                 ' Platillo
                 strPlu = strPlu
                 Cargar_Ref()
+                decVta = 0
                 If davCdx3.Count > 0 Then
-                    decVta = 0
                     For intRef = 0 To davCdx3.Count - 1
                         strPlu = davCdx3(intRef).Item("aPlu").Trim
 
@@ -1186,7 +1186,7 @@ Public Class frmAnv_ConsultarRepPerCompAnual
                     ' Establecer mes para proceso
                     modMesOpe = StrDup(2 - Len(intMes.ToString.Trim), "0") & intMes.ToString.Trim
 
-                    Calcular_Ventas()
+                    Me.Invoke(New MethodInvoker(AddressOf Calcular_Ventas))
 
                     cnnBDAnvTot.Close()
                     cnnBDAnvTot.Dispose()
@@ -1227,9 +1227,26 @@ Public Class frmAnv_ConsultarRepPerCompAnual
             cnnBDAnvSum2.Close()
             cnnBDAnvSum2.Dispose()
 
+            cnnBDAnvSum.Close()
+            cnnBDAnvSum.Dispose()
+
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf Not (e.Error Is Nothing) Then
+            btnCancelar.Visible = False
+            PBar1.Visible = False
+
+            cnnBDAnvTot.Close()
+            cnnBDAnvTot.Dispose()
+
+            cnnBDAnvCdx5.Close()
+            cnnBDAnvCdx5.Dispose()
+
+            cnnBDAnvSum2.Close()
+            cnnBDAnvSum2.Dispose()
+
+            cnnBDAnvSum.Close()
+            cnnBDAnvSum.Dispose()
 
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
@@ -1347,6 +1364,10 @@ Public Class frmAnv_ConsultarRepPerCompAnual
         davCdx2 = datCdx.DefaultView
 
         ' The chart shows only the rows that share the selected row's aCon.
+        If Renglon_Actual(grdCdx) = -1 Then
+            Cursor.Current = Cursors.Default
+            Exit Sub
+        End If
         strFiltro = "(aCon = " & PreparaStr(davCdx(grdCdx.CurrentRowIndex).Item("aCon").ToString.Trim) & ")"
         davCdx2.RowFilter = strFiltro
 
