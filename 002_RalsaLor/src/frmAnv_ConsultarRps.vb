@@ -156,6 +156,7 @@ Public Class frmAnv_ConsultarRps
             strActividad = "Reporte: Promotores de Venta"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
