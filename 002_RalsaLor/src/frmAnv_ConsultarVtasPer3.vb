@@ -19,6 +19,7 @@ Public Class frmAnv_ConsultarVtasPer3
     Dim cnnBDAnv As New SqlConnection 'connection a la base de datos
     Dim cnnBDAnvRef As New SqlConnection 'connection a la base de datos
     Dim cnnBDAnvSum As New SqlConnection 'connection a la base de datos
+    Dim bolErrSum As Boolean
     Dim cnnBDAnvFec As New SqlConnection 'connection a la base de datos
     Dim cnnBDAnvRep As New SqlConnection 'connection a la base de datos
 
@@ -211,6 +212,8 @@ Public Class frmAnv_ConsultarVtasPer3
             ' One connection serves every sum query of the run.
             cnnBDAnvSum.ConnectionString = modstrcnnBDANV
             cnnBDAnvSum.Open()
+            Try
+            bolErrSum = False
 
             ' Group sums are reset at the start of every month, so a total row only adds rows of
             ' its own month.
@@ -233,11 +236,13 @@ Public Class frmAnv_ConsultarVtasPer3
 
             Calcula_total()
 
+            Finally
             cnnBDAnvSum.Close()
             cnnBDAnvSum.Dispose()
+            End Try
             PBar1.Visible = False
             ImprimirToolStripButton.Enabled = True
-            ImprimirToolStripButton.Enabled = True
+            GraficaToolStripButton.Enabled = True
             ' Disabled so a later print does not recompute the same values.
             CalcularToolStripButton1.Enabled = False
         End If
@@ -465,8 +470,8 @@ Public Class frmAnv_ConsultarVtasPer3
             Dim objTotal As Object
             '/* recupera las ventas 
             objTotal = cmdSum.ExecuteScalar()
-            ' SUM over no rows returns NULL, shown as 0. A failed query also gives 0, so an error
-            ' looks the same as a month with no sales.
+            ' SUM over no rows returns NULL, shown as 0. A failed query also gives 0, and its
+            ' error is shown once per calculation.
             If IsDBNull(objTotal) Then
                 decSum = 0
             Else
@@ -474,6 +479,10 @@ Public Class frmAnv_ConsultarVtasPer3
             End If
         Catch exc As Exception
             decSum = 0
+            If Not bolErrSum Then
+                bolErrSum = True
+                MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End Try
     End Sub
     Private Sub Cargar_Ref()
