@@ -297,7 +297,7 @@ Public Class frmAnv_FecMroPlu
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
@@ -747,6 +747,7 @@ Public Class frmAnv_FecMroPlu
             Cursor.Current = System.Windows.Forms.Cursors.Default
         End If
         Asignar_Sta()
+        Procesa_grid()
 
     End Sub
 
