@@ -181,6 +181,7 @@ Public Class frmAnv_FecPag
         bLoad = True
         Inicializar_campos()
         bLoad = False
+        BolCnxOpe = (PruebaConexion_BDOpe() = "")
         Exhibe_grid()
         Procesa_grid()
         If Mid(modVecRep, 14, 1) = "1" Then Cargar_CatPlus()
@@ -524,21 +525,31 @@ Public Class frmAnv_FecPag
         ' Recipe, ingredient and basic-cost lookups each get their own connection, so every reader
         ' is opened on its own connection. All four connections are opened once for the whole loop
         ' rather than once per row.
-        cnnBDOpe.ConnectionString = modstrcnnBDOpe
-        cnnBDOpe.Open()
+        Try
+            cnnBDOpe.ConnectionString = modstrcnnBDOpe
+            cnnBDOpe.Open()
 
-        cnnBDOpeCdxPru.ConnectionString = modstrcnnBDOpe
-        cnnBDOpeCdxPru.Open()
+            cnnBDOpeCdxPru.ConnectionString = modstrcnnBDOpe
+            cnnBDOpeCdxPru.Open()
 
-        cnnBDOpeRec.ConnectionString = modstrcnnBDOpe
-        cnnBDOpeRec.Open()
-        cnnBDOpeBas.ConnectionString = modstrcnnBDOpe
-        cnnBDOpeBas.Open()
+            cnnBDOpeRec.ConnectionString = modstrcnnBDOpe
+            cnnBDOpeRec.Open()
+            cnnBDOpeBas.ConnectionString = modstrcnnBDOpe
+            cnnBDOpeBas.Open()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cnnBDOpe.Close()
+            cnnBDOpeCdxPru.Close()
+            cnnBDOpeRec.Close()
+            cnnBDOpeBas.Close()
+            PBar1.Visible = False
+            Exit Sub
+        End Try
 
         For intI = 0 To davVenta.Count - 1
             PBar1.PerformStep()
             Try
-                dr1 = dasVenta.Tables("tblVenta").Rows(intI)
+                dr1 = davVenta(intI).Row
                 Try
                     strClave = dr1.Item("aPlu")
                     decCan = dr1.Item("aCan")
@@ -653,6 +664,8 @@ Public Class frmAnv_FecPag
             darRec = cmdRec.ExecuteReader
             ' OpeRec is read with SELECT *, so the price and ideal percentage depend on column
             ' order: ordinals 11 and 12.
+            decPre = 0
+            decIde = 0
             If darRec.HasRows = True Then
                 If darRec.Read Then
                     Try
@@ -683,7 +696,7 @@ Public Class frmAnv_FecPag
 
     Private Sub Ejecuta_Proceso()
         strFiltro = ""
-        strFilTipo = "(aTip = " & PreparaStr(strTip) & ")"
+        strFilTipo = "(aTip = " & PreparaStr(strTip & "") & ")"
 
         ' The filter is a prefix match: typing "12" keeps codes that start with "12".
         strFilPlu = "(aPlu LIKE " & PreparaStr(txtPlu.Text + "*") & ")"
