@@ -468,8 +468,8 @@ As String
 
                             ' El costo es calculado en el SP
                             Try
-                                ' If aVol or aPan cannot be read, the empty Catch skips the row
-                                ' and adds nothing to any total.
+                                ' If aVol or aPan cannot be read, the row adds nothing to any total
+                                ' and Calcular_Costo reports the error once, after its loop.
                                 decCto = dr2("aVol") * (1 + (decPde / 100)) * dr2("aPan")
 
                                 Select Case Val(Mid(dr2("aIns"), 1, 1))
@@ -483,6 +483,7 @@ As String
 
                                 decCtoRec = decCtoRec + (dr2("aVol") * (1 + (decPde / 100)) * dr2("aPan"))
                             Catch ex As Exception
+                                strErrCto = ex.Message.ToString
                             End Try
                         End If
                     Catch ex As Exception

@@ -89,6 +89,7 @@ Partial Public Class frmAnv_FecPlu
     Private strPathTrf As String = Mid(CurDir(), 1, 2) & "\TrfAnv"
     Private strClavePrm As String = "0001"
     Private BolCnxOpe As Boolean
+    Private strErrCto As String
     Private bolExisteLoc As Boolean
 
     Private Sub frmAnv_FecPlu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -223,6 +224,7 @@ Partial Public Class frmAnv_FecPlu
         cnnBDOpeBas.ConnectionString = modstrcnnBDOpe
         cnnBDOpeBas.Open()
 
+        strErrCto = ""
         For intI = 0 To davVenta.Count - 1
             PBar1.PerformStep()
             Try
@@ -286,6 +288,7 @@ Partial Public Class frmAnv_FecPlu
         cnnBDOpeBas.Dispose()
 
         PBar1.Visible = False
+        If strErrCto <> "" Then MessageBox.Show(strErrCto, "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
     Private Sub Leer_Rec()
