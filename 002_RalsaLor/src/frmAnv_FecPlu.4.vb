@@ -128,8 +128,8 @@ Partial Public Class frmAnv_FecPlu
             cmdPrm.Dispose()
             dapPrm.Dispose()
             darPrm.Close()
-            cnnBDOpe.Close()
-            cnnBDOpe.Dispose()
+            cnnBDOpePrm.Close()
+            cnnBDOpePrm.Dispose()
 
         End Try
     End Sub
