@@ -48,6 +48,7 @@ Partial Public Class frmAnv_FecPlu
             Try
                 strPlux = davVenta(intI).Item("aPlu")
             Catch ex As Exception
+                strPlux = ""
             End Try
             If Mid(strPlux, 1, 3) = "711" Then
                 strPlux = strPlux
@@ -157,6 +158,7 @@ Partial Public Class frmAnv_FecPlu
             End If
 
         Catch exc As Exception
+            Me.davSku = Nothing
             MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.dapSku.Dispose()
@@ -373,6 +375,9 @@ Partial Public Class frmAnv_FecPlu
                                 frmImpReportes.Dispose()
                         End Select
                     Catch exi As Exception
+                        MessageBox.Show(exi.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Cursor.Current = Cursors.Default
+                        Exit Sub
                     End Try
                 Else
                     Cursor.Current = Cursors.WaitCursor
@@ -469,6 +474,10 @@ Partial Public Class frmAnv_FecPlu
             Case True
                 ' SKU data is read fresh from the database on every print of this branch.
                 Cargar_Skus()
+                If davSku Is Nothing Then
+                    Cursor.Current = Cursors.Default
+                    Exit Sub
+                End If
 
                 modFechas = "Ventas Del " + modFec1 + " al " + modFec2 + "  -  " & Me.cmbTipo.SelectedItem
 
@@ -515,6 +524,7 @@ Partial Public Class frmAnv_FecPlu
 
             Registra_seguridad()
         Catch exi As Exception
+            MessageBox.Show(exi.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -556,6 +566,9 @@ Partial Public Class frmAnv_FecPlu
         Me.chkCto.Checked = True
 
         Cargar_Skus()
+        If davSku Is Nothing Then
+            Exit Sub
+        End If
 
         modFechas = "Ventas Del " + modFec1 + " al " + modFec2 + "  -  " & Me.cmbTipo.SelectedItem
 
