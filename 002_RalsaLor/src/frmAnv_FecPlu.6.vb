@@ -71,8 +71,9 @@ Partial Public Class frmAnv_FecPlu
             Next
         End If
 
-        ' Both connections must stay open through both fills below; they are closed only after the
-        ' grid is rebound.
+        ' Both connections must stay open through both fills below; they are closed at the end,
+        ' whatever the outcome.
+        Try
         cnnBDANV.ConnectionString = modstrcnnBDANV
         cnnBDANV.Open()
 
@@ -80,6 +81,7 @@ Partial Public Class frmAnv_FecPlu
         cnnBDANV5.Open()
         ' Builds a second, empty table with the same columns to hold the flagged rows.
         Inicia_DavVenta5()
+        If davVenta5 Is Nothing Then Exit Sub
 
         ' The flagged rows must be copied out before Inicia_DavVenta runs, because that call
         ' points davVenta at a freshly filled table and the old rows are no longer reachable
@@ -93,7 +95,7 @@ Partial Public Class frmAnv_FecPlu
                         .Item("aSup") = davVenta(intI).Item("aSup")
                         .Item("aCat") = davVenta(intI).Item("aCat")
                         .Item("aSub") = davVenta(intI).Item("aSub")
-                        .Item("aNol") = davVenta(intI).Item("aNoc")
+                        .Item("aNol") = davVenta(intI).Item("aNol")
                         .Item("aNoc") = davVenta(intI).Item("aNoc")
                         .Item("aImp") = davVenta(intI).Item("aImp")
                         .Item("aIva") = davVenta(intI).Item("aIva")
@@ -138,7 +140,7 @@ Partial Public Class frmAnv_FecPlu
                     .Item("aSup") = davVenta5(intI).Item("aSup")
                     .Item("aCat") = davVenta5(intI).Item("aCat")
                     .Item("aSub") = davVenta5(intI).Item("aSub")
-                    .Item("aNol") = davVenta5(intI).Item("aNoc")
+                    .Item("aNol") = davVenta5(intI).Item("aNol")
                     .Item("aNoc") = davVenta5(intI).Item("aNoc")
                     .Item("aImp") = davVenta5(intI).Item("aImp")
                     .Item("aIva") = davVenta5(intI).Item("aIva")
@@ -176,10 +178,12 @@ Partial Public Class frmAnv_FecPlu
         Catch ex As Exception
         End Try
 
+        Finally
         cnnBDANV.Close()
         cnnBDANV.Dispose()
         cnnBDANV5.Close()
         cnnBDANV5.Dispose()
+        End Try
     End Sub
 
 
@@ -241,6 +245,7 @@ Partial Public Class frmAnv_FecPlu
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davVenta5 = Nothing
         Finally
             dapVenta5.Dispose()
             dasVenta5.Dispose()
