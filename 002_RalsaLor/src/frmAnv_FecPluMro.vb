@@ -286,7 +286,7 @@ Partial Public Class frmAnv_FecPluMro
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
