@@ -180,8 +180,8 @@ Public Class frmAnv_FecSub
     End Sub
 
     Private Sub Procesa_grid()
-        Ejecuta_Proceso()
         Verifica_ImporteCero()          '11/07/08
+        Ejecuta_Proceso()
         grdVenta.DataSource = davVenta  '10/08/08
     End Sub
 
@@ -189,7 +189,7 @@ Public Class frmAnv_FecSub
         If txtPlu.Text <> "" Then       '05/05/08
             ' The trailing * makes this a prefix match: "1" keeps rows for "1", "12" and "105".
             ' PreparaStr doubles single quotes, so O'B becomes 'O''B'.
-            strFilPlu = "(aPlu LIKE " & PreparaStr(txtPlu.Text & "*") & ")"  '09/08/08
+            strFilPlu = "(aPlu LIKE " & PreparaStr(EscapaLike(txtPlu.Text) & "*") & ")"  '09/08/08
             strFiltro = strFilPlu
 
             ' When txtPlu is empty the RowFilter is not touched. This relies on Exhibe_grid having
@@ -381,6 +381,18 @@ Public Class frmAnv_FecSub
             strValor = Replace(strValor, "'", "''")
             PreparaStr = "'" & strValor.Trim & "'"
         End If
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        Dim sbValor As New System.Text.StringBuilder
+        For Each chrValor As Char In strValor
+            If chrValor = "["c OrElse chrValor = "]"c OrElse chrValor = "*"c OrElse chrValor = "%"c Then
+                sbValor.Append("[").Append(chrValor).Append("]")
+            Else
+                sbValor.Append(chrValor)
+            End If
+        Next
+        Return sbValor.ToString
     End Function
 
     Private Sub Asignar_nombreCompleto()  '06/11/08
