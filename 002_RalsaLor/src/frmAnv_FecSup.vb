@@ -516,10 +516,11 @@ Public Class frmAnv_FecSup
             strTipo = "R"     'Reportes
             strActividad = "Reporte: Ventas por supercategoría resúmen"
             ' The audit entry is written only after the dialog closes without an exception. Any
-            ' failure skips it silently.
+            ' failure skips it and shows the error message.
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
 
     End Sub
