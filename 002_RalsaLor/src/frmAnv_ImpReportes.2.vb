@@ -74,7 +74,7 @@ Partial Public Class frmAnv_ImpReportes
                                     ' leading space is part of the file name.
                                     strReporte = mPathPdf & modNumLoc & " AnvVtaAna.pdf"
                                     ' The path is stored in mRep1 before the export is attempted,
-                                    ' so mRep1 is set even when ExportToDisk then fails.
+                                    ' and is cleared again if ExportToDisk then fails.
                                     mRep1 = strReporte
                                     ' Kill raises when the file does not exist, and the empty
                                     ' Catch lets a first export go ahead. A file held open by
@@ -90,6 +90,7 @@ Partial Public Class frmAnv_ImpReportes
                                     Try
                                         cyrAna.ExportToDisk(ExportFormatType.PortableDocFormat, strReporte)
                                     Catch exc As Exception
+                                        mRep1 = ""
                                     End Try
                                     ' In PDF mode the form closes right after the export attempt.
                                     ' Close does not leave this Sub, so the cursor reset at the
@@ -101,6 +102,7 @@ Partial Public Class frmAnv_ImpReportes
 
 
                         Catch ex As Exception
+                            If mMet <> 1 Then MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     ' Same fields as layout 1 but without the Filtro parameter, and with no PDF
                     ' export.
@@ -308,6 +310,7 @@ Partial Public Class frmAnv_ImpReportes
                                     Try
                                         cyrGra.ExportToDisk(ExportFormatType.PortableDocFormat, strReporte)
                                     Catch exc As Exception
+                                        mRep2 = ""
                                     End Try
                                     ' The form closes after the export attempt, as in the other
                                     ' PDF branches.
@@ -317,6 +320,7 @@ Partial Public Class frmAnv_ImpReportes
                             End Select
 
                         Catch exc As Exception
+                            If mMet <> 1 Then MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                         ' Called after the Try, so it runs whether or not the report loaded. In
                         ' PDF mode the form has already been closed by this point.
@@ -544,7 +548,7 @@ Partial Public Class frmAnv_ImpReportes
                         Case 3  'Excel
                     End Select
                 Catch ex As Exception
-
+                    If mMet <> 1 Then MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             ' Sales by type (0) and by classification (1). Both take the trimmed range.
             Case 5
@@ -803,6 +807,7 @@ Partial Public Class frmAnv_ImpReportes
                         Case 3  'Excel
                     End Select
                 Catch ex As Exception
+                    If mMet <> 1 Then MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
 
