@@ -381,8 +381,9 @@ Partial Public Class frmAnv_ManAcuDiaAnt
                     End If
                 End If
             End While
-            FileClose(7)
         Catch eTR As Exception
+        Finally
+            FileClose(7)
         End Try
     End Sub
     Private Sub Calcular_MenuTipo()
