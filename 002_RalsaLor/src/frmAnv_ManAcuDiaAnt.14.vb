@@ -406,7 +406,6 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         lblFecMsg.Visible = True
         lblAvance.Visible = True
         Verificar_carpeta()
-        Descompacta_Ventas()
 
         'Ejecutar thread con la descompresión de los archivos
         Dim thrDescompacta As New System.Threading.Thread(AddressOf Descompacta_Ventas)
