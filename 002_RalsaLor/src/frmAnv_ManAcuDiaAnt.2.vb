@@ -53,6 +53,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     Dim intVtaZro As Integer
     Dim dr1 As DataRow
     Dim strFechagRp As String
+    Dim bolErrTit As Boolean
 
     Private Sub Acumula_Fechas()
         cnnBDAnv.ConnectionString = modstrcnnBDANV
@@ -96,10 +97,17 @@ Partial Public Class frmAnv_ManAcuDiaAnt
                 Proceso_iniciar()
                 Borrar_BKmmddaaaa()
             Catch excc As Exception
+                Select Case mMet
+                    Case 0
+                        MessageBox.Show(excc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Case 1
+                        strMsgLog = excc.Message.ToString
+                        Grabar_ErrLog()
+                End Select
             End Try
 
-            ' The date advances even when the day fails, because errors above are swallowed
-            ' silently. A failed day is skipped and never retried.
+            ' The date advances even when the day fails, because errors above are reported and
+            ' not rethrown. A failed day is skipped and never retried.
             datFecha = datFecha.AddDays(1)
         Next intFecha
 
@@ -228,6 +236,14 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             Borrar_plus()
 
         Catch excGen
+            intVtaZro = intVtaZro - 1
+            Select Case mMet
+                Case 0
+                    MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Case 1
+                    strMsgLog = excGen.Message.ToString
+                    Grabar_ErrLog()
+            End Select
         End Try
     End Sub
 
@@ -260,6 +276,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         For intRep = 1 To 60
             strRep = Format(intRep, "00").ToString
             Leer_AnvTit()
+            If bolErrTit Then Continue For
             For intLoc = 1 To 15
                 strLoc = intLoc.ToString
                 Reasignar_strLoc()
@@ -335,6 +352,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     Private Sub Leer_AnvTit()
         Dim excGen As System.Exception
         bolExisteRegistro = False
+        bolErrTit = False
 
         strOrd = ""
         StrSel = ""
@@ -347,14 +365,22 @@ Partial Public Class frmAnv_ManAcuDiaAnt
                 If darDatos.Read Then
                     bolExisteRegistro = True
                     ' Columns are taken by position from SELECT *, so this depends on AnvTit's
-                    ' column order. A NULL here throws, the error is swallowed, and the remaining
-                    ' value stays empty.
+                    ' column order. A NULL here throws, the error is reported, and the titles are
+                    ' not copied.
                     strOrd = darDatos.GetString(3)
                     StrSel = darDatos.GetString(4)
                 End If
             End If
 
         Catch excGen
+            bolErrTit = True
+            Select Case mMet
+                Case 0
+                    MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Case 1
+                    strMsgLog = excGen.Message.ToString
+                    Grabar_ErrLog()
+            End Select
         Finally
             cmdDatos.Dispose()
             darDatos.Close()
@@ -372,6 +398,13 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             Actualiza_datos()
 
         Catch excGen
+            Select Case mMet
+                Case 0
+                    MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Case 1
+                    strMsgLog = excGen.Message.ToString
+                    Grabar_ErrLog()
+            End Select
         Finally
             'Feb09
             dapAnv.Dispose()
