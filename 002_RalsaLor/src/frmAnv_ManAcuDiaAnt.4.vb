@@ -36,9 +36,15 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 						decVecVta(intMes) = CDec(objResult)
 					End If
 				Catch exc As Exception
-					' Any failure in the query or the conversion also stores 0, so a failed month
-					' cannot be told apart from an empty one.
+					' Any failure in the query or the conversion stores 0 and is reported.
 					decVecVta(intMes) = 0
+					Select Case mMet
+						Case 0
+							MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+						Case 1
+							strMsgLog = exc.Message.ToString
+							Grabar_ErrLog()
+					End Select
 				End Try
 			Catch exc As Exception
 				decVecVta(intMes) = 0
@@ -66,6 +72,13 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 					End If
 				Catch exc As Exception
 					decVecVta(intMes) = 0
+					Select Case mMet
+						Case 0
+							MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+						Case 1
+							strMsgLog = exc.Message.ToString
+							Grabar_ErrLog()
+					End Select
 				End Try
 			Catch exc As Exception
 				decVecVta(intMes) = 0
@@ -107,8 +120,9 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 	End Sub
 	
 	Private Sub Leer_TitConcHora()
-		' Starts as False, so a failed lookup is treated as a missing row and leads to an insert.
+		' Starts as False, so a failed lookup is reported and treated as a missing row.
 		bolExisteRegistro = False
+		darDatos = Nothing
 		Try
 			strAnv = "SELECT * FROM AnvHorC WHERE AnvHorC_RepLoc = " & PreparaStr(strHorLoc)
 			cmdDatos = New SqlCommand(strAnv, cnnBDAnv)
@@ -119,11 +133,18 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 				End If
 			End If
 		Catch exc As Exception
+			Select Case mMet
+				Case 0
+					MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+				Case 1
+					strMsgLog = exc.Message.ToString
+					Grabar_ErrLog()
+			End Select
 		Finally
 			cmdDatos.Dispose()
 			' The reader is closed here, before Graba_RegistroHora sends its insert or update on
 			' the same connection.
-			darDatos.Close()
+			If darDatos IsNot Nothing Then darDatos.Close()
 		End Try
 	End Sub
 	
