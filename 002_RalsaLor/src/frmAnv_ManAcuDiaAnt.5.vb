@@ -175,7 +175,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         '-----------------
         strRep = "18"
         Leer_RepDiaMes()
-        If (decImpTotA + decIvaTot) = 0 Then
+        If decImpTot = 0 Then
             decVecVta(Val(strMes)) = 0
         Else
             decVecVta(Val(strMes)) = (decAjuImpTot / decImpTot) * 100
@@ -295,7 +295,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             cmdDatos.Dispose()
             ' The reader is closed here so later commands on cnnBDAnv can run. SqlClient allows
             ' one open reader per connection unless multiple active result sets are enabled.
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
 
     End Sub
@@ -604,6 +604,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         cnnBDAnvPv.ConnectionString = modstrcnnBDANV
         ' Opened before bolError is checked and closed at the end on every path through the If.
         cnnBDAnvPv.Open()
+        Try
 
         '3.1)---Si no hay errores en la operación Instalador continúa
         'con la ejecucion de los procesos siguientes
@@ -710,10 +711,12 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
         End If
 
-        'Cierra la conexión a la BD, puesto que fue abierta únicamente para obtener
-        'lo respectivo a nivel de fecha operación  y fecha de operación.
-        cnnBDAnvPv.Close()
-        cnnBDAnvPv.Dispose()
+        Finally
+            'Cierra la conexión a la BD, puesto que fue abierta únicamente para obtener
+            'lo respectivo a nivel de fecha operación  y fecha de operación.
+            cnnBDAnvPv.Close()
+            cnnBDAnvPv.Dispose()
+        End Try
 
     End Sub
 
@@ -726,6 +729,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         'Abre Conexión
         cnnBDAnvPv2.ConnectionString = modstrcnnBDANV
         cnnBDAnvPv2.Open()
+        Try
 
         'Carga vwctarp
         Cargar_vwCtaRp()
@@ -765,9 +769,11 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
         Next intI
 
-        'Cerrar la Conexión de la Tabla
-        cnnBDAnvPv2.Close()
-        cnnBDAnvPv2.Dispose()
+        Finally
+            'Cerrar la Conexión de la Tabla
+            cnnBDAnvPv2.Close()
+            cnnBDAnvPv2.Dispose()
+        End Try
     End Sub
 
 
