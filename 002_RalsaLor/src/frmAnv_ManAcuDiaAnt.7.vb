@@ -403,7 +403,7 @@ m1:
                                     If decProMro <> 0 Then
                                         decProImp(intLoc) = decProImp(intLoc) + Val(Mid$(strLinea, 62, 8))
                                         decProImpTot = decProImpTot + Val(Mid$(strLinea, 62, 8))
-                                        intProNum(intLoc) = intProNum(intLoc) + CDec(Val(Mid$(strLinea, 62, 8)))
+                                        intProNum(intLoc) = intProNum(intLoc) + 1
                                         intPropNum = intPropNum + 1
                                     End If
                                 End If
@@ -726,6 +726,10 @@ m1:
         Catch ex
             System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            cnnBDAnvPos.Close()
+            cnnBDAnvSum2.Close()
+            cnnBDAnvVod.Close()
+            cnnBDCat.Close()
             FileClose(1)
         End Try
         Cursor.Current = Cursors.Default
