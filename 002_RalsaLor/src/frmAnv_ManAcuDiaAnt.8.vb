@@ -342,9 +342,8 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
         ' Para grabar plus y ajustes por mesero
         Call Carga_meseros()
-        ' If Carga_meseros failed, davMro keeps its earlier value, or Nothing on the first run,
-        ' and Count then throws.
-        For intJ = 1 To davMro.Count
+        ' If Carga_meseros failed, davMro is Nothing and no waiter is processed.
+        For intJ = 1 To If(davMro Is Nothing, 0, davMro.Count)
             ' DataView rows are zero-based, hence intJ - 1.
             strNumMro = davMro(intJ - 1)("AnvMro_Num").ToString
             ' Comparing a String with Nothing is also true for "", and a DBNull number converts to
@@ -416,6 +415,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         End Try
     End Sub
     Private Sub Carga_meseros()
+        davMro = Nothing
         Try
             cnnBDMro.ConnectionString = modstrcnnBDANV
             cnnBDMro.Open()
@@ -433,7 +433,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             MessageBox.Show(err.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapMro.Dispose()
-            dasMro.Dispose()
+            If dasMro IsNot Nothing Then dasMro.Dispose()
             cnnBDMro.Close()
             cnnBDMro.Dispose()
         End Try
