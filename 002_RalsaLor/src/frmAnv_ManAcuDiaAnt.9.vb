@@ -19,7 +19,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     Dim intClientes As Integer
     Dim intCuentas As Integer
     Dim intNotas As Integer
-    Dim decVtaPlu As Integer
+    Dim decVtaPlu As Decimal
 
     Dim intCancReg As Integer
     Dim intAjusReg As Integer
@@ -253,9 +253,9 @@ Partial Public Class frmAnv_ManAcuDiaAnt
     Private Sub Grabar_VentaLoc()
         strAnv = "SELECT * FROM AnvVtaLoc" & " WHERE AnvVtaLoc_LocFecha = " & PreparaStr(strLocFecha)
         Leer_Venta()
-        RedondearLoc()
-        ' Asigna_camposLoc overwrites the fields just rounded and rounds decVtaImp itself.
+        ' Asigna_camposLoc fills the fields and rounds decVtaImp itself; all are rounded after it.
         Asigna_camposLoc()
+        RedondearLoc()
         ' Runs after the fields are assigned, so a zero net sale or zero card total is stored as
         ' 0.0001.
         Validar_DivCero()
