@@ -82,10 +82,10 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
 			Catch ex As Exception
 				decImpTot = CDec(0)
 			End Try
-			' A store whose sales sum is zero ends the whole routine, so stores numbered after it
-			' are never posted. This check also keeps the division below from dividing by zero.
+			' A store whose sales sum is zero is skipped, and the next store is posted.
+			' This check also keeps the division below from dividing by zero.
 			If decImpTot = 0 Then
-				Exit Sub
+				Continue For
 			End If
 			strFiltro = "aLoc = " & PreparaStr(strLoc)
 			Try
