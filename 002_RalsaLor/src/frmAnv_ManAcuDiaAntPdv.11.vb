@@ -79,6 +79,14 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
             End If
         Catch Except As Exception
+            Select Case mMet
+                Case 0
+                    MessageBox.Show(Except.Message.ToString)
+                Case 1
+                    strMsgLog = Except.Message.ToString
+                    Call Grabar_ErrLog()
+            End Select
+            Exit Sub
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -237,6 +245,8 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
 
     Private Sub Calcular_PorDsc()
         'Lee pdvCta para obtener el subtotal de venta y el de descuento
+        decTotSub = 0
+        decTotDsc = 0
         Try
             strDatos = "SELECT * FROM PdvCta WHERE PdvCta_Con = " & PreparaStr(CStr(intPtr))
             cmdDatos = New SqlCommand(strDatos, cnnBDPdv)
@@ -416,7 +426,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         strRep = "18"
         'Acumulado del Mes
         Call Leer_RepDiaMes()
-        If (decImpTotA + decIvaTot) = 0 Then
+        If decImpTot = 0 Then
             decVecVta(CInt(Val(strMes))) = 0
         Else
             decVecVta(CInt(Val(strMes))) = (decAjuImpTot / decImpTot) * 100
