@@ -37,6 +37,8 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
     Private Sub Leer_VecSku()
         Try
             strNomLar = ""
+            strNomPlu = ""
+            strNumPlu = ""
             strNcoPlu = ""
             ' Default when no row is found or column 11 is NULL: one hundred "0" characters.
             strVecPlu = StrDup(100, "0")
@@ -92,10 +94,11 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         ' Day of year, 1 to 366, taken from the first picker rather than from datFechaS.
         intDia = dtpFecha1.Value.DayOfYear
         PBar1.PerformStep()
-        ' vwCta is joined once per vwPag row, so a ticket's aCam enters the sum once for each of
-        ' its payment rows; two rows for one ticket add its aCam twice. PLUs with no vwPlu match
-        ' are left out by the inner join.
-        strCdx3 = "SELECT vwPag.aPlu, vwPlu.aNomL, COUNT(vwPag.aPlu) AS aCan, SUM(vwPag.aImp) AS aImp, SUM(vwPag.aPro) AS aPro, SUM(vwCta.aCam) AS aCam " & _
+        ' vwCta is joined once per vwPag row, but aCam is summed once per ticket within each PLU,
+        ' however many payment rows the ticket has. PLUs with no vwPlu match are left out by the
+        ' inner join.
+        strCdx3 = "SELECT vwPag.aPlu, vwPlu.aNomL, COUNT(vwPag.aPlu) AS aCan, SUM(vwPag.aImp) AS aImp, SUM(vwPag.aPro) AS aPro, " & _
+                  "(SELECT SUM(vwCta2.aCam) FROM vwCta AS vwCta2 WHERE vwCta2.aCon IN (SELECT vwPag2.aPtr FROM vwPag AS vwPag2 WHERE vwPag2.aPlu = vwPag.aPlu)) AS aCam " & _
                   "FROM vwPag INNER JOIN vwPlu ON vwPag.aPlu = vwPlu.aCve INNER JOIN vwCta ON vwPag.aPtr = vwCta.aCon " & _
                   "GROUP BY vwPag.aPlu, vwPlu.aNomL"
         Exhibe_Cdx3()
