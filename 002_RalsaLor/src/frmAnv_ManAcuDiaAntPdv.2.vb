@@ -916,6 +916,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         ' Row 52 has no block of its own. It is written right after row 32, under the same
         ' progress step, so decVecEfe and decVPro must both be filled before this point.
         strRep = "52"
+        strRepLoc = strRep & strLoc
         Graba_Registro()
         PBar1.PerformStep()
         '-----------------------------------------------------------------------------------------------------------
