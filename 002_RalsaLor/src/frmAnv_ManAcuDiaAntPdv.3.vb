@@ -114,7 +114,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
     Private Sub Leer_TitConcHora()
         bolExisteRegistro = False
         Try
-            strAnv = "SELECT * FROM AnvHorC WHERE AnvHorConc_HorLoc = " & PreparaStr(strHorLoc)
+            strAnv = "SELECT * FROM AnvHorC WHERE AnvHorC_RepLoc = " & PreparaStr(strHorLoc)
             cmdDatos = New SqlCommand(strAnv, cnnBDAnv)
             darDatos = cmdDatos.ExecuteReader()
             If darDatos.HasRows Then
@@ -126,7 +126,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         Finally
             cmdDatos.Dispose()
             ' The reader is closed here so the connection is free for the next command.
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
     End Sub
 
