@@ -55,6 +55,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         ' This connection stays open through every step below, since Leer_Version reads through
         ' it.
         cnnBDAnvSum.Open()
+        Try
         Leer_Version()
         Revisar_SubCalc()
         Exhibe_Cuentas()
@@ -137,8 +138,10 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         Grabar_Cuentas()
         Grabar_VtaSkus()
         Grabar_VtaPag()
+        Finally
         cnnBDAnvSum.Close()
         cnnBDAnvSum.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' The version keeps the default when parameter row "0001" is absent or column 70 cannot be
@@ -162,7 +165,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         Catch ex As Exception
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
     End Sub
     ''' <summary>
@@ -215,6 +218,13 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
                 cmdDatos.ExecuteNonQuery()
                 cmdDatos.Dispose()
             Catch ex As Exception
+                Select Case mMet
+                    Case 0
+                        MessageBox.Show(ex.Message.ToString)
+                    Case 1
+                        strMsgLog = ex.Message.ToString
+                        Grabar_ErrLog()
+                End Select
             End Try
         Next
         cnnBDAnvPos.Close()
@@ -239,6 +249,14 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
             End If
         Catch ex As Exception
+            davCdx = New DataView(New DataTable)
+            Select Case mMet
+                Case 0
+                    MessageBox.Show(ex.Message.ToString)
+                Case 1
+                    strMsgLog = ex.Message.ToString
+                    Grabar_ErrLog()
+            End Select
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
