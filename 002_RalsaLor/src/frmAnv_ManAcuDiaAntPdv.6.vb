@@ -14,6 +14,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         strFechag = Format(datFechaS.Date, "yyyyMMdd")
         'Tabla temporal que almacena todas las ventas de hoy* desde un día antes
         Exhibe_TipVta()
+        If davTipVta Is Nothing Then Exit Sub
         'Determinar fecha para servidor
         strFechag = Format(datFecha.Date, "yyyyMMdd")
         ' Day of the year, so 1 February gives 32.
@@ -212,6 +213,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
             intTipT = 3
             Exhibe_Cat()
         Catch exc As Exception
+            davTipVta = Nothing
             Select Case mMet
                 Case 0
                     MessageBox.Show(exc.Message.ToString)
