@@ -259,10 +259,10 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         intDia = datFecha.DayOfYear()
         cnnBDCla.ConnectionString = strCnnBd
         cnnBDCla.Open()
-        strFiltro = "aLoc = " & PreparaStr(strLoc)
 
         For intTip = 1 To 9
             If decVtaCla(intTip) <> 0 Then
+                strFiltro = "aLoc = " & PreparaStr(strLoc) & " AND aTip = " & PreparaStr(CStr(intTip)) & " AND TRIM(ISNULL(aVod, '')) <> " & PreparaStr("V")
 
                 Try
                     ' When no rows match the filter, Compute gives DBNull. The conversion then
@@ -272,10 +272,9 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
                     decImpTipo = 0
                 End Try
 
-                ' A location with no sales ends the method at once, before any type is written for
-                ' it.
+                ' A type with no sales at this location gets no row for it.
                 If decImpTipo = 0 Then
-                    Exit Sub
+                    Continue For
                 End If
 
                 Try
