@@ -78,6 +78,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
             ' The first digit of the item key picks a position in modVecPrm. The letter at that
             ' position is the sale type, which Define_intTip turns into intTip.
             intSup = Val(Mid(strPluX, 1, 1))
+            If intSup = 0 Then Continue For
             strTip = (Mid(modVecPrm, intSup, 1))
 
             Define_intTip()
