@@ -70,7 +70,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
             cnnBDMro.ConnectionString = modstrcnnBDANV
             cnnBDMro.Open()
             strMro = "SELECT * FROM AnvMro"
-            dapMro.SelectCommand = New SqlClient.SqlCommand(strMro, cnnBDAnv)
+            dapMro.SelectCommand = New SqlClient.SqlCommand(strMro, cnnBDMro)
             dasMro = New DataSet
             dapMro.Fill(dasMro, "tblMro")
             If dasMro IsNot Nothing Then
