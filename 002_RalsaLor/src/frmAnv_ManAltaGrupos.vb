@@ -143,7 +143,7 @@ Public Class frmAnv_ManAltaGrupos
         intCRI = grdCdx.CurrentRowIndex
         ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
         If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
-        If Val(davCdx.Count) > 0 Then
+        If Val(davCdx.Count) > 0 AndAlso txtClave.Enabled Then
             Try
                 ' Loading the key this way reaches Leer_Grupo through TextChanged. The "00"
                 ' fallback has two characters, so it does not trigger the lookup.
@@ -215,6 +215,7 @@ Public Class frmAnv_ManAltaGrupos
                 ' The statement is run by Actualiza_datos from strDatos, which must be set first.
                 strDatos = strCdx
                 Actualiza_datos()
+                If bolError Then Exit Try
                 modClave = txtClave.Text
                 strTipo = "M"
                 ' strTipo and strActividad must be set before Registra_seguridad writes the audit
@@ -239,6 +240,7 @@ Public Class frmAnv_ManAltaGrupos
 
                 strDatos = strCdx
                 Actualiza_datos()
+                If bolError Then Exit Try
                 modClave = txtClave.Text
                 strTipo = "A"
                 strActividad = "Alta Grupo " & txtClave.Text.Trim & " " & txtDes.Text.Trim
@@ -272,6 +274,7 @@ Public Class frmAnv_ManAltaGrupos
 
     Private Sub Buscar_Movs()
 
+        bolError = False
         Try
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             cnnBDAnv.Open()
@@ -289,6 +292,7 @@ Public Class frmAnv_ManAltaGrupos
             End If
 
         Catch exc As Exception
+            bolError = True
             MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapVenta.Dispose()
@@ -302,6 +306,7 @@ Public Class frmAnv_ManAltaGrupos
 
     Private Sub Proceso_borrar()
         Buscar_Movs()
+        If bolError Then Exit Sub
         ' Any matching sale row blocks the delete.
         If davVenta.Count > 0 Then
             Beep()
@@ -366,7 +371,7 @@ Public Class frmAnv_ManAltaGrupos
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            DarCdx.Close()
+            If DarCdx IsNot Nothing Then DarCdx.Close()
             cnnBDAnv.Close()
             cnnBDAnv.Dispose()
         End Try
@@ -381,10 +386,12 @@ Public Class frmAnv_ManAltaGrupos
         Try
             cnnBDAnv.ConnectionString = modstrcnnBDANV
             cnnBDAnv.Open()
+            bolError = False
             cmdDatos = New SqlCommand(strDatos, cnnBDAnv)
             cmdDatos.ExecuteNonQuery()
 
         Catch exc As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
