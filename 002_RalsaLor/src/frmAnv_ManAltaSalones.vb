@@ -174,7 +174,7 @@ Public Class frmAnv_ManAltaSalones
         intCRI = grdCdx.CurrentRowIndex
         ' Mono: con la rejilla vacía CurrentRowIndex es 0, no -1
         If Renglon_Actual(grdCdx) <> -1 Then grdCdx.CurrentRowIndex = intCRI
-        If Val(davCdx.Count) > 0 Then
+        If Val(davCdx.Count) > 0 AndAlso txtClave.Enabled Then
             Try
                 strCve = davCdx.Item(grdCdx.CurrentRowIndex).Item("aCve")
                 ' Putting the key in the box fires txtClave_TextChanged, which loads that venue
@@ -239,6 +239,7 @@ Public Class frmAnv_ManAltaSalones
                 dapCdx.UpdateCommand = New SqlCommand(strCdx, cnnBDAnv)
                 strDatos = strCdx
                 Call Actualiza_datos()
+                If bolError Then Exit Sub
                 ' The audit entry is written only after the data command has run. modClave,
                 ' strTipo and strActividad are set first for Registra_seguridad to use.
                 modClave = txtClave.Text
@@ -264,6 +265,7 @@ Public Class frmAnv_ManAltaSalones
                 dapCdx.InsertCommand = New SqlCommand(strCdx, cnnBDAnv)
                 strDatos = strCdx
                 Call Actualiza_datos()
+                If bolError Then Exit Sub
                 modClave = txtClave.Text
                 strTipo = "A"
                 strActividad = "Alta Salón " & Me.txtClave.Text.Trim & " " & Me.txtDes.Text.Trim
@@ -320,6 +322,7 @@ Public Class frmAnv_ManAltaSalones
         ' This overwrites bolExisteRegistro with the sales check. After a refused delete the flag
         ' reflects sales, not whether the venue row exists.
         Call Leer_VtaPorSalon()
+        If bolError Then Exit Sub
         If bolExisteRegistro = True Then
             Beep()
             MessageBox.Show("El salón ya tiene registradas ventas." & Chr(13) & "No se permite la baja.", _
@@ -332,6 +335,7 @@ Public Class frmAnv_ManAltaSalones
             dapCdx.DeleteCommand = New SqlCommand(strCdx, cnnBDAnv)
             strDatos = strCdx
             Call Actualiza_datos()
+            If bolError Then Exit Sub
         Catch oExc
             MessageBox.Show("Error al borrar: " & _
             Err.Number & " " & Err.Description, "Error", _
@@ -349,6 +353,7 @@ Public Class frmAnv_ManAltaSalones
 
     Private Sub Leer_VtaPorSalon()
         Dim oExc As Exception
+        bolError = False
         Try
             bolExisteRegistro = False
             cnnBDAnv.ConnectionString = modstrcnnBDANV
@@ -366,12 +371,13 @@ Public Class frmAnv_ManAltaSalones
                 End If
             End If
         Catch oExc
+            bolError = True
             MessageBox.Show(oExc.Message.ToString)
         Finally
             prmDatos.Clear()
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            DarCdx.Close()
+            If DarCdx IsNot Nothing Then DarCdx.Close()
             cnnBDAnv.Close()
             cnnBDAnv.Dispose()
         End Try
@@ -422,13 +428,14 @@ Public Class frmAnv_ManAltaSalones
             prmDatos.Clear()
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            DarCdx.Close()
+            If DarCdx IsNot Nothing Then DarCdx.Close()
             cnnBDAnv.Close()
             cnnBDAnv.Dispose()
         End Try
     End Sub
 
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDAnv.ConnectionString = modstrcnnBDANV 'Cadena de conexión a la base BDAnv
             cnnBDAnv.Open()
@@ -436,6 +443,7 @@ Public Class frmAnv_ManAltaSalones
             cmdDatos.Parameters.AddRange(prmDatos.ToArray)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & _
             Err.Number & " " & Err.Description, "Error", _
             MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -475,7 +483,7 @@ Public Class frmAnv_ManAltaSalones
     End Function
 
     Private Function ValidaCampos() As Boolean
-        If Me.txtDes.Text = "" Then
+        If Me.txtDes.Text.Trim = "" Then
             Beep()
             Me.ErrorProv.SetError(Me.txtDes, MsgErr(0))
             Return False
