@@ -13,7 +13,7 @@ Partial Public Class frmAnv_MenuPrincipal
 
             'Se cambia el password 
             strParametros = "EXEC sp_password @old, @new, @loginame"
-            cmdParametros = New SqlClient.SqlCommand(strParametros, cnnBDSEG)
+            cmdParametros = New SqlClient.SqlCommand(strParametros, cnnBDANV)
             ' Passed as parameters, so quotes in a password reach sp_password unchanged.
             cmdParametros.Parameters.AddWithValue("@old", CObj(modPswSql))
             cmdParametros.Parameters.AddWithValue("@new", CObj(modPswSqlNew))
