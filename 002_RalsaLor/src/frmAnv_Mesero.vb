@@ -194,7 +194,9 @@ Public Class frmAnv_Mesero
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If Not darDatos Is Nothing Then
+                darDatos.Close()
+            End If
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
@@ -209,7 +211,7 @@ Public Class frmAnv_Mesero
 
     Private Sub Ejecuta_Proceso()
         'DEFINICIÓN FECHAS
-        strFilMro = "(aMro LIKE " & PreparaStr(txtMro.Text & "*") & ")"
+        strFilMro = "(aMro LIKE " & PreparaStr(EscapaLike(txtMro.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' The dates go into the filter as short-date text, so the format follows the current
@@ -381,6 +383,18 @@ Public Class frmAnv_Mesero
             strValor = Replace(strValor, "'", "''")
             PreparaStr = "'" & strValor.Trim & "'"
         End If
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValor
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
     End Function
 
     Private Sub Asignar_nombreCompleto()
