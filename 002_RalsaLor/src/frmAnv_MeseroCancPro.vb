@@ -240,7 +240,7 @@ Public Class frmAnv_MeseroCancPro
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
@@ -310,8 +310,8 @@ Public Class frmAnv_MeseroCancPro
         lblNumCanc.Text = Format(decTot(6), "##0").ToString
         lblTarj.Text = Format(decTot(7), "#,##0.00").ToString
         lblProp.Text = Format(decTot(8), "#,##0.00").ToString
-        ' Skipped when there are no card sales, to avoid dividing by zero. Inicializa_Totales does
-        ' not clear this label, so it keeps its earlier text. Example: 150 in tips over 1,000 in
+        ' Skipped when there are no card sales, to avoid dividing by zero. Inicializa_Totales
+        ' clears this label beforehand, so it stays blank. Example: 150 in tips over 1,000 in
         ' cards shows 15.0%.
         If decTot(7) <> 0 Then
             lblPropPorc.Text = Format(decTot(8) / decTot(7), "##0.0%").ToString
@@ -336,6 +336,8 @@ Public Class frmAnv_MeseroCancPro
         lblProp.Text = ""
         lbltarjNum.Text = ""
         lblPropNum.Text = ""
+        lblPropPorc.Text = ""
+        lblPropPorcV.Text = ""
         lblDescripcion.Text = ""
     End Sub
     Private Sub Exhibe_grid()
@@ -446,7 +448,7 @@ Public Class frmAnv_MeseroCancPro
         Try
             cnnBDANV.ConnectionString = modstrcnnBDANV
             cnnBDANV.Open()
-            strCatPlu = "SELECT * FROM vwCatPlu"
+            strCatPlu = "SELECT * FROM vwCatPlu ORDER BY aPlu"
             dapCatPlu.SelectCommand = New SqlClient.SqlCommand(strCatPlu, cnnBDANV)
             dasCatPlu = New DataSet
             dapCatPlu.Fill(dasCatPlu, "tblCatPlu")
@@ -521,8 +523,8 @@ Public Class frmAnv_MeseroCancPro
                             Me.PBar1.PerformStep()
                             strPlu = davVod.Item(intI)("aPlu")
                             For intJ = 0 To davCatPlu.Count - 1
-                                ' Carga_CatPlus selects vwCatPlu without ORDER BY. The early exit
-                                ' below finds a match only if the rows come in ascending aPlu
+                                ' Carga_CatPlus selects vwCatPlu ordered by aPlu. The early exit
+                                ' below relies on the rows coming in ascending aPlu
                                 ' order.
                                 If strPlu = davCatPlu.Item(intJ)("aPlu") Then
                                     strNomLar = davCatPlu.Item(intJ)("aNol").Trim
@@ -566,6 +568,7 @@ Public Class frmAnv_MeseroCancPro
                     strActividad = "Reporte: Cancelaciones por gerente por PLU del " & dtpFechaIni.Value.Date.ToShortDateString & " al " & dtpFechaFin.Value.Date.ToShortDateString
                     Call Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
         End Select
     End Sub
@@ -576,6 +579,7 @@ Public Class frmAnv_MeseroCancPro
         mTipRep = 7
         Dim frmReport As New frmAnv_Correcciones
         frmReport.ShowDialog()
+        frmReport.Dispose()
         ' Puts back the report number this screen uses for its grid report after the corrections
         ' screen changed it.
         modRep = 19
