@@ -269,7 +269,7 @@ Public Class frmAnv_MroCat
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
@@ -519,6 +519,7 @@ Public Class frmAnv_MroCat
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
