@@ -230,7 +230,7 @@ Public Class frmAnv_MroPlu
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
@@ -327,7 +327,7 @@ Public Class frmAnv_MroPlu
         If decTot(4) <> 0 Then
             lblPplu.Text = Format(decTot(3) / decTot(4), "#,##0.00").ToString   'total/plus
         Else
-            lblPlus.Text = ""
+            lblPplu.Text = ""
         End If
     End Sub
 
