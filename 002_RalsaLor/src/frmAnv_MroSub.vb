@@ -128,7 +128,7 @@ Public Class frmAnv_MroSub
         ' The key is padded to five characters to match chars 1-5 of the CSV line and the aPlu
         ' value. For example, "12" becomes "12" plus three spaces. MaxLength 3 keeps the pad count
         ' at two or more.
-        strNumPlu = Trim(Me.txtPlu.Text) & StrDup(5 - Len(Me.txtPlu.Text), " ")
+        strNumPlu = Trim(Me.txtPlu.Text) & StrDup(5 - Len(Trim(Me.txtPlu.Text)), " ")
         Asignar_nombreCompleto()
         Procesa_grid()
         lblDescripcion.Text = strNomPlu
@@ -247,7 +247,9 @@ Public Class frmAnv_MroSub
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then
+                darDatos.Close()
+            End If
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
