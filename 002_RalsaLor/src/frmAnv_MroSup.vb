@@ -119,7 +119,7 @@ Public Class frmAnv_MroSup
     Private Sub txtPlu_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPlu.TextChanged
         ' Pads the code to five characters so it matches the fixed-width codes, e.g. "3" becomes
         ' "3    " to equal a five-character aPlu value or the first five characters of a CSV line.
-        strNumPlu = Me.txtPlu.Text.Trim & StrDup((5 - Len(Me.txtPlu.Text)), " ")
+        strNumPlu = Me.txtPlu.Text.Trim & StrDup(Math.Max(0, 5 - Len(Me.txtPlu.Text)), " ")
         Call Asignar_nombreCompleto()
         Call Procesa_grid()
         Me.lblDescripcion.Text = strNomPlu
@@ -174,7 +174,7 @@ Public Class frmAnv_MroSup
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " & Me.PreparaStr(Me.dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & Me.PreparaStr(Me.dtpFechaFin.Value.ToShortDateString) & ")"
         ' Blank fields are left out of the filter, so a NULL comparison never reaches RowFilter.
-        If Me.txtMro.Text = "" Then
+        If Me.txtMro.Text.Trim = "" Then
             If Me.txtPlu.Text = "" Then
                 strFiltro = strFilFecha
             Else
@@ -232,7 +232,7 @@ Public Class frmAnv_MroSup
             MessageBox.Show(Excep.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
             cnnBDAnvMro.Close()
             cnnBDAnvMro.Dispose()
         End Try
@@ -463,7 +463,7 @@ Public Class frmAnv_MroSup
             Call Registra_seguridad()
 
         Catch Excep As Exception
-
+            MessageBox.Show(Excep.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
