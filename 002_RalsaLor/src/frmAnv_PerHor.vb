@@ -311,10 +311,10 @@ Public Class frmAnv_PerHor
             Grabar_Original()
             Exhibe_grid()
             Procesa_grid()
+            strTipo = "M"
+            strActividad = "Modificación: Se instaló reporte original anual por hora concentrado"
+            Registra_seguridad()
         End If
-        strTipo = "M"
-        strActividad = "Modificación: Se instaló reporte original anual por hora concentrado"
-        Registra_seguridad()
     End Sub
 
     Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click
@@ -332,12 +332,12 @@ Public Class frmAnv_PerHor
             frmAnv_ImpReportes.ShowDialog()
             frmAnv_ImpReportes.Dispose()
             ' The audit entry is written only if the print dialog closes without an exception.
-            ' Exceptions here are swallowed.
+            ' Exceptions here are shown to the user.
             strTipo = "R"
             strActividad = "Reporte: Catálogo de reporte anual por hora concentrado"
             Registra_seguridad()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
