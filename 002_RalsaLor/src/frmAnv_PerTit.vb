@@ -636,10 +636,11 @@ Public Class frmAnv_PerTit
             Grabar_Original()
             Exhibe_grid()
             Procesa_grid()
+            Call Actualizar_Locs()
+            strTipo = "M"
+            strActividad = "Modificación: Se instaló reporte original anual analítico concentrado"
+            Call Registra_seguridad()
         End If
-        strTipo = "M"
-        strActividad = "Modificación: Se instaló reporte original anual analítico concentrado"
-        Call Registra_seguridad()
     End Sub
 
     Private Sub NuevoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripButton.Click
@@ -662,11 +663,12 @@ Public Class frmAnv_PerTit
             FrmImpRep.Dispose()
 
             ' The print is logged only after the print dialog closes without an exception.
-            ' Exceptions are ignored and nothing is logged.
+            ' Exceptions are reported and nothing is logged.
             strTipo = "R"
             strActividad = "Reporte: Catálogo de reporte anual analítico concentrado"
             Call Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
 End Class
