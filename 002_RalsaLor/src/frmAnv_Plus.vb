@@ -139,7 +139,7 @@ Public Class frmAnv_Plus
         ' The code is padded to 5 characters so it compares equal to the first 5 characters of a
         ' file line and to the catalog code. MaxLength 5 on txtPlu keeps the pad count from going
         ' negative.
-        strNumPlu = txtPlu.Text.Trim & StrDup(5 - Len(txtPlu.Text), " ")
+        strNumPlu = txtPlu.Text.Trim & StrDup(5 - Len(txtPlu.Text.Trim), " ")
         Asignar_nombreCompleto()
         Procesa_grid()
         modPlu = txtPlu.Text.Trim
@@ -450,6 +450,7 @@ Public Class frmAnv_Plus
                     strActividad = "Reporte: Ventas por plu"
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
             ' blnSku is True, so this branch runs when the SKU box is checked.
