@@ -449,7 +449,7 @@ Public Class frmAnv_PlusCat
     End Sub
 
     Private Sub ImprimirToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImprimirToolStripButton1.Click
-        Dim frmImprimir As RalsaLor.frmAnv_ImpReportes
+        Dim frmImprimir As RalsaLor.frmAnv_ImpReportes = Nothing
         Try
             ' The report number and the filtered view are handed over through module variables
             ' before the print dialog opens.
@@ -464,7 +464,9 @@ Public Class frmAnv_PlusCat
             Registra_seguridad()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If frmImprimir IsNot Nothing Then frmImprimir.Dispose()
         End Try
 
     End Sub
