@@ -540,6 +540,8 @@ Public Class frmAnv_PlusSub
 
 
         Catch myException As Exception
+            'error
+            MessageBox.Show(myException.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
