@@ -456,6 +456,11 @@ Public Class frmAnv_PlusSup
             strActividad = "Reporte: Ventas por supercatgoria"
             Registra_seguridad()
         Catch exc As Exception
+            strMsgLog = "frmAnv_PlusSup - Imprimir_Reporte - " & exc.Message
+            Grabar_ErrLog()
+            If mMet <> 1 Then
+                System.Windows.Forms.MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End Try
     End Sub
     Private Sub Grabar_ErrLog()
