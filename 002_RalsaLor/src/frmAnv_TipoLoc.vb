@@ -303,16 +303,17 @@ Public Class frmAnv_TipoLoc
             modRep = 10
             ' The print form gets the filtered view, so it prints exactly what the grid shows.
             modDataView = davVenta
-            Dim forma As New frmAnv_ImpReportes
-            forma.ShowDialog()
-            forma.Dispose()
+            Using forma As New frmAnv_ImpReportes
+                forma.ShowDialog()
+            End Using
             ' The print is only logged once the dialog has closed. Any exception skips the log and
-            ' is swallowed.
+            ' is shown to the user.
             strTipo = "R"
             strActividad = "Reporte: Ventas por tipo y localización"
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
