@@ -176,9 +176,9 @@ Partial Public Class frmAnv_VentasHora
                 strFiltro = strFilLoc & " AND " & strFilFecha
         End Select
         ' Index 0 of cmbHora is a blank entry, meaning all hours. When an hour is chosen the
-        ' filter becomes hour AND date only, replacing the location part.
+        ' hour condition is added to the location and date filter.
         If cmbHora.SelectedIndex <> 0 Then
-            strFiltro = strFilHor & " AND " & strFilFecha
+            strFiltro = strFiltro & " AND " & strFilHor
         End If
         ' Before Exhibe_grid loads the view the table is empty, so events raised during start-up
         ' only clear the totals and leave the filter unset.
