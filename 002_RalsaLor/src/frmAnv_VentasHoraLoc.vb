@@ -353,6 +353,7 @@ Public Class frmAnv_VentasHoraLoc
             dtpFechaFin.Text = datFecha2.ToShortDateString
 
         Catch ex As Exception                                 'Atrapa errores 
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cnnBDAnvFec.Close()
             cnnBDAnvFec.Dispose()
@@ -444,6 +445,7 @@ Public Class frmAnv_VentasHoraLoc
             strActividad = "Reporte: Ventas por hora"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
