@@ -139,7 +139,7 @@ Public Class frmSeg_ConsultarUsuarios
             Registra_seguridad()
 
         Catch excepcionComparacion As Exception
-
+            MessageBox.Show("Error al imprimir reporte:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
