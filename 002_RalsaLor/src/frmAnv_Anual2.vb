@@ -284,6 +284,7 @@ Public Class frmAnv_Anual2
             Registra_seguridad()
 
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 

@@ -405,6 +405,7 @@ Public Class frmAnv_AnualConc
             Registra_seguridad()
             grdVenta.Select(intS)
         Catch eOpen As Exception
+            MessageBox.Show(eOpen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 

@@ -559,6 +559,7 @@ Public Class frmAnv_AnualConc2
             strActividad = "Reporte: Anual analítico concentrado. " & modTitRep & ". " & modTitRep2
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -597,6 +598,7 @@ Public Class frmAnv_AnualConc2
             ' Restores the row that was current before the dialog.
             grdVenta.Select(intS)
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -633,6 +635,7 @@ Public Class frmAnv_AnualConc2
             Registra_seguridad()
             grdVenta.Select(intS)
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class

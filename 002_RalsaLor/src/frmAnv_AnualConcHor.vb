@@ -385,6 +385,7 @@ Public Class frmAnv_AnualConcHor
             Call Registra_seguridad()
 
         Catch ExceptionErr As Exception
+            MessageBox.Show(ExceptionErr.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -432,6 +433,7 @@ Public Class frmAnv_AnualConcHor
 
             grdVenta.Select(intS)
         Catch ExceptionErr As Exception
+            MessageBox.Show(ExceptionErr.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         ' Puts modRep back to the value the print button uses.
@@ -477,6 +479,7 @@ Public Class frmAnv_AnualConcHor
 
             grdVenta.Select(intS)
         Catch ExceptionErr As Exception
+            MessageBox.Show(ExceptionErr.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 

@@ -876,6 +876,7 @@ Public Class frmAnv_AnualConcPlu
                     ' exception.
                     Registra_seguridad()
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case True
                 modRep = 76
@@ -900,6 +901,7 @@ Public Class frmAnv_AnualConcPlu
                     strActividad = "Reporte: Ventas por semana categoría-plu. "
                     Registra_seguridad()
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Exhibe_grid()
                 Procesa_grid()
@@ -948,6 +950,7 @@ Public Class frmAnv_AnualConcPlu
             grdVenta.Select(intS)
 
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -992,6 +995,7 @@ Public Class frmAnv_AnualConcPlu
             grdVenta.Select(intS)
 
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -200,6 +200,7 @@ Public Class frmAnv_ConsultarCat
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub

@@ -1398,6 +1398,7 @@ Public Class frmAnv_ConsultarRepPerCompAnual
             grdCdx.Select(intS)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 

@@ -99,6 +99,7 @@ Public Class frmAnv_ConsultarSub
             strActividad = "Reporte: Catálogo de Subcategorías"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -99,6 +99,7 @@ Public Class frmAnv_ConsultarSup
             strActividad = "Reporte: Catálogo de Supercategorías"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -226,6 +226,7 @@ Public Class frmAnv_CortYcanLoc
             strTipo = "R"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

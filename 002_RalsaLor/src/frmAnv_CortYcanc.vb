@@ -251,6 +251,7 @@ Public Class frmAnv_CortYcanc
             strTipo = "R"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -259,6 +259,7 @@ Public Class frmAnv_DetalleLoc
             strActividad = strAct
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

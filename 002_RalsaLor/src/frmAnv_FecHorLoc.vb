@@ -248,6 +248,7 @@ Public Class frmAnv_FecHorLoc
             strTipo = "R"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -225,6 +225,7 @@ Public Class frmAnv_FecLoc
             strActividad = strAct
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

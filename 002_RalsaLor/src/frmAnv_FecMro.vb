@@ -276,6 +276,7 @@ Public Class frmAnv_FecMro
             strActividad = strAct
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -666,6 +666,7 @@ Public Class frmAnv_FecMroPlu
             Call Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         ' Reloading after printing replaces davVenta, so a group narrowing is no longer shown,
@@ -688,6 +689,7 @@ Public Class frmAnv_FecMroPlu
             Call Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub

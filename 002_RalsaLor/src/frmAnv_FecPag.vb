@@ -1242,6 +1242,7 @@ Public Class frmAnv_FecPag
             strActividad = "Reporte: Gráfica de ventas por plu resúmen - Barras"
             Call Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -1256,6 +1257,7 @@ Public Class frmAnv_FecPag
             strActividad = "Reporte: Gráfica de ventas por plu resúmen - Pastel"
             Call Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

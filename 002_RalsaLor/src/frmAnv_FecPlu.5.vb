@@ -541,6 +541,7 @@ Partial Public Class frmAnv_FecPlu
 
             Registra_seguridad()
         Catch exi As Exception
+            MessageBox.Show(exi.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

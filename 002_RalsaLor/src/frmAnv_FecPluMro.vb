@@ -607,6 +607,7 @@ Partial Public Class frmAnv_FecPluMro
             Registra_seguridad()
 
         Catch Exc As Exception
+            MessageBox.Show(Exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -624,6 +625,7 @@ Partial Public Class frmAnv_FecPluMro
             Registra_seguridad()
 
         Catch Exc As Exception
+            MessageBox.Show(Exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class

@@ -521,6 +521,7 @@ Public Class frmAnv_FecSub
             strActividad = "Reporte: Ventas por subcategoría resúmen"  '04/07/2016
             Call Registra_seguridad()
         Catch objError As Exception
+            MessageBox.Show(objError.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -538,6 +539,7 @@ Public Class frmAnv_FecSub
             strActividad = "Reporte: Gráfica de ventas por subcategoría resúmen - Barras"  '04/07/2016
             Call Registra_seguridad()
         Catch objError As Exception
+            MessageBox.Show(objError.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -555,6 +557,7 @@ Public Class frmAnv_FecSub
             strActividad = "Reporte: Gráfica de ventas por subcategoría resúmen - Pastel"  '04/07/2016
             Call Registra_seguridad()
         Catch objError As Exception
+            MessageBox.Show(objError.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub

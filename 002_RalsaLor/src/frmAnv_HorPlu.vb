@@ -239,6 +239,7 @@ Public Class frmAnv_HorPlu
             strActividad = "Reporte: " & Me.Text.Substring(Me.Text.IndexOf("Ventas"))
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

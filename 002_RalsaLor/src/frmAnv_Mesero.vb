@@ -443,6 +443,7 @@ Public Class frmAnv_Mesero
             strActividad = "Reporte: Ventas por empleado"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -503,6 +503,7 @@ Public Class frmAnv_MeseroCancPro
                     strActividad = "Reporte: Cancelaciones y propinas por empleado"
                     Call Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case True
                 Try

@@ -487,6 +487,7 @@ Public Class frmAnv_MroPlu
             Registra_seguridad()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -504,6 +504,7 @@ Public Class frmAnv_MroSub
             strActividad = "Reporte: Ventas de empleados por subcategoría"
             Module1.Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

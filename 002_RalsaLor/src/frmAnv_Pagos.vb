@@ -224,6 +224,7 @@ Public Class frmAnv_Pagos
             strActividad = "Reporte: Formas de pago por día - " & cmbRep.Text
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -231,6 +231,7 @@ Public Class frmAnv_PagosLoc
             strActividad = "Reporte: Formas de pago por día y localización - " & cmbRep.Text
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

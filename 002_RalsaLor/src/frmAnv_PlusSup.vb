@@ -528,6 +528,7 @@ Public Class frmAnv_PlusSup
             strActividad = "Reporte: Ventas por supercatgoria"
             Registra_seguridad()
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -223,6 +223,7 @@ Public Class frmAnv_RepProVta
             strActividad = "Reporte: Promotores de Venta " & Me.Text.Substring(Me.Text.LastIndexOf("- ") + 2)
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

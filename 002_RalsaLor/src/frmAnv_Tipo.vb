@@ -360,6 +360,7 @@ Public Class frmAnv_Tipo
                     ' this branch are not shown.
                     Registra_seguridad()
                 Catch excp As Exception
+                    MessageBox.Show(excp.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
 
@@ -382,6 +383,7 @@ Public Class frmAnv_Tipo
                     strActividad = "Reporte: Ventas por tipo de venta"
                     Registra_seguridad()
                 Catch excp As Exception
+                    MessageBox.Show(excp.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
                 Inicializar_campos()

@@ -401,6 +401,7 @@ Partial Public Class frmAnv_VentasHora
             strActividad = "Reporte: Ventas por hora"
             Registra_seguridad()
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

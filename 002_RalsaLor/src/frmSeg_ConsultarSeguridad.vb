@@ -129,6 +129,7 @@ Public Class frmSeg_ConsultarSeguridad
             strActividad = "Reporte: Bitácora de seguridad"
             Registra_seguridad()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
