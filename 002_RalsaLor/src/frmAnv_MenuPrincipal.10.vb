@@ -297,9 +297,13 @@ Partial Public Class frmAnv_MenuPrincipal
         ' Draw the result onto the output bitmap.
         ReDim Preserve par_pts(2)
         gr_out.DrawImage(bm_in, par_pts)
+        gr_out.Dispose()
+        bm_in.Dispose()
 
         ' Display the result.
+        Dim img_old As Image = PicLogo.Image
         PicLogo.Image = bm_out
+        If img_old IsNot Nothing Then img_old.Dispose()
         If intIr > 360 Then
             Timer1.Enabled = False
             intIr = 1
