@@ -254,4 +254,20 @@ Module Module1
         claRegSeg.Registra_Seguridad()
     End Sub
 
+    ''' <summary>
+    ''' Encierra entre corchetes *, %, [ y ], para que un texto tecleado en un filtro LIKE de
+    ''' DataView se compare tal cual.
+    ''' </summary>
+    Public Function EscapaLike(ByVal strValor As String) As String
+        Dim sbValor As New System.Text.StringBuilder
+        For Each chrValor As Char In strValor
+            If chrValor = "["c OrElse chrValor = "]"c OrElse chrValor = "*"c OrElse chrValor = "%"c Then
+                sbValor.Append("[").Append(chrValor).Append("]")
+            Else
+                sbValor.Append(chrValor)
+            End If
+        Next
+        Return sbValor.ToString
+    End Function
+
 End Module

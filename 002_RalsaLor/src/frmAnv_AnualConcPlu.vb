@@ -255,7 +255,7 @@ Public Class frmAnv_AnualConcPlu
     Private Sub Ejecuta_Proceso()
 
         ' LIKE with a trailing * is a prefix match: "12" keeps 12, 120, 1234 and so on.
-        strFilPlu = "(aPlu LIKE " & PreparaStr(txtPlu.Text & "*") & ")"
+        strFilPlu = "(aPlu LIKE " & PreparaStr(EscapaLike(txtPlu.Text) & "*") & ")"
         ' aLoc exists only in the single-location queries, so this filter is applied only when a
         ' location is chosen.
         strFilLoc = "(aLoc = " & PreparaStr(cmbLoc.SelectedItem) & ")"

@@ -96,12 +96,7 @@ Public Class frmAnv_ConsultarCatPlus
         Dim strTextoNombre As String
         ' Quotes are doubled because the text goes inside a quoted RowFilter literal, and the
         ' asterisks on both sides match the typed text anywhere in the long name.
-        strTextoNombre = Replace(txtNombre.Text, "'", "''")
-        Dim strEsc As String = ""
-        For Each chrC As Char In strTextoNombre
-            If "[]*%".IndexOf(chrC) <> -1 Then strEsc += "[" + chrC + "]" Else strEsc += chrC
-        Next
-        strTextoNombre = strEsc
+        strTextoNombre = EscapaLike(Replace(txtNombre.Text, "'", "''"))
 
 
         'Filtro

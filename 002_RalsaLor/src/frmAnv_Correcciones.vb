@@ -186,7 +186,7 @@ Public Class frmAnv_Correcciones
     Private Sub Ejecuta_Proceso()
         ' RowFilter LIKE with a trailing * is a prefix match, e.g. "12" gives (aGer LIKE '12*'),
         ' which also matches 120 and 1234.
-        strFilMro = "(aGer LIKE " & PreparaStr(txtMro.Text & "*") & ")"
+        strFilMro = "(aGer LIKE " & PreparaStr(EscapaLike(txtMro.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' Both ends are inclusive. The dates are compared as short-date strings in the DataView

@@ -92,7 +92,7 @@ Public Class frmAnv_FecCat
     Private Sub Ejecuta_Proceso()
 
         If txtPlu.Text <> "" Then                                                       'filtro por categoría
-            strFiltro = "(aPlu LIKE " + PreparaStr((txtPlu.Text) + "*") + ")"
+            strFiltro = "(aPlu LIKE " + PreparaStr(EscapaLike(txtPlu.Text) + "*") + ")"
             If datVenta.Rows.Count <> 0 Then davVenta.RowFilter = strFiltro             'verifica si se asignó un valor al filtro
         Else
             strFiltro = ""

@@ -252,7 +252,7 @@ Public Class frmAnv_FecMroPlu
         ' Prefix match on the typed plu: "12" gives (aPlu LIKE '12*') and keeps every code
         ' starting with 12. The filter is applied to the view only when a plu is typed, but the
         ' string is always kept in modStrFiltro.
-        strFilPlu = "(aPlu LIKE " & PreparaStr(txtPlu.Text & "*") & ")"
+        strFilPlu = "(aPlu LIKE " & PreparaStr(EscapaLike(txtPlu.Text) & "*") & ")"
 
         If txtPlu.Text <> "" Then
             strFiltro = strFilPlu

@@ -699,7 +699,7 @@ Public Class frmAnv_FecPag
         strFilTipo = "(aTip = " & PreparaStr(strTip & "") & ")"
 
         ' The filter is a prefix match: typing "12" keeps codes that start with "12".
-        strFilPlu = "(aPlu LIKE " & PreparaStr(txtPlu.Text + "*") & ")"
+        strFilPlu = "(aPlu LIKE " & PreparaStr(EscapaLike(txtPlu.Text) + "*") & ")"
 
         If txtPlu.Text <> "" Then
             If strFiltro = "" Then

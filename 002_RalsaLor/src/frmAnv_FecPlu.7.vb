@@ -357,7 +357,7 @@ Partial Public Class frmAnv_FecPlu
     ''' </summary>
     Private Sub Procesa_grid()
         strFiltro = ""
-        If txtPlu.Text <> "" Then strFiltro = "(aPlu LIKE " & PreparaStr(txtPlu.Text + "*") & ")"
+        If txtPlu.Text <> "" Then strFiltro = "(aPlu LIKE " & PreparaStr(EscapaLike(txtPlu.Text) + "*") & ")"
         Select Case cmbTipo.SelectedIndex
             Case 0, 1, 2
                 strTip = Mid("ABO", cmbTipo.SelectedIndex + 1, 1)
@@ -459,7 +459,7 @@ Partial Public Class frmAnv_FecPlu
             drTip.Item("aTot") = drTip.Item("aTot") + dr2.Item("aTot")
         Next
         modDataView = datTip.DefaultView
-        If txtCat.Text <> "" Then modDataView.RowFilter = "(aSub LIKE " & PreparaStr(txtCat.Text + "*") & ")"
+        If txtCat.Text <> "" Then modDataView.RowFilter = "(aSub LIKE " & PreparaStr(EscapaLike(txtCat.Text) + "*") & ")"
     End Sub
 
     ''' <summary>
@@ -476,7 +476,7 @@ Partial Public Class frmAnv_FecPlu
             dr2.Item("aNol") = Nombre_Cat(dr2.Item("aPlu"))
         Next
         modDataView = datCatC.DefaultView
-        If txtCat.Text <> "" Then modDataView.RowFilter = "(aPlu LIKE " & PreparaStr(txtCat.Text + "*") & ")"
+        If txtCat.Text <> "" Then modDataView.RowFilter = "(aPlu LIKE " & PreparaStr(EscapaLike(txtCat.Text) + "*") & ")"
     End Sub
 
     ''' <summary>

@@ -239,7 +239,7 @@ Partial Public Class frmAnv_FecPluMro
     Private Sub Ejecuta_Proceso()
         'Procest el grid, filtrando un usuario
 
-        strFilMro = "(aMro LIKE " + PreparaStr(txtMro.Text + "*") + ")"
+        strFilMro = "(aMro LIKE " + PreparaStr(EscapaLike(txtMro.Text) + "*") + ")"
 
         ' FILTROS ( MESERO)
         If txtMro.Text <> "" Then

@@ -383,18 +383,6 @@ Public Class frmAnv_FecSub
         End If
     End Function
 
-    Private Function EscapaLike(ByVal strValor As String) As String
-        Dim sbValor As New System.Text.StringBuilder
-        For Each chrValor As Char In strValor
-            If chrValor = "["c OrElse chrValor = "]"c OrElse chrValor = "*"c OrElse chrValor = "%"c Then
-                sbValor.Append("[").Append(chrValor).Append("]")
-            Else
-                sbValor.Append(chrValor)
-            End If
-        Next
-        Return sbValor.ToString
-    End Function
-
     Private Sub Asignar_nombreCompleto()  '06/11/08
 
         strNomPlu = ""      'Acumula el nombre del plu

@@ -187,7 +187,7 @@ Public Class frmAnv_FecSup
         If txtPlu.Text <> "" Then                                                       'filtro por plu
             ' Prefix match on the code. With "3" the filter is (aPlu LIKE '3*'). PreparaStr never
             ' returns NULL here because "*" is always appended.
-            strFilPlu = "(aPlu LIKE " + PreparaStr((txtPlu.Text) + "*") + ")"
+            strFilPlu = "(aPlu LIKE " + PreparaStr(EscapaLike(txtPlu.Text) + "*") + ")"
             strFiltro = strFilPlu
             ' The else branch leaves RowFilter alone. It relies on Exhibe_grid having just built a
             ' fresh view with no filter, which every caller of Procesa_grid does first.

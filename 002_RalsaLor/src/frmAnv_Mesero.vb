@@ -385,18 +385,6 @@ Public Class frmAnv_Mesero
         End If
     End Function
 
-    Private Function EscapaLike(ByVal strValor As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In strValor
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                sb.Append("[").Append(c).Append("]")
-            Else
-                sb.Append(c)
-            End If
-        Next
-        Return sb.ToString
-    End Function
-
     Private Sub Asignar_nombreCompleto()
         strNomPlu = ""
         Try

@@ -251,7 +251,7 @@ Public Class frmAnv_MeseroCancPro
     End Sub
     Private Sub Ejecuta_Proceso()
         ' The RowFilter wildcard makes this a prefix match, so "12" also matches "120" and "1234".
-        strFilMro = "(aMro LIKE " & PreparaStr(txtMro.Text & "*") & ")"
+        strFilMro = "(aMro LIKE " & PreparaStr(EscapaLike(txtMro.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' The grid filter compares aFec with the pickers' short date text in the current culture.

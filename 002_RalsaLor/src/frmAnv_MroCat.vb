@@ -200,7 +200,7 @@ Public Class frmAnv_MroCat
         strFilMro = "(aMro = " & PreparaStr(txtMro.Text) & ")"
         ' The category filter is a prefix match. "3" becomes (aCat LIKE '3*') and also matches
         ' categories 30 to 39.
-        strFilPlu = "(aCat LIKE " & PreparaStr(txtPlu.Text + "*") & ")"
+        strFilPlu = "(aCat LIKE " & PreparaStr(EscapaLike(txtPlu.Text) + "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"

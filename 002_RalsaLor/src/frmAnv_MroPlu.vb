@@ -168,7 +168,7 @@ Public Class frmAnv_MroPlu
         strFilMro = "(aMro = " & PreparaStr(txtMro.Text) & ")"
         ' RowFilter LIKE with a trailing "*" is a prefix match, so "12" also lists "120" and
         ' "1234".
-        strFilPlu = "(aPlu LIKE " & PreparaStr(txtPlu.Text & "*") & ")"
+        strFilPlu = "(aPlu LIKE " & PreparaStr(EscapaLike(txtPlu.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 

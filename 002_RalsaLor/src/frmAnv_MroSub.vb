@@ -182,7 +182,7 @@ Public Class frmAnv_MroSub
         strFilMro = "(aMro = " & PreparaStr(Me.txtMro.Text) & ")"
         ' "*" is the DataView wildcard, so this is a prefix match: "1" selects subcategories 1,
         ' 10, 12 and so on.
-        strFilPlu = "(aSub LIKE " & PreparaStr(Me.txtPlu.Text & "*") & ")"
+        strFilPlu = "(aSub LIKE " & PreparaStr(EscapaLike(Me.txtPlu.Text) & "*") & ")"
         strFecha1 = Format(Me.dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(Me.dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " & PreparaStr(Me.dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & PreparaStr(Me.dtpFechaFin.Value.ToShortDateString) & ")"

@@ -169,7 +169,7 @@ Public Class frmAnv_MroSup
         ' apostrophes and turns a blank value into NULL.
         strFilMro = "(aMro = " & PreparaStr(Me.txtMro.Text) & ")"
         ' The trailing * makes this a prefix match on the supercategory code.
-        strFilPlu = "(aSup LIKE " & PreparaStr(Me.txtPlu.Text & "*") & ")"
+        strFilPlu = "(aSup LIKE " & PreparaStr(EscapaLike(Me.txtPlu.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " & Me.PreparaStr(Me.dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & Me.PreparaStr(Me.dtpFechaFin.Value.ToShortDateString) & ")"

@@ -162,7 +162,7 @@ Public Class frmAnv_Plus
         ' LIKE with a trailing "*" keeps every code that starts with the typed text. PreparaStr
         ' turns a blank value into the bare word NULL, which is why an empty box uses the date
         ' filter alone below.
-        strFilPlu = "(aplPlu LIKE " & PreparaStr(txtPlu.Text & "*") & ")"
+        strFilPlu = "(aplPlu LIKE " & PreparaStr(EscapaLike(txtPlu.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' aplFec is compared to the pickers' short date text, so the filter follows the current

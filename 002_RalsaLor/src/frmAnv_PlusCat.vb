@@ -171,7 +171,7 @@ Public Class frmAnv_PlusCat
     Private Sub Ejecuta_Proceso()
 
         ' Arma strFiltro
-        strFilPlu = "(acCat LIKE " & PreparaStr(Me.txtPlu.Text + "*") & ")"
+        strFilPlu = "(acCat LIKE " & PreparaStr(EscapaLike(Me.txtPlu.Text) + "*") & ")"
         strFecha1 = Format(Me.dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(Me.dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(acFec >= " & PreparaStr(Me.dtpFechaIni.Value.ToShortDateString) & " AND acFec <= " & PreparaStr(Me.dtpFechaFin.Value.ToShortDateString) & ")"

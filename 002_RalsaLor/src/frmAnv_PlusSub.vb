@@ -206,7 +206,7 @@ Public Class frmAnv_PlusSub
 
     Private Sub Ejecuta_Proceso()
         'Selecciona plu
-        strFilPlu = "(abSub" & " LIKE " & PreparaStr(txtPlu.Text & "*") & ")"
+        strFilPlu = "(abSub" & " LIKE " & PreparaStr(EscapaLike(txtPlu.Text) & "*") & ")"
 
         'Selecciona por rango de fechas
         strFecha1 = Format(CType(dtpFechaIni.Value, Date).Date, "yyyyMMdd")

@@ -201,7 +201,7 @@ Public Class frmAnv_PlusSup
         ' The trailing * makes this a prefix match on asSup. PreparaStr doubles any quote, so a
         ' typed ' cannot break the filter string. This filter is used only when txtPlu is not
         ' blank, because PreparaStr would turn a blank value into NULL.
-        strFilPlu = "(asSup LIKE " & PreparaStr(txtPlu.Text & "*") & ")"
+        strFilPlu = "(asSup LIKE " & PreparaStr(EscapaLike(txtPlu.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
