@@ -13,6 +13,7 @@ Public Class frmAnv_ConsultarRepPerCompAnual
 
     Dim cnnBDAnv As SqlConnection = New SqlConnection             ' Conexión con la Base de Datos 
     Dim cnnBDAnvSum As SqlConnection = New SqlConnection             ' Conexión con la Base de Datos 
+    Dim bolErrSum As Boolean
     Dim cnnBDAnvRef As SqlConnection = New SqlConnection             ' Conexión con la Base de Datos 
     Dim cnnBDAnvSum2 As SqlConnection = New SqlConnection             ' Conexión con la Base de Datos 
     Dim cnnBDAnvCdx5 As SqlConnection = New SqlConnection              ' Conexión con la Base de Datos 
@@ -413,6 +414,7 @@ Public Class frmAnv_ConsultarRepPerCompAnual
     ''' </summary>
     Private Sub Calcular_Ventas()
 
+        bolErrSum = False
         Inicializar_TotalesPorGrupo()
 
         ' Recorrer el grid para obtener las cuentas que le
@@ -711,9 +713,12 @@ Public Class frmAnv_ConsultarRepPerCompAnual
             End If
 
         Catch ex As Exception
-            ' Any query error also yields zero, so a failed sum shows as no sales for that row and
-            ' year.
+            ' Any query error also yields zero, and its error is shown once per year.
             decSum = 0
+            If Not bolErrSum Then
+                bolErrSum = True
+                MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End Try
 
     End Sub

@@ -685,7 +685,7 @@ Public Class frmAnv_FecPag
         Finally
             cmdRec.Dispose()
             dapRec.Dispose()
-            darRec.Close()
+            If darRec IsNot Nothing Then darRec.Close()
         End Try
     End Sub
 
@@ -1068,7 +1068,7 @@ Public Class frmAnv_FecPag
         Finally
             cmdBas.Dispose()
             dapBas.Dispose()
-            darBas.Close()
+            If darBas IsNot Nothing Then darBas.Close()
         End Try
     End Sub
 

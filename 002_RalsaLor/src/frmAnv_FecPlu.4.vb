@@ -127,7 +127,7 @@ Partial Public Class frmAnv_FecPlu
         Finally
             cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDOpePrm.Close()
             cnnBDOpePrm.Dispose()
 

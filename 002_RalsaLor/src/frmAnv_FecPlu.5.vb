@@ -620,6 +620,7 @@ Partial Public Class frmAnv_FecPlu
                 Cursor.Current = Cursors.Default
             End If
             Asignar_Sta()
+            Procesa_grid()
         End If
     End Sub
 

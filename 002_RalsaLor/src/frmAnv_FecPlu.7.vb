@@ -215,14 +215,24 @@ Partial Public Class frmAnv_FecPlu
         If davVenta.Count <= 0 Then Exit Sub
         intMax = davVenta.Count
         Call Parametros_ProgressBar()
-        cnnBDOpe.ConnectionString = modstrcnnBDOpe
-        cnnBDOpe.Open()
-        cnnBDOpeCdxPru.ConnectionString = modstrcnnBDOpe
-        cnnBDOpeCdxPru.Open()
-        cnnBDOpeRec.ConnectionString = modstrcnnBDOpe
-        cnnBDOpeRec.Open()
-        cnnBDOpeBas.ConnectionString = modstrcnnBDOpe
-        cnnBDOpeBas.Open()
+        Try
+            cnnBDOpe.ConnectionString = modstrcnnBDOpe
+            cnnBDOpe.Open()
+            cnnBDOpeCdxPru.ConnectionString = modstrcnnBDOpe
+            cnnBDOpeCdxPru.Open()
+            cnnBDOpeRec.ConnectionString = modstrcnnBDOpe
+            cnnBDOpeRec.Open()
+            cnnBDOpeBas.ConnectionString = modstrcnnBDOpe
+            cnnBDOpeBas.Open()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            cnnBDOpe.Close()
+            cnnBDOpeCdxPru.Close()
+            cnnBDOpeRec.Close()
+            cnnBDOpeBas.Close()
+            PBar1.Visible = False
+            Exit Sub
+        End Try
 
         strErrCto = ""
         For intI = 0 To davVenta.Count - 1
@@ -317,7 +327,7 @@ Partial Public Class frmAnv_FecPlu
         Finally
             cmdRec.Dispose()
             dapRec.Dispose()
-            darRec.Close()
+            If darRec IsNot Nothing Then darRec.Close()
         End Try
     End Sub
 

@@ -175,10 +175,10 @@ Public Class frmAnv_FecSup
 
     Private Sub Procesa_grid()
 
-        Ejecuta_Proceso()                                                      'Determina el filtro
-        ' Runs after the totals are computed in Ejecuta_Proceso and before the view is bound to
+        ' Runs before the totals are computed in Ejecuta_Proceso and before the view is bound to
         ' the grid.
         Verifica_ImporteCero()
+        Ejecuta_Proceso()                                                      'Determina el filtro
         grdVenta.DataSource = davVenta
 
     End Sub
