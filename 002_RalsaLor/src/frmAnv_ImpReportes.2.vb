@@ -382,6 +382,7 @@ Partial Public Class frmAnv_ImpReportes
                                     Try
                                         cyrGra.ExportToDisk(ExportFormatType.PortableDocFormat, strReporte)
                                     Catch exc As Exception
+                                        mRep2 = ""
                                     End Try
                                     ' The form closes whichever name mTipGra selected.
                                     Me.Close()
@@ -542,6 +543,7 @@ Partial Public Class frmAnv_ImpReportes
                             Try
                                 cyrReporte4.ExportToDisk(ExportFormatType.PortableDocFormat, strReporte)
                             Catch exc As Exception
+                                mRep3 = ""
                             End Try
                             ' The form closes after the export attempt.
                             Me.Close()
@@ -801,6 +803,7 @@ Partial Public Class frmAnv_ImpReportes
                             Try
                                 cyrReporte11.ExportToDisk(ExportFormatType.PortableDocFormat, strReporte)
                             Catch exc As Exception
+                                mRep4 = ""
                             End Try
                             ' The form closes after the export attempt.
                             Me.Close()
@@ -1631,6 +1634,7 @@ Partial Public Class frmAnv_ImpReportes
                                     Try
                                         cySkus2.ExportToDisk(ExportFormatType.PortableDocFormat, strReporte)
                                     Catch exc As Exception
+                                        mRep1 = ""
                                     End Try
                                     ' The form closes after the export attempt.
                                     Me.Close()
@@ -2425,6 +2429,7 @@ Partial Public Class frmAnv_ImpReportes
                             Try
                                 cyrReporte66.ExportToDisk(ExportFormatType.PortableDocFormat, strReporte)
                             Catch exc As Exception
+                                mRep5 = ""
                             End Try
                             ' The form closes after the export attempt.
                             Me.Close()

@@ -270,7 +270,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         Catch Except As Exception
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
         'Calcula porcentaje de descuentos
         Try

@@ -81,7 +81,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
             dasCat.Dispose()
             ' The reader is closed on every path because the next lookup opens another reader on
             ' the same cnnBDPdv, and a connection without MARS allows only one open reader.
-            darCat.Close()
+            If darCat IsNot Nothing Then darCat.Close()
         End Try
     End Sub
     ''' <summary>
@@ -198,7 +198,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         Finally
             cmdIns.Dispose()
             dapIns.Dispose()
-            darIns.Close()
+            If darIns IsNot Nothing Then darIns.Close()
         End Try
     End Sub
     Private Sub Inicializar_VtaTipo()

@@ -297,7 +297,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         Catch exc As Exception
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
     End Sub
 #End Region

@@ -357,7 +357,7 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
 
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
 
     End Sub
