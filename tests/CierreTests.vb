@@ -229,7 +229,10 @@ Public Class CierreTests
     Public Sub AltaDePromotores_GuardaElPromotor()
         CuatroDias("BDAnv_000997_2024")
         Opcion(Of frmAnv_AltaRps)("ALtaDePromotores", Sub(f)
-                                                          f.txtClave.Text = "00077"
+                                                          f.txtClave.Text = "7"   'se teclea 7, 7 y Enter
+                                                          GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtClave, {New KeyEventArgs(Keys.D7)})
+                                                          f.txtClave.Text &= "7"
+                                                          Enter(f.txtClave)
                                                           f.cstrLoc1.Text = "MARIA LOPEZ"
                                                           f.GuardarToolStripButton.PerformClick()
                                                           f.Close()

@@ -108,14 +108,14 @@ Public Class ConcentradoTests
                                                                    Elegir(f.grdVenta, "aHor", "13")
                                                                    dtBarras = Imprime(f.GraficaBarrasToolStripButton, strBarras)
                                                                    f.cmbLoc.SelectedIndex = 2
-                                                                   strLoc2 = Renglones(f.grdVenta, "Mar + Abr <> 0", "aHor", "Mar", "Abr")
+                                                                   strLoc2 = Renglones(f.grdVenta, "Mar + Abr <> 0", "aHor", "Mar", "Abr", "aTot")
                                                                    f.Close()
                                                                End Sub)
         Assert.Equal("13 200 0 200|14 150 0 150|15 50 100 150|20 100 0 100|21 50 0 50", strTodas)
         Assert.StartsWith("cyrGrafAnualHoraConc" & Environment.NewLine, strBarras)
         Assert.Equal("200", CDec(Assert.Single(dtBarras.Rows.Cast(Of DataRow))!Mar).ToString("0.##"))
         'la localidad 2: la cuenta cobrada a medias en cortesía (21 h) y la del 6 de abril (15 h)
-        Assert.Equal("15 0 100|21 50 0", strLoc2)
+        Assert.Equal("15 0 100 100|21 50 0 50", strLoc2)
     End Sub
 
     Private Shared bolReporte As Boolean
@@ -145,10 +145,12 @@ Public Class ConcentradoTests
         ReportePersonalizado()
         Dim strPantalla = "", strOtraVez = "", strReporte = ""
         Dim dtImp As DataTable = Nothing
+        Dim bolGrafica As Boolean
         Opcion(Of frmAnv_ConsultarVtasPer3)("ConcRepAnual", Sub(f)
                                                                f.txtRep.Text = "001"
                                                                f.cmbMes.SelectedIndex = 3
                                                                f.CalcularToolStripButton1.PerformClick()
+                                                               bolGrafica = f.GraficaToolStripButton.Enabled
                                                                strPantalla = Renglones(f.grdCdx, "aTip <> '2'", "aPos", "a03", "a04", "a13")
                                                                dtImp = Imprime(f.ImprimirToolStripButton, strReporte)
                                                                f.txtRep.Text = ""
@@ -159,6 +161,7 @@ Public Class ConcentradoTests
                                                            End Sub)
         Const strEsperado As String = "002 5 1 6|003 5 1 6|004 5 0 5|005 5 0 5|006 10 0 10"
         Assert.Equal(strEsperado, strPantalla)
+        Assert.True(bolGrafica)   'calculado, se puede graficar
         Assert.Equal(strEsperado, strOtraVez)
         Assert.StartsWith("cyrRepPerAnual", strReporte)
         Assert.Equal(strEsperado, Renglones(dtImp, "aTip <> '2'", "aPos", "a03", "a04", "a13"))

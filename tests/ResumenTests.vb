@@ -136,4 +136,19 @@ Public Class ResumenTests
         Assert.Equal(strEsperado, Texto(v, strCol, "#aImp"))
     End Sub
 
+    ''' <summary>Un usuario sin acceso a importes (mPre 1) ve la venta neta en cero, como la rejilla.</summary>
+    <Theory>
+    <InlineData("ResumenPorSupercategoria")>
+    <InlineData("ResumenPorSubcategoria")>
+    Public Sub ResumenSinAccesoAImportes(strItem As String)
+        CuatroDias("BDAnv_000997_2024")
+        mPre = 1
+        Dim strNeta = ""
+        Opcion(Of Form)(strItem, Sub(f)
+                                     strNeta = Etiqueta(f, "lblVtaNeta")
+                                     f.Close()
+                                 End Sub)
+        Assert.Equal("0.00", strNeta)
+    End Sub
+
 End Class
