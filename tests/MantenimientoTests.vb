@@ -28,7 +28,7 @@ Public Class MantenimientoTests
             frm.GuardarToolStripButton.PerformClick()
             frm.Close()
         End Using
-        'Lectura como Leer_Parametros (001 frmAnv_MenuPrincipal.4.vb): por posición
+        'Lectura como Leer_Parametros (001 frmAnv_MenuPrincipal.Arranque.vb): por posición
         Using cnn As New SqlConnection(modstrcnnBDANV)
             cnn.Open()
             Dim cmd As New SqlCommand("SELECT * FROM AnvPrm WHERE AnvPrm_Clave= @Clave", cnn)

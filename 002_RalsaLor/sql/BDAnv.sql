@@ -1,5 +1,5 @@
 -- Base de datos BDAnv_<licencia>_<año>: lo que debe existir antes de que Verifica_Version
--- (frmAnv_MenuPrincipal.7.vb) corra sus pasos; lo que esos pasos crean no está aquí.
+-- (frmAnv_MenuPrincipal.Versiones.vb) corra sus pasos; lo que esos pasos crean no está aquí.
 -- Columnas en el orden que piden los INSERT sin lista de columnas y las lecturas por posición.
 -- Vector de versión: un renglón de 100 ceros (Leer_TablaVersion, GetString(0)).
 CREATE TABLE AnvVersion (AnvVersion_Vector char(100))
@@ -10,7 +10,7 @@ GO
 CREATE TABLE AnvPrm (AnvPrm_Clave char(4), AnvPrm_VecRep char(100), AnvPrm_VecPrm char(200), AnvPrm_Iva decimal(18, 2), AnvPrm_ClaveLoc char(1), AnvPrm_NombreLoc char(80))
 GO
 
--- Venta del día (Grabar_Venta, frmAnv_ManAcuDiaAnt.9.vb). Los pasos 25 y 29 agregan Hom y los *Calc.
+-- Venta del día (Grabar_Venta, frmAnv_ManAcuDiaAnt.GrabarVenta.vb). Los pasos 25 y 29 agregan Hom y los *Calc.
 CREATE TABLE AnvVtaTot (AnvVtaTot_Fecha datetime, AnvVtaTot_Importe decimal(18,4), AnvVtaTot_Unidades decimal(18,4), AnvVtaTot_PlusDif int, AnvVtaTot_PlusTotal int, AnvVtaTot_CancImporte decimal(18,4), AnvVtaTot_CancUnidades decimal(18,4), AnvVtaTot_CancRegistros int, AnvVtaTot_Iva decimal(18,4), AnvVtaTot_AjustesImporte decimal(18,4), AnvVtaTot_AjustesRegistros int, AnvVtaTot_Propina decimal(18,4), AnvVtaTot_Cuentas int, AnvVtaTot_Notas int, AnvVtaTot_Personas int, AnvVtaTot_Abierto decimal(18,4), AnvVtaTot_Efectivo decimal(18,4), AnvVtaTot_EfeNum int, AnvVtaTot_Tarjetas decimal(18,4), AnvVtaTot_TarNum int, AnvVtaTot_ProNum int, AnvVtaTot_Otros decimal(18,4), AnvVtaTot_OtrNum int)
 GO
 
@@ -18,7 +18,7 @@ GO
 CREATE TABLE AnvVtaLoc (AnvVtaLoc_LocFecha char(9), AnvVtaLoc_Fecha datetime, AnvVtaLoc_Loc char(1), AnvVtaLoc_Importe decimal(18,4), AnvVtaLoc_Unidades decimal(18,4), AnvVtaLoc_PlusDif int, AnvVtaLoc_PlusTotal int, AnvVtaLoc_CancImporte decimal(18,4), AnvVtaLoc_CancUnidades decimal(18,4), AnvVtaLoc_CancRegistros int, AnvVtaLoc_Iva decimal(18,4), AnvVtaLoc_AjustesImporte decimal(18,4), AnvVtaLoc_AjustesRegistros int, AnvVtaLoc_Propina decimal(18,4), AnvVtaLoc_Cuentas int, AnvVtaLoc_Notas int, AnvVtaLoc_Personas int, AnvVtaLoc_Abierto decimal(18,4), AnvVtaLoc_Efectivo decimal(18,4), AnvVtaLoc_EfeNum int, AnvVtaLoc_Tarjetas decimal(18,4), AnvVtaLoc_TarNum int, AnvVtaLoc_ProNum int, AnvVtaLoc_Otros decimal(18,4), AnvVtaLoc_OtrNum int)
 GO
 
--- Venta por tipo (Grabar_VentaTipo, frmAnv_ManAcuDiaAnt.10.vb). El paso 29 agrega los *Calc.
+-- Venta por tipo (Grabar_VentaTipo, frmAnv_ManAcuDiaAnt.VentaTipoPlu.vb). El paso 29 agrega los *Calc.
 CREATE TABLE AnvTipTot (AnvTipTot_TipFec char(9), AnvTipTot_Tipo char(1), AnvTipTot_Fecha datetime, AnvTipTot_Venta decimal(18,4), AnvTipTot_Iva decimal(18,4), AnvTipTot_Plus decimal(18,4), AnvTipTot_PlusDif int, AnvTipTot_Menu int)
 GO
 
@@ -35,7 +35,7 @@ GO
 CREATE TABLE AnvVtaPluLoc (AnvVtaPluLoc_PluFechaLoc char(14), AnvVtaPluLoc_Fecha datetime, AnvVtaPluLoc_Plu char(5), AnvVtaPluLoc_Sup char(1), AnvVtaPluLoc_Cat char(2), AnvVtaPluLoc_Sub char(3), AnvVtaPluLoc_NombLar char(150), AnvVtaPluLoc_NombCor char(40), AnvVtaPluLoc_VtaImporte decimal(18,4), AnvVtaPluLoc_Iva decimal(18,4), AnvVtaPluLoc_VtaUnidades decimal(18,4), AnvVtaPluLoc_CancImporte decimal(18,4), AnvVtaPluLoc_CancUnidades decimal(18,4), AnvVtaPluLoc_CancRegs int, AnvVtaPluLoc_NomSup char(150), AnvVtaPluLoc_NomCat char(150), AnvVtaPluLoc_NomSub char(150), AnvVtaPluLoc_NcoSup char(40), AnvVtaPluLoc_NcoCat char(40), AnvVtaPluLoc_NcoSub char(40), AnvVtaPluLoc_Tipo char(1), AnvVtaPluLoc_Loc char(1), AnvVtaPluLoc_PluLoc char(6))
 GO
 
--- Venta por mesero y día (Grabar_VentaMro, frmAnv_ManAcuDiaAnt.11.vb). Num, NomLar, NomCor y
+-- Venta por mesero y día (Grabar_VentaMro, frmAnv_ManAcuDiaAnt.Meseros.vb). Num, NomLar, NomCor y
 -- Clasif llevan el nombre de las variables del INSERT.
 CREATE TABLE AnvVtaMro (AnvVtaMro_NumFecha char(12), AnvVtaMro_Fecha datetime, AnvVtaMro_Num char(4), AnvVtaMro_NomLar char(80), AnvVtaMro_NomCor char(40), AnvVtaMro_Clasif char(1), AnvVtaMro_Importe decimal(18,4), AnvVtaMro_Iva decimal(18,4), AnvVtaMro_Unidades decimal(18,4), AnvVtaMro_PlusDif int, AnvVtaMro_PlusTotal decimal(18,4), AnvVtaMro_CancImporte decimal(18,4), AnvVtaMro_CancUnidades decimal(18,4), AnvVtaMro_CancRegistros int, AnvVtaMro_Propina decimal(18,4), AnvVtaMro_ProNum decimal(18,4), AnvVtaMro_TarImp decimal(18,4), AnvVtaMro_TarNum decimal(18,4), AnvVtaMro_Cuentas int, AnvVtaMro_Notas int, AnvVtaMro_Personas int)
 GO
@@ -52,11 +52,11 @@ GO
 CREATE TABLE AnvVtaHor (AnvVtaHor_HoraFecha char(10), AnvVtaHor_Hora char(2), AnvVtaHor_Fecha datetime, AnvVtaHor_Importe decimal(18,4), AnvVtaHor_Iva decimal(18,4), AnvVtaHor_Unidades decimal(18,4), AnvVtaHor_Cuentas int, AnvVtaHor_Notas int, AnvVtaHor_Personas int)
 GO
 
--- Venta por hora, día y localidad (Grabar_VentaHoraLoc, frmAnv_ManAcuDiaAnt.13.vb).
+-- Venta por hora, día y localidad (Grabar_VentaHoraLoc, frmAnv_ManAcuDiaAnt.VentaHora.vb).
 CREATE TABLE AnvVtaHorLoc (AnvVtaHorLoc_HorFecLoc char(11), AnvVtaHorLoc_Hora char(2), AnvVtaHorLoc_Fecha datetime, AnvVtaHorLoc_Importe decimal(18,4), AnvVtaHorLoc_Iva decimal(18,4), AnvVtaHorLoc_Unidades decimal(18,4), AnvVtaHorLoc_Cuentas int, AnvVtaHorLoc_Notas int, AnvVtaHorLoc_Personas int, AnvVtaHorLoc_Loc char(1))
 GO
 
--- Concentrado anual por reporte, día y mes (Grabar_Anual, frmAnv_ManAcuDiaAnt.5.vb; GetDecimal(5..16)).
+-- Concentrado anual por reporte, día y mes (Grabar_Anual, frmAnv_ManAcuDiaAnt.VentaAnual.vb; GetDecimal(5..16)).
 CREATE TABLE AnvVtaAnu (AnvVtaAnu_RepDiaMes char(6), AnvVtaAnu_Rep char(2), AnvVtaAnu_Dia char(2), AnvVtaAnu_Mes char(2), AnvVtaAnu_Fec datetime, AnvVtaAnu_01 decimal(18,4), AnvVtaAnu_02 decimal(18,4), AnvVtaAnu_03 decimal(18,4), AnvVtaAnu_04 decimal(18,4), AnvVtaAnu_05 decimal(18,4), AnvVtaAnu_06 decimal(18,4), AnvVtaAnu_07 decimal(18,4), AnvVtaAnu_08 decimal(18,4), AnvVtaAnu_09 decimal(18,4), AnvVtaAnu_10 decimal(18,4), AnvVtaAnu_11 decimal(18,4), AnvVtaAnu_12 decimal(18,4))
 GO
 
@@ -177,7 +177,7 @@ GO
 CREATE VIEW vwSub AS SELECT AnvVtaPlu_Sub AS aPlu, MIN(AnvVtaPlu_NomSub) AS aNol FROM AnvVtaPlu GROUP BY AnvVtaPlu_Sub
 GO
 
--- Tipos de venta. Su único lector (Carga_CatTip, frmAnv_FecPlu.4.vb) reemplaza la sentencia antes
+-- Tipos de venta. Su único lector (Carga_CatTip, frmAnv_FecPlu.Catalogos.vb) reemplaza la sentencia antes
 -- de ejecutarla; lleva las columnas aNum y aDes de la consulta que la reemplaza.
 CREATE VIEW vwTpo AS SELECT AnvTipTot_Tipo AS aNum, AnvTipTot_Tipo AS aDes FROM AnvTipTot GROUP BY AnvTipTot_Tipo
 GO
@@ -278,7 +278,7 @@ GO
 CREATE PROCEDURE [dbo].[sp_FecPluMro] @FechaInicio as varchar(8), @FechaFinal as varchar(8), @Plu as char(5), @lPlu as int AS SELECT AnvMroPluFec_Mro AS aMro, AnvMroPluFec_NolMro AS aNol, AnvMroPluFec_NocMro AS aNoc, SUM(AnvMroPluFec_Imp) AS aImp, SUM(AnvMroPluFec_Iva) AS aIva, SUM(AnvMroPluFec_Imp + AnvMroPluFec_Iva) AS aTot, SUM(AnvMroPluFec_Can) AS aCan, AVG((AnvMroPluFec_Imp + AnvMroPluFec_Iva) / (AnvMroPluFec_Can + .0001)) AS aPrp FROM dbo.AnvMroPluFec WHERE (AnvMroPluFec_Fec >= @FechaInicio) AND (AnvMroPluFec_Fec <= @FechaFinal) AND LEFT(AnvMroPluFec_Plu, @lPlu) = LEFT(@Plu, @lPlu) GROUP BY AnvMroPluFec_Mro, AnvMroPluFec_NolMro, AnvMroPluFec_NocMro
 GO
 
--- Un renglón por concepto que escribe la acumulación (frmAnv_ManAcuDiaAnt.3.vb, Graba_Registro sólo
+-- Un renglón por concepto que escribe la acumulación (frmAnv_ManAcuDiaAnt.Concentrados.vb, Graba_Registro sólo
 -- actualiza): nombres de sus comentarios y de Actualizar_AnvTit2, orden y selección del reporte
 -- original de frmAnv_PerTit (Grabar_Original); AnvTit_SinDec 1 en los conteos, sin decimales.
 INSERT INTO AnvTit (AnvTit_Rep, AnvTit_Nom, AnvTit_NomL, AnvTit_Ord, AnvTit_Sel, AnvTit_SinDec) VALUES
