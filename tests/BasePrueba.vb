@@ -34,7 +34,7 @@ Public Module BasePrueba
             Function(o) If(TypeOf o Is Decimal, CDec(o).ToString("0.###", CultureInfo.InvariantCulture), If(TypeOf o Is Date, CDate(o).ToString("yyyyMMdd"), o.ToString.Trim))))))
     End Function
 
-    ''' <summary>Crea strBD con 002_RalsaLor/sql/BDAnv.sql y la pone al día con Verifica_Version del
+    ''' <summary>Crea strBD con RalsaLor/sql/BDAnv.sql y la pone al día con Verifica_Version del
     ''' programa, como al arrancar; deja su conexión en modstrcnnBDANV y la devuelve.</summary>
     Public Function BDAnvAlDia(strBD As String) As String
         modstrcnnBDANV = EsquemaTests.Crear_BD(strBD, "BDAnv.sql")

@@ -1,11 +1,11 @@
-''' <summary>Bases creadas con los archivos de 002_RalsaLor/sql en el sustituto de SQL Server.</summary>
+''' <summary>Bases creadas con los archivos de RalsaLor/sql en el sustituto de SQL Server.</summary>
 Public Class EsquemaTests
 
     Private Shared ReadOnly strRaiz As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
 
-    ''' <summary>Crea (o vuelve a crear) la base strBD con el archivo de 002_RalsaLor/sql y devuelve su cadena de conexión.</summary>
+    ''' <summary>Crea (o vuelve a crear) la base strBD con el archivo de RalsaLor/sql y devuelve su cadena de conexión.</summary>
     Friend Shared Function Crear_BD(ByVal strBD As String, ByVal strArchivo As String) As String
-        Dim psi As New ProcessStartInfo("bash", "stubs/SqlServer/start.sh --create " & strBD & " 002_RalsaLor/sql/" & strArchivo)
+        Dim psi As New ProcessStartInfo("bash", "stubs/SqlServer/start.sh --create " & strBD & " RalsaLor/sql/" & strArchivo)
         psi.WorkingDirectory = strRaiz
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
