@@ -84,19 +84,10 @@ Public Class frmAnv_ConsultarCat
 
     Private Sub Ejecuta_Proceso()
         Dim strFiltro As String
-        Dim strBusca As String = ""
         ' Each typed character that the RowFilter LIKE syntax treats as a wildcard or bracket is
         ' wrapped in brackets so it matches literally, and a single quote is doubled because the
         ' filter value sits inside quotes. Typing 50%'s gives the filter (aNol LIKE '*50[%]''s*').
-        For Each chrLetra As Char In txtNombre.Text
-            If chrLetra = "*"c OrElse chrLetra = "%"c OrElse chrLetra = "["c OrElse chrLetra = "]"c Then
-                strBusca &= "[" & chrLetra & "]"
-            ElseIf chrLetra = "'"c Then
-                strBusca &= "''"
-            Else
-                strBusca &= chrLetra
-            End If
-        Next
+        Dim strBusca As String = EscapaLike(Replace(txtNombre.Text, "'", "''"))
         ' The leading and trailing asterisks match the text anywhere in the name, and empty text
         ' matches every row.
         strFiltro = "(aNol LIKE '*" & strBusca & "*')"

@@ -94,20 +94,11 @@ Public Class frmAnv_ConsultarPlus
         Dim strNombre As String
         Dim strFiltrado As String
         'Escapa comillas y comodines del texto buscado
-        Dim sbTexto As New System.Text.StringBuilder
-        For Each chrTexto As Char In txtNombre.Text
-            If chrTexto = "*"c OrElse chrTexto = "%"c OrElse chrTexto = "["c OrElse chrTexto = "]"c Then
-                sbTexto.Append("[").Append(chrTexto).Append("]")
-            ElseIf chrTexto = "'"c Then
-                sbTexto.Append("''")
-            Else
-                sbTexto.Append(chrTexto)
-            End If
-        Next
+        Dim strTexto As String = EscapaLike(Replace(txtNombre.Text, "'", "''"))
         ' Search text is wrapped in * on both sides so names containing it anywhere match.
         ' Brackets enclose *, %, [ and ], and quotes are doubled, so typed text is matched
         ' literally. For example, "50%" becomes "(aNol LIKE '*50[%]*')".
-        strNombre = "(aNol LIKE '*" & sbTexto.ToString & "*')"
+        strNombre = "(aNol LIKE '*" & strTexto & "*')"
         strFiltrado = strNombre
         davPlu.RowFilter = strFiltrado
         modStrFiltro = strFiltrado

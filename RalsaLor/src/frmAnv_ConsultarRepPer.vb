@@ -53,16 +53,7 @@ Public Class frmAnv_ConsultarRepPer
 
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         'Búsqueda por aproximación en el nombre; los comodines se toman como texto
-        Dim strBusca As String = ""
-        For Each chrLetra As Char In txtNombre.Text
-            If chrLetra = "*"c OrElse chrLetra = "%"c OrElse chrLetra = "["c OrElse chrLetra = "]"c Then
-                strBusca &= "[" & chrLetra & "]"
-            ElseIf chrLetra = "'"c Then
-                strBusca &= "''"
-            Else
-                strBusca &= chrLetra
-            End If
-        Next
+        Dim strBusca As String = EscapaLike(Replace(txtNombre.Text, "'", "''"))
         davRep.RowFilter = "(aDes LIKE '*" & strBusca & "*')"
     End Sub
 

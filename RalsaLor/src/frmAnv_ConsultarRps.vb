@@ -61,17 +61,9 @@ Public Class frmAnv_ConsultarRps
     End Sub
     Private Sub Ejecuta_Proceso()
         Dim sFilter As String
-        Dim sbBusca As New System.Text.StringBuilder
         ' Single quotes are doubled and the characters [ ] * % are wrapped in brackets, so typed
         ' text matches literally inside the RowFilter LIKE. For example, 50% becomes 50[%].
-        For Each chrBusca As Char In txtNombre.Text.Replace("'", "''")
-            If "[]*%".IndexOf(chrBusca) >= 0 Then
-                sbBusca.Append("[").Append(chrBusca).Append("]")
-            Else
-                sbBusca.Append(chrBusca)
-            End If
-        Next
-        sFilter = "(aNom LIKE '*" & sbBusca.ToString & "*')"
+        sFilter = "(aNom LIKE '*" & EscapaLike(txtNombre.Text.Replace("'", "''")) & "*')"
         davPlu.RowFilter = sFilter
         modStrFiltro = sFilter
     End Sub
