@@ -97,13 +97,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
                 Proceso_iniciar()
                 Borrar_BKmmddaaaa()
             Catch excc As Exception
-                Select Case mMet
-                    Case 0
-                        MessageBox.Show(excc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    Case 1
-                        strMsgLog = excc.Message.ToString
-                        Grabar_ErrLog()
-                End Select
+                Avisar_Error(excc)
             End Try
 
             ' The date advances even when the day fails, because errors above are reported and
@@ -237,13 +231,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
         Catch excGen
             intVtaZro = intVtaZro - 1
-            Select Case mMet
-                Case 0
-                    MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Case 1
-                    strMsgLog = excGen.Message.ToString
-                    Grabar_ErrLog()
-            End Select
+            Avisar_Error(excGen)
         End Try
     End Sub
 
@@ -374,13 +362,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 
         Catch excGen
             bolErrTit = True
-            Select Case mMet
-                Case 0
-                    MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Case 1
-                    strMsgLog = excGen.Message.ToString
-                    Grabar_ErrLog()
-            End Select
+            Avisar_Error(excGen)
         Finally
             cmdDatos.Dispose()
             darDatos.Close()
@@ -398,13 +380,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             Actualiza_datos()
 
         Catch excGen
-            Select Case mMet
-                Case 0
-                    MessageBox.Show(excGen.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Case 1
-                    strMsgLog = excGen.Message.ToString
-                    Grabar_ErrLog()
-            End Select
+            Avisar_Error(excGen)
         Finally
             'Feb09
             dapAnv.Dispose()

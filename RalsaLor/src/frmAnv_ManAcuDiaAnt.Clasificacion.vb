@@ -229,6 +229,17 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         swLog.Close()
     End Sub
 
+    ''' <summary>Con mMet 0 muestra el error; con 1 (desatendido) lo graba en la bitácora.</summary>
+    Private Sub Avisar_Error(ByVal ex As Exception)
+        Select Case mMet
+            Case 0
+                MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Case 1
+                strMsgLog = ex.Message.ToString
+                Grabar_ErrLog()
+        End Select
+    End Sub
+
     Private Sub Exhibe_Ctas()
         Try
             cnnBDCtas.ConnectionString = modstrcnnBDANV

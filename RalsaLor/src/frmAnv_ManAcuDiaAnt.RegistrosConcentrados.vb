@@ -38,13 +38,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 				Catch exc As Exception
 					' Any failure in the query or the conversion stores 0 and is reported.
 					decVecVta(intMes) = 0
-					Select Case mMet
-						Case 0
-							MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-						Case 1
-							strMsgLog = exc.Message.ToString
-							Grabar_ErrLog()
-					End Select
+					Avisar_Error(exc)
 				End Try
 			Catch exc As Exception
 				decVecVta(intMes) = 0
@@ -72,13 +66,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 					End If
 				Catch exc As Exception
 					decVecVta(intMes) = 0
-					Select Case mMet
-						Case 0
-							MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-						Case 1
-							strMsgLog = exc.Message.ToString
-							Grabar_ErrLog()
-					End Select
+					Avisar_Error(exc)
 				End Try
 			Catch exc As Exception
 				decVecVta(intMes) = 0
@@ -133,13 +121,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
 				End If
 			End If
 		Catch exc As Exception
-			Select Case mMet
-				Case 0
-					MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-				Case 1
-					strMsgLog = exc.Message.ToString
-					Grabar_ErrLog()
-			End Select
+			Avisar_Error(exc)
 		Finally
 			cmdDatos.Dispose()
 			' The reader is closed here, before Graba_RegistroHora sends its insert or update on
