@@ -86,7 +86,36 @@ Public Class MenuTests
             cnn.Open()
             Dim strVector = New SqlClient.SqlCommand("SELECT * FROM AnvVersion", cnn).ExecuteScalar().ToString.Trim
             Assert.Equal(StrDup(31, "1") & StrDup(69, "0"), strVector)
+            'lo que dejan los pasos: el salón en vwVtaSalon, el cambio en vwVtaPluPag, un día de localidad en
+            'cero en vwForPagLoc y, en sp_AcuTot, el total de un concepto con un mes en NULL
+            For Each strSql In {"INSERT INTO AnvSalon VALUES ('01', 'TERRAZA', '', '')",
+                                "INSERT INTO AnvVtaSalon VALUES ('0120240302', '20240302', '01', 500, 80, 3, 6)",
+                                "INSERT INTO AnvVtaPluPag VALUES ('1110120240302', '20240302', '11101', 'TACOS', 2, 150, 10, 5, 62)",
+                                "INSERT INTO AnvVtaLoc (AnvVtaLoc_LocFecha, AnvVtaLoc_Fecha, AnvVtaLoc_Loc, AnvVtaLoc_Importe, AnvVtaLoc_Iva, AnvVtaLoc_Efectivo, AnvVtaLoc_Tarjetas, AnvVtaLoc_Propina, AnvVtaLoc_AjustesImporte, AnvVtaLoc_Otros) VALUES ('120240302', '20240302', '1', 0, 0, 0, 0, 0, 0, 0)",
+                                "UPDATE AnvTit SET AnvTit_01 = 0, AnvTit_02 = NULL, AnvTit_03 = 5, AnvTit_04 = 0, AnvTit_05 = 0, AnvTit_06 = 0, AnvTit_07 = 0, AnvTit_08 = 0, AnvTit_09 = 0, AnvTit_10 = 0, AnvTit_11 = 0, AnvTit_12 = 0, AnvTit_SinDec = 0, AnvTit_Sel = CASE WHEN AnvTit_Rep = '01' THEN '1' ELSE '0' END"}
+                Call New SqlClient.SqlCommand(strSql, cnn).ExecuteNonQuery()
+            Next
         End Using
+        Assert.Equal("01 500", Consulta("SELECT aSal, aVta FROM vwVtaSalon"))
+        Assert.Equal("150 5", Consulta("SELECT aImp, aCam FROM vwVtaPluPag"))
+        Assert.Equal("0", Consulta("SELECT afplTap FROM vwForPagLoc"))
+        Assert.EndsWith(" 5.00", Consulta("sp_AcuTot"))
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Una base con el vector de cambios guardado en 13 posiciones, de antes del paso 14: los pasos
+    ''' 14 a 25 se aplican y dejan su marca.
+    ''' </summary>
+    <Fact>
+    Public Sub Version_ConVectorCortoMarcaLosPasosSiguientes()
+        Globales_DelArranque()
+        BasePrueba.Ejecutar("BDAnv_000999_2016", "UPDATE AnvVersion SET AnvVersion_Vector = '" & StrDup(13, "1") & "'")
+        Dim frm As New frmAnv_MenuPrincipal
+        Using tmr = Cerrar_Ventanas(frm, New List(Of String))
+            Ejecutar(frm, "Verifica_Version")
+        End Using
+        Assert.Equal(StrDup(12, "1"), Mid(Consulta("SELECT * FROM AnvVersion"), 14, 12))
         frm.Dispose()
     End Sub
 
@@ -224,6 +253,47 @@ ModificarParametrosToolStripMenuItem1 frmAnv_ManParametros"
             End If
         Next
         Assert.True(errores.Count = 0, String.Join(vbLf, errores))
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' El logo del menú (renombrar plus del proveedor) pide la clave de Servidor.ini, no una que salga
+    ''' de la fecha; con la clave y sin el archivo de plus avisa y suelta la conexión.
+    ''' </summary>
+    <Fact>
+    Public Sub Logo_PideLaClaveDelProveedor()
+        Globales_DelArranque()
+        Dim strIni As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Servidor.ini")
+        Dim strOriginal As String = File.ReadAllText(strIni)
+        Dim strCsv As String = Mid(CurDir(), 1, 2) & "/TrfAnv/PLUtoCSV.csv"
+        If File.Exists(strCsv) Then File.Move(strCsv, strCsv & ".bak")
+        File.WriteAllText(strIni, strOriginal.Replace("ClaveProveedor=", "ClaveProveedor=Prueba1"))
+        Dim frm As New frmAnv_MenuPrincipal
+        Dim lstMensajes As New List(Of String)
+        Dim claves As New Queue(Of String)({(Now.Year + Now.Month + Now.Day).ToString, "Prueba1"})
+        Try
+            Using tm = Contestar("Yes", lstMensajes), tmClave As New System.Windows.Forms.Timer With {.Interval = 50}
+                AddHandler tmClave.Tick, Sub()
+                                             Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.Text = "Clave de acceso...")
+                                             If f Is Nothing Then Exit Sub
+                                             f.Controls.OfType(Of TextBox)().Single().Text = claves.Dequeue()
+                                             f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                         End Sub
+                tmClave.Start()
+                For intVez = 1 To 2
+                    GetType(frmAnv_MenuPrincipal).GetMethod("PicLogo_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {Nothing, EventArgs.Empty})
+                Next
+            End Using
+        Finally
+            File.WriteAllText(strIni, strOriginal)
+            If File.Exists(strCsv & ".bak") Then File.Move(strCsv & ".bak", strCsv)
+        End Try
+        Assert.Equal(3, lstMensajes.Count)
+        Assert.Equal("Contraseña inválida", lstMensajes(0))
+        Assert.StartsWith("Este proceso modifica", lstMensajes(1))
+        Assert.Contains("PLUtoCSV.csv", lstMensajes(2))
+        Dim cnn = CType(GetType(frmAnv_MenuPrincipal).GetField("cnnBDANV", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), SqlClient.SqlConnection)
+        Assert.Equal(ConnectionState.Closed, cnn.State)
         frm.Dispose()
     End Sub
 

@@ -674,6 +674,8 @@ Partial Public Class frmAnv_MenuPrincipal
         modPswSql = modPswSqlNew
     End Sub
     Private Sub ModificaPasswordSql()
+        ' bolError is left True when the password did not change.
+        bolError = False
         Try
             cnnBDANV.ConnectionString = strcnnBDANV
             cnnBDANV.Open()
@@ -688,6 +690,7 @@ Partial Public Class frmAnv_MenuPrincipal
             dapParametros.UpdateCommand.Parameters.AddWithValue("@Usuario", ValorParametro(modSa))
             cmdParametros.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
         Finally
             dapParametros.Dispose()
             cmdParametros.Dispose()

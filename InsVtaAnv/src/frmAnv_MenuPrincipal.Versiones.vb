@@ -46,8 +46,8 @@ Partial Public Class frmAnv_MenuPrincipal
         ' Each step rereads the stored vector, so its test sees what the table holds and not only
         ' the copy in memory.
         Leer_TablaVersion() 'Lee la tabla de versiones
-        ' When the vector is shorter than the position, Mid returns an empty string and the = "0"
-        ' test is false. Steps 2 to 13 are then skipped on a short vector.
+        ' When the stored vector is shorter than the position, it reads as a blank there and the
+        ' = "0" test is false. Steps 2 to 13 are then skipped on a short vector.
         If Mid(strVector, 2, 1) = "0" Then '07-07-2009
             strRep = "52"
             strNom = "Efectivo Neto"
@@ -66,11 +66,11 @@ Partial Public Class frmAnv_MenuPrincipal
             Actualiza_BDAnv()
 
             ' afpTot is Importe + Iva, for example 100 + 16 = 116. The afp...p columns divide by
-            ' that total, and afpPrp divides by Tarjetas. Selecting them on a row where the
-            ' divisor is zero raises a divide-by-zero error. aEfeNet and aNetTot are always 0.00
-            ' as the view returns them.
+            ' that total, and afpPrp divides by Tarjetas; each divisor carries .0001 so a day with
+            ' no sales or no card payments reads 0 instead of failing. aEfeNet and aNetTot are
+            ' always 0.00 as the view returns them.
             strVersion = "CREATE VIEW vwForPagTot AS " _
-                & "SELECT AnvVtaTot_Fecha AS afpFec, AnvVtaTot_Importe AS afpVta, AnvVtaTot_Iva AS afpIva, AnvVtaTot_Efectivo AS afpEfe, AnvVtaTot_EfeNum AS afpEfn, AnvVtaTot_Tarjetas AS afpTar, AnvVtaTot_TarNum AS afpTan, AnvVtaTot_Propina AS afpPro, AnvVtaTot_ProNum AS afpPrn, AnvVtaTot_AjustesImporte AS afpCor, AnvVtaTot_AjustesRegistros AS afpCon, AnvVtaTot_Otros AS afpOtr, AnvVtaTot_OtrNum AS afpOtn, AnvVtaTot_Abierto AS afpAbi, AnvVtaTot_Importe + AnvVtaTot_Iva AS afpTot, AnvVtaTot_Efectivo / (AnvVtaTot_Importe + AnvVtaTot_Iva) AS afpEfp, AnvVtaTot_Tarjetas / (AnvVtaTot_Importe + AnvVtaTot_Iva) AS afpTap, AnvVtaTot_Propina / AnvVtaTot_Tarjetas AS afpPrp, AnvVtaTot_AjustesImporte / (AnvVtaTot_Importe + AnvVtaTot_Iva) AS afpCop, AnvVtaTot_Otros / (AnvVtaTot_Importe + AnvVtaTot_Iva) AS afpOtp, 0.00 AS aEfeNet, 0.00 AS aNetTot, AnvVtaTot_Personas AS aPer " _
+                & "SELECT AnvVtaTot_Fecha AS afpFec, AnvVtaTot_Importe AS afpVta, AnvVtaTot_Iva AS afpIva, AnvVtaTot_Efectivo AS afpEfe, AnvVtaTot_EfeNum AS afpEfn, AnvVtaTot_Tarjetas AS afpTar, AnvVtaTot_TarNum AS afpTan, AnvVtaTot_Propina AS afpPro, AnvVtaTot_ProNum AS afpPrn, AnvVtaTot_AjustesImporte AS afpCor, AnvVtaTot_AjustesRegistros AS afpCon, AnvVtaTot_Otros AS afpOtr, AnvVtaTot_OtrNum AS afpOtn, AnvVtaTot_Abierto AS afpAbi, AnvVtaTot_Importe + AnvVtaTot_Iva AS afpTot, AnvVtaTot_Efectivo / (AnvVtaTot_Importe + AnvVtaTot_Iva + .0001) AS afpEfp, AnvVtaTot_Tarjetas / (AnvVtaTot_Importe + AnvVtaTot_Iva + .0001) AS afpTap, AnvVtaTot_Propina / (AnvVtaTot_Tarjetas + .0001) AS afpPrp, AnvVtaTot_AjustesImporte / (AnvVtaTot_Importe + AnvVtaTot_Iva + .0001) AS afpCop, AnvVtaTot_Otros / (AnvVtaTot_Importe + AnvVtaTot_Iva + .0001) AS afpOtp, 0.00 AS aEfeNet, 0.00 AS aNetTot, AnvVtaTot_Personas AS aPer " _
                 & "FROM AnvVtaTot"
             Actualiza_BDAnv()
 
@@ -155,7 +155,7 @@ Partial Public Class frmAnv_MenuPrincipal
 
             ' The INNER JOIN drops any AnvVtaSalon row whose AnvVsa_Sal has no AnvSalon row, so
             ' such sales do not appear in the view.
-            strVersion = "CREATE VIEW vwVtaSalon AS SELECT AnvVtaSalon.AnvVsa_Cve AS aCve, AnvVtaSalon.AnvVsa_Fec AS aFec, AnvVtaSalon.AnvVsa_Vta AS aSal, AnvSalon.AnvSal_Des AS aDes, AnvVtaSalon.AnvVsa_Vta AS aVta, AnvVtaSalon.AnvVsa_Iva AS aIva, AnvVtaSalon.AnvVsa_Vta + AnvVtaSalon.AnvVsa_Iva AS aTot, AnvVtaSalon.AnvVsa_Cta AS aCta, AnvVtaSalon.AnvVsa_Per AS aPer FROM AnvVtaSalon INNER JOIN AnvSalon ON AnvVtaSalon.AnvVsa_Sal = AnvSalon.AnvSal_Cve"
+            strVersion = "CREATE VIEW vwVtaSalon AS SELECT AnvVtaSalon.AnvVsa_Cve AS aCve, AnvVtaSalon.AnvVsa_Fec AS aFec, AnvVtaSalon.AnvVsa_Sal AS aSal, AnvSalon.AnvSal_Des AS aDes, AnvVtaSalon.AnvVsa_Vta AS aVta, AnvVtaSalon.AnvVsa_Iva AS aIva, AnvVtaSalon.AnvVsa_Vta + AnvVtaSalon.AnvVsa_Iva AS aTot, AnvVtaSalon.AnvVsa_Cta AS aCta, AnvVtaSalon.AnvVsa_Per AS aPer FROM AnvVtaSalon INNER JOIN AnvSalon ON AnvVtaSalon.AnvVsa_Sal = AnvSalon.AnvSal_Cve"
             Actualiza_BDAnv()
 
             'Agregado 25 de octubre de 2011
@@ -228,14 +228,13 @@ Partial Public Class frmAnv_MenuPrincipal
             "Oct = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_10 as int) as varchar(26)) else cast(cast(AnvTit_10 as decimal (18,2)) as varchar(26)) end,'0'), " & _
             "Nov = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_11 as int) as varchar(26)) else cast(cast(AnvTit_11 as decimal (18,2)) as varchar(26)) end,'0'), " & _
             "Dic = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_12 as int) as varchar(26)) else cast(cast(AnvTit_12 as decimal (18,2)) as varchar(26)) end,'0'), " & _
-            "aTot = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_01+AnvTit_02+AnvTit_03+AnvTit_04+AnvTit_05+AnvTit_06+AnvTit_07+AnvTit_08+AnvTit_09+AnvTit_10+AnvTit_11+AnvTit_12 as int) as varchar(26)) else cast(cast(AnvTit_01+AnvTit_02+AnvTit_03+AnvTit_04+AnvTit_05+AnvTit_06+AnvTit_07+AnvTit_08+AnvTit_09+AnvTit_10+AnvTit_11+AnvTit_12 as decimal (18,2)) as varchar(26)) end,'0') " & _
+            "aTot = isnull(case when AnvTit_SinDec = 1 then cast(cast(isnull(AnvTit_01,0)+isnull(AnvTit_02,0)+isnull(AnvTit_03,0)+isnull(AnvTit_04,0)+isnull(AnvTit_05,0)+isnull(AnvTit_06,0)+isnull(AnvTit_07,0)+isnull(AnvTit_08,0)+isnull(AnvTit_09,0)+isnull(AnvTit_10,0)+isnull(AnvTit_11,0)+isnull(AnvTit_12,0) as int) as varchar(26)) else cast(cast(isnull(AnvTit_01,0)+isnull(AnvTit_02,0)+isnull(AnvTit_03,0)+isnull(AnvTit_04,0)+isnull(AnvTit_05,0)+isnull(AnvTit_06,0)+isnull(AnvTit_07,0)+isnull(AnvTit_08,0)+isnull(AnvTit_09,0)+isnull(AnvTit_10,0)+isnull(AnvTit_11,0)+isnull(AnvTit_12,0) as decimal (18,2)) as varchar(26)) end,'0') " & _
             "FROM AnvTit " & _
             "WHERE (AnvTit_Sel = '1') " & _
             "ORDER BY dbo.AnvTit.AnvTit_Ord"
             ' With AnvTit_SinDec = 1 each value is cast to int, which truncates (12.7 becomes 12).
-            ' Otherwise values are shown as decimal(18,2). A NULL month shows as '0'. If any
-            ' single month is NULL, the twelve-month sum is NULL, so aTot shows '0' even when the
-            ' other months have values.
+            ' Otherwise values are shown as decimal(18,2). A NULL month shows as '0' and counts as
+            ' 0 in aTot, so the other months still add up.
             Actualiza_BDAnv()
 
             'Acumula Total Anual por Local gpo
@@ -400,8 +399,8 @@ Partial Public Class frmAnv_MenuPrincipal
         Leer_TablaVersion()
 
         If bolError = False Then
-            ' Steps 14 to 17 test <> "1". A vector too short to reach the position yields an empty
-            ' string, so these steps still run, unlike steps 2 to 13.
+            ' Steps 14 to 17 test <> "1". A stored vector too short to reach the position reads as a
+            ' blank, so these steps still run, unlike steps 2 to 13.
             If Mid(strVector, 14, 1) <> "1" Then '04-06-2015
 
                 strVersion = "CREATE TABLE AnvPos (AnvPos_Cve char(2), AnvPos_Des char(80), AnvPos_Loc char(1), AnvPos_LocDes char(80))"

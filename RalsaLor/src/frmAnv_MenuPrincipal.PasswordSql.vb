@@ -3,10 +3,11 @@ Partial Public Class frmAnv_MenuPrincipal
 
 
     ''' <summary>
-    ''' Sets login modSa's password from modPswSql to modPswSqlNew via sp_password; errors are
-    ''' swallowed, so callers cannot tell whether it changed.
+    ''' Sets login modSa's password from modPswSql to modPswSqlNew via sp_password; bolError is
+    ''' left True when it did not change.
     ''' </summary>
     Private Sub ModificaPasswordSql()
+        bolError = False
         Try
             cnnBDANV.ConnectionString = strcnnBDANV
             cnnBDANV.Open()
@@ -22,6 +23,7 @@ Partial Public Class frmAnv_MenuPrincipal
             cmdParametros.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolError = True
         Finally
             ' Runs after success or failure, releasing the adapter, the command and the
             ' connection.

@@ -24,7 +24,8 @@ Partial Public Class frmAnv_MenuPrincipal
         Dim varPassword As String
         varPassword = InputBox("Para uso exclusivo de Norvelo...", _
                                "Clave de acceso...")
-        If varPassword = (Now.Year + Now.Month + Now.Day).ToString Then
+        ' La clave del proveedor se toma de Servidor.ini (ClaveProveedor); sin ella no hay acceso
+        If varPassword <> "" AndAlso varPassword = claseLicenciamiento.Leer_Configuracion("ClaveProveedor") Then
             ' Clave para uso del proveedor y otros proveedores de software
 
             Respuesta = MessageBox.Show("Este proceso modifica el nombre largo registrado " & Chr(13) & _
@@ -63,6 +64,12 @@ Partial Public Class frmAnv_MenuPrincipal
                         intMax += 1
                     Loop
                 Catch exc As Exception
+                    ' Sin el archivo no hay nada que leer: libera la conexión y el cursor, y avisa.
+                    cnnBDANV.Close()
+                    cnnBDANV.Dispose()
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(exc.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 Finally
                     FileClose(3)
                 End Try
@@ -281,7 +288,8 @@ Partial Public Class frmAnv_MenuPrincipal
         Dim varPassword As String
         varPassword = InputBox("Para uso exclusivo de Norvelo...", _
                                "Clave de acceso...")
-        If varPassword = (Now.Year + Now.Month + Now.Day).ToString Then
+        ' La clave del proveedor se toma de Servidor.ini (ClaveProveedor); sin ella no hay acceso
+        If varPassword <> "" AndAlso varPassword = claseLicenciamiento.Leer_Configuracion("ClaveProveedor") Then
             ' Clave para uso del proveedor y otros proveedores de software
 
             Respuesta = MessageBox.Show("Este proceso modifica el nombre largo registrado " & Chr(13) & _
@@ -320,6 +328,12 @@ Partial Public Class frmAnv_MenuPrincipal
                         intMax += 1
                     Loop
                 Catch exc As Exception
+                    ' Sin el archivo no hay nada que leer: libera la conexión y el cursor, y avisa.
+                    cnnBDANV.Close()
+                    cnnBDANV.Dispose()
+                    Cursor.Current = Cursors.Default
+                    MessageBox.Show(exc.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 Finally
                     FileClose(3)
                 End Try

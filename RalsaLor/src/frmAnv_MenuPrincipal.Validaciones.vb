@@ -38,7 +38,7 @@ Partial Public Class frmAnv_MenuPrincipal
             If darVersion.HasRows Then
                 If darVersion.Read Then
                     bolError = False
-                    strVector = darVersion.GetString(0).Trim
+                    strVector = darVersion.GetString(0).Trim.PadRight(100) ' padded: a step past the end of a short stored vector has room to write its flag
                 End If
             Else
                 bolError = True
@@ -295,8 +295,8 @@ Partial Public Class frmAnv_MenuPrincipal
             mPswSrv = (Mid(strLinea, 61, 10)).Trim
             mPswLic = (Mid(strLinea, 71, 10)).Trim
             mFecVal = (Mid(strLinea, 81, 10)).Trim
-            mstrPathSvrSqlSft = "http://" & mPswUsr & ":" & mPswSft & "@" & mSvr
-            mstrUrl = "http://" & mPswUsr & ":" & mPswDoc & "@" & mSvr
+            mstrPathSvrSqlSft = "https://" & mPswUsr & ":" & mPswSft & "@" & mSvr
+            mstrUrl = "https://" & mPswUsr & ":" & mPswDoc & "@" & mSvr
             objStreamReader.Close()
         Catch ex As Exception
             If objStreamReader IsNot Nothing Then objStreamReader.Close()

@@ -183,7 +183,7 @@ Partial Public Class frmAnv_MenuPrincipal
             ' AnvSal_Cve, so a sale for an unregistered salon does not show. aTot is AnvVsa_Vta +
             ' AnvVsa_Iva, e.g. 500.00 + 80.00 gives 580.00.
             strVersion = "CREATE VIEW vwVtaSalon AS SELECT AnvVtaSalon.AnvVsa_Cve AS aCve, " & _
-                         "AnvVtaSalon.AnvVsa_Fec AS aFec, AnvVtaSalon.AnvVsa_Vta AS aSal, " & _
+                         "AnvVtaSalon.AnvVsa_Fec AS aFec, AnvVtaSalon.AnvVsa_Sal AS aSal, " & _
                          "AnvSalon.AnvSal_Des AS aDes, AnvVtaSalon.AnvVsa_Vta AS aVta, AnvVtaSalon.AnvVsa_Iva AS aIva, " & _
                          "AnvVtaSalon.AnvVsa_Vta + AnvVtaSalon.AnvVsa_Iva AS aTot, " & _
                          "AnvVtaSalon.AnvVsa_Cta AS aCta, AnvVtaSalon.AnvVsa_Per AS aPer " & _
@@ -229,8 +229,8 @@ Partial Public Class frmAnv_MenuPrincipal
             ' Each month is returned as text. When AnvTit_SinDec = 1 the value is cast to int,
             ' which drops the fraction (1234.56 gives "1234"). Otherwise it is cast to
             ' decimal(18,2) (1234.567 gives "1234.57"). A NULL month reads '0'. aTot adds all
-            ' twelve months before casting, so a NULL in any single month makes the whole total
-            ' '0'. Only rows with AnvTit_Sel = '1' are returned, in AnvTit_Ord order.
+            ' twelve months before casting, a NULL month counting as 0. Only rows with
+            ' AnvTit_Sel = '1' are returned, in AnvTit_Ord order.
             strVersion = "ALTER PROCEDURE [dbo].[sp_AcuTot] AS SELECT      " & _
                          "dbo.AnvTit.AnvTit_Nom as aNom,    dbo.AnvTit.AnvTit_SinDec, " & _
                          "Ene = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_01 as int) as varchar(26)) else cast(cast(AnvTit_01 as decimal (18,2)) as varchar(26)) end,'0'), " & _
@@ -245,7 +245,7 @@ Partial Public Class frmAnv_MenuPrincipal
                          "Oct = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_10 as int) as varchar(26)) else cast(cast(AnvTit_10 as decimal (18,2)) as varchar(26)) end,'0'), " & _
                          "Nov = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_11 as int) as varchar(26)) else cast(cast(AnvTit_11 as decimal (18,2)) as varchar(26)) end,'0'), " & _
                          "Dic = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_12 as int) as varchar(26)) else cast(cast(AnvTit_12 as decimal (18,2)) as varchar(26)) end,'0'), " & _
-                         "aTot = isnull(case when AnvTit_SinDec = 1 then cast(cast(AnvTit_01+AnvTit_02+AnvTit_03+AnvTit_04+AnvTit_05+AnvTit_06+AnvTit_07+AnvTit_08+AnvTit_09+AnvTit_10+AnvTit_11+AnvTit_12 as int) as varchar(26)) else cast(cast(AnvTit_01+AnvTit_02+AnvTit_03+AnvTit_04+AnvTit_05+AnvTit_06+AnvTit_07+AnvTit_08+AnvTit_09+AnvTit_10+AnvTit_11+AnvTit_12 as decimal (18,2)) as varchar(26)) end,'0') " & _
+                         "aTot = isnull(case when AnvTit_SinDec = 1 then cast(cast(isnull(AnvTit_01,0)+isnull(AnvTit_02,0)+isnull(AnvTit_03,0)+isnull(AnvTit_04,0)+isnull(AnvTit_05,0)+isnull(AnvTit_06,0)+isnull(AnvTit_07,0)+isnull(AnvTit_08,0)+isnull(AnvTit_09,0)+isnull(AnvTit_10,0)+isnull(AnvTit_11,0)+isnull(AnvTit_12,0) as int) as varchar(26)) else cast(cast(isnull(AnvTit_01,0)+isnull(AnvTit_02,0)+isnull(AnvTit_03,0)+isnull(AnvTit_04,0)+isnull(AnvTit_05,0)+isnull(AnvTit_06,0)+isnull(AnvTit_07,0)+isnull(AnvTit_08,0)+isnull(AnvTit_09,0)+isnull(AnvTit_10,0)+isnull(AnvTit_11,0)+isnull(AnvTit_12,0) as decimal (18,2)) as varchar(26)) end,'0') " & _
                          "FROM AnvTit " & _
                          "WHERE (AnvTit_Sel = '1') " & _
                          "ORDER BY dbo.AnvTit.AnvTit_Ord" : Actualiza_BDAnv()
@@ -510,7 +510,7 @@ Partial Public Class frmAnv_MenuPrincipal
                              "AnvVtaLoc_AjustesRegistros AS afplCon, AnvVtaLoc_Otros AS afplOtr, AnvVtaLoc_OtrNum AS afplOtn, " & _
                              "AnvVtaLoc_Abierto AS afplAbi, AnvVtaLoc_Importe + AnvVtaLoc_Iva AS afplTot, " & _
                              "AnvVtaLoc_Efectivo / (AnvVtaLoc_Importe + AnvVtaLoc_Iva + .0001) AS afplEfp, " & _
-                             "AnvVtaLoc_Tarjetas / (AnvVtaLoc_Importe + AnvVtaLoc_Iva) AS afplTap, " & _
+                             "AnvVtaLoc_Tarjetas / (AnvVtaLoc_Importe + AnvVtaLoc_Iva + .0001) AS afplTap, " & _
                              "AnvVtaLoc_Propina / (AnvVtaLoc_Tarjetas + .0001) AS afplPrp, " & _
                              "AnvVtaLoc_AjustesImporte / (AnvVtaLoc_Importe + AnvVtaLoc_Iva + .0001) AS afplCop, " & _
                              "AnvVtaLoc_Otros / (AnvVtaLoc_Importe + AnvVtaLoc_Iva + .0001) AS afplOtp " & _
@@ -923,7 +923,7 @@ Partial Public Class frmAnv_MenuPrincipal
                          "AnvVtaPluPag_Fec AS aFec, AnvVtaPluPag_Plu AS aPlu, " & _
                          "AnvVtaPluPag_NomL AS aNomL, " & _
                          "AnvVtaPluPag_Can AS aCan, AnvVtaPluPag_Imp AS aImp, " & _
-                         "AnvVtaPluPag_Pro AS aPro, AnvVtaPluPag_Imp AS aCam, " & _
+                         "AnvVtaPluPag_Pro AS aPro, AnvVtaPluPag_Cam AS aCam, " & _
                          "AnvVtaPluPag_Dia AS aDia " & _
                          "FROM AnvVtaPluPag"
             Actualiza_BDAnv()
