@@ -157,6 +157,13 @@ Public Class AcumuladoTests
     End Sub
 
     <Fact>
+    Public Sub CuatroDias_ConcentradoDeNumeroDePagos()
+        CuatroDias(strBD4)
+        'en marzo un pago con tarjeta, cuatro en efectivo y ninguno en otros conceptos; en abril uno con tarjeta
+        Assert.Equal("41 1 1|42 4 0|43 0 0", Consulta("SELECT AnvTit_Rep, AnvTit_03, AnvTit_04 FROM AnvTit WHERE AnvTit_Rep IN ('41', '42', '43') ORDER BY AnvTit_Rep"))
+    End Sub
+
+    <Fact>
     Public Sub CuatroDias_PlusDiferentesDeCadaDia()
         CuatroDias(strBD4)
         Assert.Equal("2|2|1|1", Consulta("SELECT AnvVtaTot_PlusDif FROM AnvVtaTot ORDER BY AnvVtaTot_Fecha"))
@@ -216,6 +223,8 @@ Public Class AcumuladoTests
             Assert.Equal(strDia2, Consulta("SELECT DISTINCT " & strTabla & "_Fecha FROM " & strTabla))
         Next
         Assert.Equal("", Consulta("SELECT * FROM AnvVod"))
+        'las horas de cada localidad, vueltas a calcular con el día que queda: las 14 h de la localidad 1
+        Assert.Equal("141 100", Consulta("SELECT AnvHorC_RepLoc, AnvHorC_03 FROM AnvHorC WHERE AnvHorC_03 <> 0"))
     End Sub
 
 End Class

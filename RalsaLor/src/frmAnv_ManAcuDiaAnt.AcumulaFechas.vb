@@ -365,7 +365,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             Avisar_Error(excGen)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
     End Sub
 
@@ -416,7 +416,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Catch excGen
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
     End Sub
 
@@ -459,7 +459,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Catch excGen
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
         ' sólo pasa ventas
     End Sub

@@ -47,7 +47,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Catch ex As Exception
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
     End Sub
     Private Sub Buscar_mPluProVta()
@@ -73,7 +73,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Catch ex As Exception
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
     End Sub
     Private Sub Cargar_vwCtaRp()

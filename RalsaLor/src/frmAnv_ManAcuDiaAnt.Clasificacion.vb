@@ -217,7 +217,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             cmdDatos.Dispose()
             ' The reader runs on cnnBDCla, the same connection the following insert uses, so it is
             ' closed here on every path.
-            darDatos.Close()        ' Cierra lector de registro
+            If darDatos IsNot Nothing Then darDatos.Close()        ' Cierra lector de registro
         End Try
     End Sub
     Private Sub Grabar_ErrLog() ' Graba log de errores

@@ -843,18 +843,18 @@ Partial Public Class frmAnv_ManAcuDiaAnt
         Loop Until intMes > 12
         Graba_Registro()
 
-        '*** TOTAL DE N° DE PAGOS CON TARJETA DE CREDITO NO. 
+        '*** TOTAL DE N° DE PAGOS EN OTROS CONCEPTOS
         PBar1.PerformStep()
-        ' This is the same TarNum sum as row 41, written again under key 43.
+        ' Row 43 counts the other payments, as rows 41 and 42 count the card and cash ones.
         strRep = "43"
         Iniciar_VecVta()
         intMes = 1
         Do
             If intLoc = 0 Then
-                strAnv = "SELECT SUM(AnvVtaTot_TarNum) FROM AnvVtaTot WHERE Month(AnvVtaTot_Fecha) = " & PreparaStr(intMes)
+                strAnv = "SELECT SUM(AnvVtaTot_OtrNum) FROM AnvVtaTot WHERE Month(AnvVtaTot_Fecha) = " & PreparaStr(intMes)
             Else
                 strRepLoc = strRep & strLoc
-                strAnv = "SELECT SUM(AnvVtaLoc_TarNum) FROM AnvVtaLoc WHERE Month(AnvVtaLoc_Fecha) = " & PreparaStr(intMes) & " AND AnvVtaLoc_Loc = " & PreparaStr(strLoc)
+                strAnv = "SELECT SUM(AnvVtaLoc_OtrNum) FROM AnvVtaLoc WHERE Month(AnvVtaLoc_Fecha) = " & PreparaStr(intMes) & " AND AnvVtaLoc_Loc = " & PreparaStr(strLoc)
             End If
             Suma_Concentrados()
             intMes += 1

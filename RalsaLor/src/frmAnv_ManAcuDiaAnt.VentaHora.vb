@@ -115,7 +115,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             MessageBox.Show(eTR.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
 
     End Sub
@@ -148,7 +148,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             MessageBox.Show(eTR.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
 
     End Sub
@@ -181,7 +181,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             MessageBox.Show(eTR.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
 
     End Sub
@@ -221,7 +221,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             MessageBox.Show(eTR.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
 
     End Sub
@@ -265,7 +265,7 @@ Partial Public Class frmAnv_ManAcuDiaAnt
             MessageBox.Show(eTR.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darDatos.Close()
+            If darDatos IsNot Nothing Then darDatos.Close()
         End Try
 
     End Sub

@@ -867,16 +867,15 @@ Partial Public Class frmAnv_ManAcuDiaAntPdv
         PBar1.PerformStep()
         '-----------------------------------------------------------------------------------------------------------
         strRep = "43"
-        Iniciar_VecVta() 'INumTar
+        Iniciar_VecVta() 'INumOtr
         intMes = 1 'Enero
         Do
             If intLoc = 0 Then
-                ' This block sums the same TarNum column as row 41.
-                strAnv = "SELECT SUM(AnvVtaTot_TarNum) FROM AnvVtaTot WHERE Month(AnvVtaTot_Fecha) = " & _
+                strAnv = "SELECT SUM(AnvVtaTot_OtrNum) FROM AnvVtaTot WHERE Month(AnvVtaTot_Fecha) = " & _
                          PreparaStr(intMes)
             Else
                 strRepLoc = strRep & strLoc
-                strAnv = "SELECT SUM(AnvVtaLoc_TarNum) FROM AnvVtaLoc WHERE Month(AnvVtaLoc_Fecha) = " & _
+                strAnv = "SELECT SUM(AnvVtaLoc_OtrNum) FROM AnvVtaLoc WHERE Month(AnvVtaLoc_Fecha) = " & _
                          PreparaStr(intMes) & " AND AnvVtaLoc_Loc = " & PreparaStr(strLoc)
             End If
             Suma_Concentrados()

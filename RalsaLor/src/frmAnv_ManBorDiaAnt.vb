@@ -1208,10 +1208,10 @@ Public Class frmAnv_ManBorDiaAnt
         Iniciar_VecVta()
         For intMes = 1 To 12
             If intLoc = 0 Then
-                strAnv = "SELECT SUM(AnvVtaTot_TarNum) FROM AnvVtaTot WHERE Month(AnvVtaTot_Fecha) = " & PreparaStr(intMes)
+                strAnv = "SELECT SUM(AnvVtaTot_OtrNum) FROM AnvVtaTot WHERE Month(AnvVtaTot_Fecha) = " & PreparaStr(intMes)
             Else
                 strRepLoc = strRep & intLoc.ToString
-                strAnv = "SELECT SUM(AnvVtaLoc_TarNum) FROM AnvVtaLoc WHERE Month(AnvVtaLoc_Fecha) = " & PreparaStr(intMes) &
+                strAnv = "SELECT SUM(AnvVtaLoc_OtrNum) FROM AnvVtaLoc WHERE Month(AnvVtaLoc_Fecha) = " & PreparaStr(intMes) &
                 " AND AnvVtaLoc_Loc = " & PreparaStr(intLoc.ToString)
             End If
             Call Suma_Concentrados()
@@ -1441,6 +1441,10 @@ Public Class frmAnv_ManBorDiaAnt
             For intMes = 1 To 12
                 strAnv = "SELECT SUM(AnvVtaHor_Importe) FROM AnvVtaHor WHERE Month(AnvVtaHor_Fecha) = " &
                  PreparaStr(intMes) & " AND AnvVtaHor_Hora = " & PreparaStr(strHor)
+                If intLoc <> 0 Then
+                    strAnv = "SELECT SUM(AnvVtaHorLoc_Importe) FROM AnvVtaHorLoc WHERE Month(AnvVtaHorLoc_Fecha) = " &
+                     PreparaStr(intMes) & " AND AnvVtaHorLoc_Hora = " & PreparaStr(strHor) & " AND AnvVtaHorLoc_Loc = " & PreparaStr(intLoc.ToString)
+                End If
                 Call Suma_Concentrados()
             Next intMes
             Call Graba_RegistroHora()
@@ -1510,7 +1514,7 @@ Public Class frmAnv_ManBorDiaAnt
 
 
     ''' <summary>
-    ''' UPDATE only, so an hour with no AnvHor row is not written.
+    ''' For the whole business UPDATE only, so an hour with no AnvHor row is not written.
     ''' </summary>
     Private Sub Graba_RegistroHora()
         Try
@@ -1527,6 +1531,16 @@ Public Class frmAnv_ManBorDiaAnt
             " ,AnvHor_11 = " & PreparaStr(decVecVta(11)) &
             " ,AnvHor_12 = " & PreparaStr(decVecVta(12)) &
             " WHERE AnvHor_Hor = " & PreparaStr(strHor)
+            If intLoc <> 0 Then
+                ' A location's hour goes to its own AnvHorC row, keyed by hour and location as the
+                ' accumulation writes it. Borrar_plus emptied AnvHorC, so the row is inserted.
+                strAnv = "INSERT INTO AnvHorC VALUES (" & PreparaStr(strHor & intLoc.ToString) & "," &
+                PreparaStr(strHor) & "," & PreparaStr(intLoc.ToString) & "," &
+                PreparaStr(decVecVta(1)) & "," & PreparaStr(decVecVta(2)) & "," & PreparaStr(decVecVta(3)) & "," &
+                PreparaStr(decVecVta(4)) & "," & PreparaStr(decVecVta(5)) & "," & PreparaStr(decVecVta(6)) & "," &
+                PreparaStr(decVecVta(7)) & "," & PreparaStr(decVecVta(8)) & "," & PreparaStr(decVecVta(9)) & "," &
+                PreparaStr(decVecVta(10)) & "," & PreparaStr(decVecVta(11)) & "," & PreparaStr(decVecVta(12)) & ")"
+            End If
             dapAnv.UpdateCommand = New SqlCommand(strAnv, cnnBDAnv)
             strDatos = strAnv
             Call Actualiza_datos()
