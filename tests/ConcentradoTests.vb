@@ -208,6 +208,10 @@ Public Class ConcentradoTests
         ReportePersonalizado()
         Dim lstMensajes As New List(Of String)
         Dim strRenglones = ""
+        'el catálogo de plus se carga al abrir, aunque el archivo traiga un renglón en blanco
+        Dim strCsv As String = strRaiz & "/TrfAnv/PLUtoCSV.csv"
+        Dim strCatalogo As String = File.ReadAllText(strCsv)
+        File.WriteAllText(strCsv, strCatalogo.Insert(strCatalogo.IndexOf(vbLf) + 1, vbLf))
         Using tm = Contestar("OK", lstMensajes)
             Opcion(Of frmAnv_ManCrearRepPer)("CrearreportePersonalizado", Sub(f)
                                                                               f.txtRep.Text = "002"
@@ -221,8 +225,31 @@ Public Class ConcentradoTests
                                                                               f.Close()
                                                                           End Sub)
         End Using
+        File.WriteAllText(strCsv, strCatalogo)
         Assert.Equal("002 001 2 BEBIDAS", strRenglones)
         Assert.Equal({"Esta posición ya está asignada..."}, lstMensajes)
+        Assert.Equal("11101|21201", Consulta("SELECT AnvCat_Plu FROM AnvCatPlu WHERE AnvCat_Plu IN ('11101', '21201') ORDER BY AnvCat_Plu"))
+    End Sub
+
+    ''' <summary>Crear reporte personalizado sin alcanzar la base: la clave del reporte avisa el error y la pantalla sigue.</summary>
+    <Fact>
+    Public Sub CrearReportePersonalizado_SinLaBaseAvisaElError()
+        Dim lstMensajes As New List(Of String)
+        Using tm = Contestar("OK", lstMensajes)
+            Opcion(Of frmAnv_ManCrearRepPer)("CrearreportePersonalizado", Sub(f)
+                                                                              Dim strCnn As String = modstrcnnBDANV
+                                                                              modstrcnnBDANV = Conexion("BDAnv_NoExiste")
+                                                                              Try
+                                                                                  f.txtRep.Text = "001"
+                                                                              Finally
+                                                                                  modstrcnnBDANV = strCnn
+                                                                              End Try
+                                                                              f.Close()
+                                                                          End Sub)
+        End Using
+        Assert.Equal(2, lstMensajes.Count)
+        Assert.StartsWith("Cannot open database", lstMensajes(0))
+        Assert.Equal("No existe el reporte 001", lstMensajes(1))
     End Sub
 
     ''' <summary>

@@ -458,7 +458,7 @@ Public Class frmAnv_ManCrearRepPer
         Finally
             cmdAnv.Dispose()
             dapAnv.Dispose()
-            darAnv.Close()
+            If darAnv IsNot Nothing Then darAnv.Close()
             cnnBDAnv.Close()
             cnnBDAnv.Dispose()
         End Try
@@ -497,7 +497,7 @@ Public Class frmAnv_ManCrearRepPer
         Finally
             cmdAnv.Dispose()
             dapAnv.Dispose()
-            darAnv.Close()
+            If darAnv IsNot Nothing Then darAnv.Close()
             cnnBDAnv.Close()
             cnnBDAnv.Dispose()
         End Try
@@ -659,7 +659,7 @@ Public Class frmAnv_ManCrearRepPer
     End Sub
     ''' <summary>
     ''' Empties the whole AnvCatPlu table before the reload. If the CSV cannot be read,
-    ''' Crear_Catalogo_plus swallows the error and the catalogue stays empty.
+    ''' Crear_Catalogo_plus shows the error and the catalogue stays empty.
     ''' </summary>
     Private Sub Borrar_Catalogo_plus()
         Try
@@ -693,9 +693,9 @@ Public Class frmAnv_ManCrearRepPer
                     strNcoPlu = EliminaComillas(strNcoPlu)
                     strNomPlu = Mid(strLinea, 20, 24).Trim
                     strNomPlu = EliminaComillas(strNomPlu)
-                    ' A blank or non-numeric first character makes CDbl throw. That ends the whole
-                    ' loop through the outer catch, and rows inserted before it stay in the table.
-                    If CDbl(Mid(strNumPlu, 1, 1)) <> 9 Then
+                    ' A blank or non-numeric first character reads as 0 and the line is left out by
+                    ' the Val(strNumPlu) > 0 test below, so the lines after it still load.
+                    If Val(Mid(strNumPlu, 1, 1)) <> 9 Then
                         Select Case cmbCat.SelectedIndex
                             Case 0 'Sin Modificadores
                                 If Val(strNumPlu) > 0 Then
@@ -722,6 +722,7 @@ Public Class frmAnv_ManCrearRepPer
                 End If
             Loop
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             FileClose(3)
             cnnBDAnv.Close()
@@ -883,7 +884,7 @@ Public Class frmAnv_ManCrearRepPer
         Finally
             cmdAnv.Dispose()
             dapAnv.Dispose()
-            darAnv.Close()
+            If darAnv IsNot Nothing Then darAnv.Close()
             cnnBDAnv.Close()
             cnnBDAnv.Dispose()
         End Try
@@ -991,7 +992,7 @@ Public Class frmAnv_ManCrearRepPer
         Finally
             cmdRep.Dispose()
             dapRep.Dispose()
-            darRep.Close()
+            If darRep IsNot Nothing Then darRep.Close()
             cnnBDRep.Close()
             cnnBDRep.Dispose()
         End Try
