@@ -1439,9 +1439,10 @@ Public Class frmAnv_ManBorDiaAnt
             strHor = VB.Format(intHor, "00").ToString
             Iniciar_VecVta()
             For intMes = 1 To 12
-                strAnv = "SELECT SUM(AnvVtaHor_Importe) FROM AnvVtaHor WHERE Month(AnvVtaHor_Fecha) = " &
-                 PreparaStr(intMes) & " AND AnvVtaHor_Hora = " & PreparaStr(strHor)
-                If intLoc <> 0 Then
+                If intLoc = 0 Then
+                    strAnv = "SELECT SUM(AnvVtaHor_Importe) FROM AnvVtaHor WHERE Month(AnvVtaHor_Fecha) = " &
+                     PreparaStr(intMes) & " AND AnvVtaHor_Hora = " & PreparaStr(strHor)
+                Else
                     strAnv = "SELECT SUM(AnvVtaHorLoc_Importe) FROM AnvVtaHorLoc WHERE Month(AnvVtaHorLoc_Fecha) = " &
                      PreparaStr(intMes) & " AND AnvVtaHorLoc_Hora = " & PreparaStr(strHor) & " AND AnvVtaHorLoc_Loc = " & PreparaStr(intLoc.ToString)
                 End If
@@ -1518,20 +1519,21 @@ Public Class frmAnv_ManBorDiaAnt
     ''' </summary>
     Private Sub Graba_RegistroHora()
         Try
-            strAnv = "UPDATE AnvHor SET AnvHor_01 = " & PreparaStr(decVecVta(1)) &
-            " ,AnvHor_02 = " & PreparaStr(decVecVta(2)) &
-            " ,AnvHor_03 = " & PreparaStr(decVecVta(3)) &
-            " ,AnvHor_04 = " & PreparaStr(decVecVta(4)) &
-            " ,AnvHor_05 = " & PreparaStr(decVecVta(5)) &
-            " ,AnvHor_06 = " & PreparaStr(decVecVta(6)) &
-            " ,AnvHor_07 = " & PreparaStr(decVecVta(7)) &
-            " ,AnvHor_08 = " & PreparaStr(decVecVta(8)) &
-            " ,AnvHor_09 = " & PreparaStr(decVecVta(9)) &
-            " ,AnvHor_10 = " & PreparaStr(decVecVta(10)) &
-            " ,AnvHor_11 = " & PreparaStr(decVecVta(11)) &
-            " ,AnvHor_12 = " & PreparaStr(decVecVta(12)) &
-            " WHERE AnvHor_Hor = " & PreparaStr(strHor)
-            If intLoc <> 0 Then
+            If intLoc = 0 Then
+                strAnv = "UPDATE AnvHor SET AnvHor_01 = " & PreparaStr(decVecVta(1)) &
+                " ,AnvHor_02 = " & PreparaStr(decVecVta(2)) &
+                " ,AnvHor_03 = " & PreparaStr(decVecVta(3)) &
+                " ,AnvHor_04 = " & PreparaStr(decVecVta(4)) &
+                " ,AnvHor_05 = " & PreparaStr(decVecVta(5)) &
+                " ,AnvHor_06 = " & PreparaStr(decVecVta(6)) &
+                " ,AnvHor_07 = " & PreparaStr(decVecVta(7)) &
+                " ,AnvHor_08 = " & PreparaStr(decVecVta(8)) &
+                " ,AnvHor_09 = " & PreparaStr(decVecVta(9)) &
+                " ,AnvHor_10 = " & PreparaStr(decVecVta(10)) &
+                " ,AnvHor_11 = " & PreparaStr(decVecVta(11)) &
+                " ,AnvHor_12 = " & PreparaStr(decVecVta(12)) &
+                " WHERE AnvHor_Hor = " & PreparaStr(strHor)
+            Else
                 ' A location's hour goes to its own AnvHorC row, keyed by hour and location as the
                 ' accumulation writes it. Borrar_plus emptied AnvHorC, so the row is inserted.
                 strAnv = "INSERT INTO AnvHorC VALUES (" & PreparaStr(strHor & intLoc.ToString) & "," &
